@@ -1,0 +1,5 @@
+Namespace ProcessPrivileges
+Public Class DebugPrivileges
+
+End Class
+End Namespace

@@ -1,0 +1,449 @@
+Imports System.IO
+Imports System.Threading
+Imports System.ServiceProcess
+Imports Microsoft.Win32
+Imports System.Reflection
+Imports System.ComponentModel.Design
+Imports System.Runtime.InteropServices
+Imports System.Security.Cryptography
+Imports WAMFTQ2015
+Namespace Unit1
+Partial Public Class FormEG
+    Inherits System.Windows.Forms.Form
+    Implements egMonitoring.EventsList
+
+    ''' <summary>
+    ''' Handles a changed file: hashes it, and if the hash is in DatabaseArrayCRC, quarantines,
+    ''' deletes or warns, depending on which of the three check boxes is set.
+    ''' </summary>
+    Public Sub OnChanged(source As Object, e As FileSystemEventArgs) Implements egMonitoring.EventsList.OnChanged
+
+        ' blnIgnore is always True, so each "= blnIgnore" test here just means "is true".
+        Dim blnIgnore As Boolean = True
+        Dim fi As New System.IO.FileInfo(e.FullPath)
+
+        Dim sEXT As String = fi.Extension.ToLower()
+
+
+        ' These three names are never hashed, so changes to them never trigger a match.
+        If fi.Name <> "AETLControllWin32.dll" And fi.Name <> "BETLControllWin32.dll" And fi.Name <> "LogDetected.txt" Then
+            ' The extension is lowercased before these tests. A file with no extension is always
+            ' skipped.
+            If sEXT <> "" And sEXT <> ".tmp" And sEXT <> ".pf" And sEXT <> ".lnk" And sEXT <> ".log" And sEXT <> ".dat" Then
+
+
+                Dim MD5 As String = FileHasher.GetMD5(e.FullPath)
+                ' A null or empty hash skips the file without any action.
+                If String.IsNullOrEmpty(MD5) = False Then
+                    If DatabaseArrayCRC.Contains(MD5) = blnIgnore Then
+                        ' The CheckedChanged handlers keep checkBox1, checkBox2 and checkBox3
+                        ' exclusive, so normally only one of the three actions below runs.
+                        If checkBox1.Checked = blnIgnore Then
+
+                            Try
+                                If fi.Exists = blnIgnore Then
+                                    ' Every occurrence of the extension text is replaced with "0",
+                                    ' e.g. "setup.exe" becomes "setup0". Replace is case-sensitive
+                                    ' against the lowercased extension, so "SETUP.EXE" keeps its
+                                    ' name.
+                                    QuarantineFiles.MoveToQuarantine(e.FullPath, "C:\PABCWork.NET\Antivirus EG\Quarantine\" & fi.Name.Replace(sEXT, "0"), True, False)
+                                    ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Quarantine", DateTime.Now.ToString(), e.FullPath))
+
+                                End If
+                            Catch
+                            End Try
+                        End If
+                        If checkBox3.Checked = blnIgnore Then
+                            If fi.Exists = blnIgnore Then
+                                Try
+                                    fi.Delete()
+                                    ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Deleted ", DateTime.Now.ToString(), e.FullPath))
+                                Catch
+
+                                End Try
+                            End If
+                        End If
+                        If checkBox2.Checked = blnIgnore Then
+
+
+                            Try
+                                ' Both fields are set before the warning is queued below.
+                                Wilcard1.wthImpement = fi.FullName
+                                Wilcard1.wthImpementMD5 = MD5
+
+                                ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Warning ! ", DateTime.Now.ToString(), e.FullPath))
+                                ' BeginInvoke returns at once and runs ShowWarningMessage later on
+                                ' the thread that owns the form's handle.
+                                Me.BeginInvoke(New MethodInvoker(AddressOf ShowWarningMessage))
+                            Catch
+                            End Try
+
+                        End If
+
+
+
+
+
+                    End If
+                End If
+            End If
+        End If
+
+    End Sub
+    Public Sub OnRenamed(source As Object, e As RenamedEventArgs) Implements egMonitoring.EventsList.OnRenamed
+
+    End Sub
+    Public Sub panel30_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
+        Dim Point1 As New Point(0, 0)
+        ' The gradient spans the label's height plus one pixel. The fill is 20 pixels larger each
+        ' way, so the whole control area is covered.
+        Dim Point2 As New Point(0, label60.Height + 1)
+        Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.LightSeaGreen, Color.Black)
+        e.Graphics.FillRectangle(b, New Rectangle(0, 0, label60.Width + 20, label60.Height + 20))
+    End Sub
+
+    Public Sub linkLabel14_Click(sender As System.Object, e As System.EventArgs)
+        frmProcessMonitoring.Visible = True
+    End Sub
+    Public Sub linkLabel17AddProcees_Click(sender As System.Object, e As System.EventArgs)
+        frmProcessAddAB.ShowDialog()
+    End Sub
+
+    Public Sub panel3_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
+        Dim Point1 As New Point(0, 0)
+        Dim Point2 As New Point(0, panel3.Height + 1)
+        Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Black, Color.Crimson)
+        e.Graphics.FillRectangle(b, New Rectangle(0, 0, panel3.Width + 20, panel3.Height + 20))
+    End Sub
+
+    Public Sub linkLabel9_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            ' With auto-click on, hovering runs the click handler with Nothing for sender and e,
+            ' so that handler must not use either argument.
+            linkLabel9_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+
+    Public Sub linkLabel14_MouseEnter(sender As System.Object, e As System.EventArgs)
+
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel14_Click(Nothing, Nothing)
+
+        End If
+
+    End Sub
+
+    Public Sub linkLabel17_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            ' Hovering over linkLabel17 runs linkLabel6_Click, not a handler of its own.
+            linkLabel6_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel16_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel7_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel15_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel5_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel8_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel8_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel2Smart_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel2Smart_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel4Home_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            linkLabel4Home_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+
+    Public Sub button1exit_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            ' With auto-click on, just hovering over the exit button runs its click handler.
+            button1exit_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+
+
+
+    ''' <summary>
+    ''' Runs on the background thread started in linkLabel18_Click, and does nothing when
+    ''' str_Log_ListTMP is empty.
+    ''' </summary>
+    Public Sub ScanTodayAll()
+
+
+
+        If str_Log_ListTMP.Count > 0 Then
+
+            Dim regKeyToMonitor As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Internet Explorer\Low Rights\ElevationPolicy" ' Registry to Modify
+            Dim regKeyToMonitor2 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Internet Explorer\SearchScopes" ' Registry URL
+
+            Dim dtToday As DateTime = DateTime.Now
+            Dim ToDay As String = dtToday.ToString()
+            Dim currentCreated As String = GetCreatedTime(ToDay)
+
+            ' Splits at the first backslash, e.g. "HKEY_LOCAL_MACHINE" for GetHeader and
+            ' "SOFTWARE\Microsoft\..." as the subkey path.
+            Dim p As Integer = regKeyToMonitor.IndexOf("\"c)
+            'The registry key to monitor
+            Dim HKEY As String = regKeyToMonitor.Substring(0, p)
+
+
+            Dim Patch As String = regKeyToMonitor.Substring(p + 1)
+
+
+            Dim RegKEY As RegistryKey = GetHeader(HKEY)
+            Dim ALimport As ArrayList = GetPatchFromRegystry(RegKEY, Patch)
+
+            Dim p2 As Integer = regKeyToMonitor2.IndexOf("\"c)
+            'The registry key to monitor
+            Dim HKEY2 As String = regKeyToMonitor2.Substring(0, p2)
+
+
+            Dim Patch2 As String = regKeyToMonitor2.Substring(p2 + 1)
+
+
+            Dim RegKEY2 As RegistryKey = GetHeader(HKEY2)
+
+            Dim i_ As String = ""
+
+            For Each i_ In str_Log_ListTMP
+
+                Dim x7 As New FileInfo(i_)
+                Dim C As String = GetCreatedTime(x7.CreationTime.ToString())
+
+
+
+
+                Dim str7 As String = ""
+                For Each str7 In ALimport
+
+                    ' Every entry must contain ';', because IndexOf returns -1 otherwise and
+                    ' Substring then throws. The text before it is the program path and the text
+                    ' after it is the registry part.
+                    Dim valPos As Integer = str7.IndexOf(";"c)
+                    Dim legalProgram As String = str7.Substring(0, valPos)
+
+                    Dim x55 As New FileInfo(legalProgram)
+
+                    Dim D As String = GetCreatedTime(x55.CreationTime.ToString())
+                    ' Paths are compared ignoring case, and a match also needs equal
+                    ' GetCreatedTime results.
+                    If x7.FullName.ToLower = x55.FullName.ToLower Then
+                        If C = D Then
+
+                            ' Each match adds two entries, one for the file and one for its
+                            ' registry value.
+                            DetectedThratAdd("(Today Created)", "File", "", x7.FullName, "", "")
+                            Dim RegistryEvent As String = str7.Substring(valPos + 1)
+                            DetectedThratAdd("(Today Created)", "Registry", "", "", RegistryEvent, "")
+
+                        End If
+
+                    End If
+
+                Next
+
+            Next
+
+            If THRLISTTMP.Count = 0 Then
+            End If
+            If THRLISTTMP.Count > 0 Then
+                ' Only a nonzero count is written, so an empty result leaves the previous label
+                ' text in place.
+                label51.Text = THRLISTTMP.Count.ToString()
+            End If
+
+
+        End If
+    End Sub
+    Public Sub linkLabel18_Click(sender As System.Object, e As System.EventArgs)
+
+        ' A background thread does not keep the process alive when the form closes.
+        ThreadThreats = New Thread(AddressOf ScanTodayAll)
+        ThreadThreats.IsBackground = True
+        ThreadThreats.Priority = ThreadPriority.Normal
+        ThreadThreats.Start()
+    End Sub
+
+
+
+    Public Sub linkLabel19_Click(sender As System.Object, e As System.EventArgs)
+
+        ' Toggles panel31 between collapsed (23) and expanded (500). Any other height leaves
+        ' everything unchanged. Saving signatures is enabled only while expanded.
+        If panel31.Height = 23 Then
+            panel10.Height = 23
+            panel12.Height = 23
+            panel15.Height = 23
+            panel21.Height = 23
+
+            ' Panels are stacked with a 5-pixel gap, e.g. panel10 at Top 10 with height 23 puts
+            ' panel12 at Top 38.
+            panel12.Top = panel10.Height + panel10.Top + 5
+            panel15.Top = panel12.Height + panel12.Top + 5
+
+            panel21.Top = panel15.Height + panel15.Top + 5
+
+            panel31.Top = panel21.Height + panel21.Top + 5
+
+            panel31.Height = 500
+            button2Sgnat.Enabled = True
+            button1AddThr.Enabled = False
+            button1.Enabled = False
+        ElseIf panel31.Height = 500 Then
+            ' Collapsing restacks from panel12 downward. panel10 and panel12 keep their positions.
+            panel15.Top = panel12.Height + panel12.Top + 5
+
+            panel21.Top = panel15.Height + panel15.Top + 5
+
+            panel31.Top = panel21.Height + panel21.Top + 5
+
+            panel31.Height = 23
+            button2Sgnat.Enabled = False
+            button1AddThr.Enabled = True
+            button1.Enabled = True
+
+        End If
+
+
+    End Sub
+
+    Public Sub button2Sgnat_Click(sender As System.Object, e As System.EventArgs)
+        ' Overwrites the whole file with the editor's lines, and no exception is caught here.
+        System.IO.File.WriteAllLines("C:\PABCWork.NET\Antivirus EG\Data\cinki.txt", textBox7.Lines)
+    End Sub
+
+    Public Sub FormEG_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+        MoveMouseDown = True
+        ' The press point is stored so that later moves shift the form by the cursor's offset from
+        ' it.
+        MoveX = e.X
+        MoveY = e.Y
+    End Sub
+
+    Public Sub FormEG_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+        Dim blnIgnore As Boolean = True
+        If MoveMouseDown = blnIgnore Then
+
+            ' Moving the form by the delta keeps the cursor at the same spot within the form.
+            Me.Left += e.X - MoveX
+            Me.Top += e.Y - MoveY
+        End If
+    End Sub
+    Public Sub panel25_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            panel25_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub panel24_MouseEnter(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1AutoClick.Checked = blnIgnore Then
+            panel24_Click(Nothing, Nothing)
+
+        End If
+    End Sub
+    Public Sub linkLabel20PRT_Click(sender As System.Object, e As System.EventArgs)
+
+        panel30ProtectionST.Visible = True
+        panel30DetectedST.Visible = False
+        panel32AdwancedST.Visible = False
+    End Sub
+
+    Public Sub linkLabel22DT_Click(sender As System.Object, e As System.EventArgs)
+        panel30ProtectionST.Visible = False
+        panel30DetectedST.Visible = True
+        panel32AdwancedST.Visible = False
+    End Sub
+
+    Public Sub linkLabel21AD_Click(sender As System.Object, e As System.EventArgs)
+        panel30ProtectionST.Visible = False
+        panel30DetectedST.Visible = False
+        panel32AdwancedST.Visible = True
+    End Sub
+
+    Public Sub panel29_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
+        'Black -> Crimson
+        Dim Point1 As New Point(0, 0)
+        Dim Point2 As New Point(0, panel29.Height + 1)
+        Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Black, Color.Crimson)
+        e.Graphics.FillRectangle(b, New Rectangle(0, 0, panel29.Width + 20, panel29.Height + 20))
+    End Sub
+    Public Sub linkLabel20_Click(sender As System.Object, e As System.EventArgs)
+        IgnoredDriver.Clear()
+        ' After Clear the label always reads "Ignored 0".
+        label35.Text = "Ignored " + IgnoredDriver.Count.ToString()
+    End Sub
+
+    Public Sub panel1_MouseUp(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+
+        ' Clearing the flag ends the drag started in FormEG_MouseDown.
+        MoveMouseDown = False
+    End Sub
+    Public Sub label61_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
+        Dim Point1 As New Point(0, 0)
+        Dim Point2 As New Point(0, label61.Height + 1)
+        Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Red, Color.Black)
+        e.Graphics.FillRectangle(b, New Rectangle(0, 0, label61.Width + 20, label61.Height + 20))
+    End Sub
+
+
+    Public Sub checkBox3_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        ' Unchecking the other two boxes raises their CheckedChanged handlers, but those act only
+        ' when checked, so the handlers do not recurse.
+        If checkBox3.Checked = blnIgnore Then
+
+            checkBox1.Checked = False
+            checkBox2.Checked = False
+        End If
+    End Sub
+    Public Sub checkBox1_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        Dim blnIgnore As Boolean = True
+        If checkBox1.Checked = blnIgnore Then
+
+            checkBox2.Checked = False
+            checkBox3.Checked = False
+        End If
+    End Sub
+    Public Sub checkBox2_CheckedChanged(sender As System.Object, e As System.EventArgs)
+
+        Dim blnIgnore As Boolean = True
+        If checkBox2.Checked = blnIgnore Then
+            checkBox1.Checked = False
+            checkBox3.Checked = False
+
+        End If
+    End Sub
+
+
+End Class
+End Namespace
