@@ -19,7 +19,7 @@ Public Class IOStandardSystem
     ''' <summary>
     ''' Читает один символ из указанного потока ввода
     ''' </summary>
-    Public Overridable Function Peek() As Integer
+    Public Overrides Function Peek() As Integer
         ' The console is allocated on first use, before any Console call.
         If Not PABCSystem_implementation______.PABCSystem_implementation______.console_alloc Then PABCSystem_implementation______.PABCSystem_implementation______.AllocConsole()
         ' Repeated Peek calls return the same symbol and consume no further input until
@@ -35,7 +35,7 @@ Public Class IOStandardSystem
     ''' <summary>
     ''' Читает один символ из указанного потока ввода
     ''' </summary>
-    Public Overridable Function read_symbol() As Char
+    Public Overrides Function read_symbol() As Char
         If Not PABCSystem_implementation______.PABCSystem_implementation______.console_alloc Then PABCSystem_implementation______.PABCSystem_implementation______.AllocConsole()
         Dim res As Char
         ' Consuming the peeked symbol clears state, so the next read goes to the console again.

@@ -65,6 +65,20 @@ Namespace PABCSystem
             End If
         End Sub
 
+        ''' <summary>
+        ''' The address a System.Reflection.Pointer holds, in Pascal hex, e.g. "$1A2B". Visual
+        ''' Basic cannot take a pointer type, so Pointer.Unbox is called through a small dynamic
+        ''' method that returns the address as an IntPtr.
+        ''' </summary>
+        Public Shared Function PointerToString(o As Object) As String
+            Dim unbox As New System.Reflection.Emit.DynamicMethod("Unbox", GetType(IntPtr), New Type() {GetType(Object)}, GetType(PABCSystem).Module)
+            Dim il As System.Reflection.Emit.ILGenerator = unbox.GetILGenerator()
+            il.Emit(System.Reflection.Emit.OpCodes.Ldarg_0)
+            il.Emit(System.Reflection.Emit.OpCodes.Call, GetType(System.Reflection.Pointer).GetMethod("Unbox"))
+            il.Emit(System.Reflection.Emit.OpCodes.Ret)
+            Return "$" & CType(unbox.Invoke(Nothing, New Object() {o}), IntPtr).ToString("X")
+        End Function
+
         Public Shared Function _ObjectToString(o As Object) As String
             Dim result As String = ""
             result = PABCSystem_implementation______.PABCSystem_implementation______.StructuredObjectToString(o, 0)

@@ -21,6 +21,13 @@ Namespace RalviVan
         Public Shared thread1 As System.Threading.Thread
         Public Shared ArrayListFiles As New ArrayList
     End Class
+
+    ''' <summary>
+    ''' SHEmptyRecycleBin flags; SHERB_NOCONFIRMATION empties the bins without asking.
+    ''' </summary>
+    Public Enum RecycleFlag As Integer
+        SHERB_NOCONFIRMATION = &H1
+    End Enum
 End Namespace
 
 Namespace RalviVan_implementation______

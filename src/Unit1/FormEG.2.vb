@@ -11,6 +11,10 @@ Partial Public Class FormEG
     Implements egMonitoring.EventsList
 
 #Region "#### Vore Variables####"
+    ''' <summary>
+    ''' The hours, minutes and seconds of the scan time, as timer1_Tick formats them.
+    ''' </summary>
+    Friend bt() As Object
 #End Region
 #Region "Calculate directory"
     ''' <summary>
@@ -136,10 +140,23 @@ Partial Public Class FormEG
             ' Results of the previous scan are discarded before the new one starts.
             DetecedFilesArray.Clear()
             TemporaryFilesArray.Clear()
-            SmartDirectory = New System.IO.DirectoryInfo(SmarScanDirectory)
+            SmartDirectory = New System.IO.DirectoryInfo(If(sender Is linkLabel1Custom, CustomDirfaye, SmarScanDirectory))
             Application.DoEvents()
             BeginAnalyzer()
         End If
+    End Sub
+    ''' <summary>
+    ''' Custom Scan: the chosen folder is scanned as Smart Scan scans C:\.
+    ''' </summary>
+    Friend Sub linkLabel1Custom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If folderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+            CustomDirfaye = folderBrowserDialog1.SelectedPath
+            linkLabel1SmarScan_Click(sender, e)
+        End If
+    End Sub
+
+    Friend Sub linkLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panelResultt)
     End Sub
 #End Region
 #Region "StopScan click"
@@ -564,6 +581,39 @@ Partial Public Class FormEG
         panel19.Visible = False
         panelResultt.Visible = False
     End Sub
+
+    ''' <summary>
+    ''' Shows one content panel of the window and hides the others.
+    ''' </summary>
+    Friend Sub ShowContentPanel(ByVal shown As Panel)
+        For Each p As Panel In New Panel() {panel13, panel14, panel5, panel16, panel17, panel18, panel19, panelResultt}
+            p.Visible = p Is shown
+        Next
+    End Sub
+
+    Friend Sub linkLabel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        linkLabel13_Click(sender, e)
+    End Sub
+
+    Friend Sub linkLabel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panel16)
+    End Sub
+
+    Friend Sub linkLabel6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panel17)
+    End Sub
+
+    Friend Sub linkLabel7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panel18)
+    End Sub
+
+    Friend Sub linkLabel8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panel19)
+    End Sub
+
+    Friend Sub linkLabel9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ShowContentPanel(panel5)
+    End Sub
 #End Region
 #Region "Process Start and Process Guard"
     Friend Sub checkBox2GuardProcess_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -607,6 +657,10 @@ Partial Public Class FormEG
         e.Cancel = True
         Me.Hide()
     End Sub
+
+    Friend Sub button1exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.Hide()
+    End Sub
 #Region "Function CopareList2"
     ''' <summary>
     ''' Returns True when the first column of any authorized row equals namel exactly,
@@ -620,6 +674,14 @@ Partial Public Class FormEG
                 found = True
             End If
         Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' CopareList2 for the blocked rows: True when the first column of any blocked row equals namel.
+    ''' </summary>
+    Friend Function CopareList1(ByVal namel As String) As Boolean
+        found = listView1Blocked.Items.Cast(Of ListViewItem).Any(Function(ItemL) ItemL.Text = namel)
         Return found
     End Function
 #End Region

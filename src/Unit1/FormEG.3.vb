@@ -355,8 +355,8 @@ Partial Public Class FormEG
 
     Friend Sub frmGuardLoad(sender As Object, e As EventArgs)
         ' The window region gives corners of radius 10 and must be set after the handle exists.
-        Dim ccrn As Integer = NativeMethods.CreateRoundRectRgn(0, 0, frmGuard.Width, frmGuard.Height, 10, 10)
-        NativeMethods.SetWindowRgn(frmGuard.Handle, ccrn, False)
+        Dim ccrn As Integer = CreateRoundRectRgn(0, 0, frmGuard.Width, frmGuard.Height, 10, 10)
+        SetWindowRgn(frmGuard.Handle, ccrn, False)
         frmGuard.Visible = True
 
         Dim formWidth As Integer = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
@@ -433,9 +433,9 @@ Partial Public Class FormEG
     ''' every process to be read.
     ''' </summary>
     Friend Sub frmGuardProcessLoad(sender As Object, e As EventArgs)
-        Dim ccrn As Integer = NativeMethods.CreateRoundRectRgn(
+        Dim ccrn As Integer = CreateRoundRectRgn(
             0, 0, frmProcessAddAB.Width, frmProcessAddAB.Height, 10, 10)
-        NativeMethods.SetWindowRgn(frmProcessAddAB.Handle, ccrn, False)
+        SetWindowRgn(frmProcessAddAB.Handle, ccrn, False)
 
         ListviewGuardProcess.Items.Clear()
         Application.DoEvents()
@@ -534,6 +534,23 @@ Partial Public Class FormEG
                 Catch
                 End Try
             End If
+            l.Remove()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clear Checked: the checked rows leave the authorized list.
+    ''' </summary>
+    Friend Sub linkLabel9Clear_Click(sender As Object, e As EventArgs)
+        For Each l As ListViewItem In listView1Authorizated.CheckedItems
+            arrayautorizated.Remove(l.Text)
+            l.Remove()
+        Next
+    End Sub
+
+    Friend Sub linkLabel9ClearBlocked_Click(sender As Object, e As EventArgs)
+        For Each l As ListViewItem In listView1Blocked.CheckedItems
+            BlockedArray.Remove(l.Text)
             l.Remove()
         Next
     End Sub
@@ -778,7 +795,7 @@ Partial Public Class FormEG
     ''' Needs permission to change the file's ACL; without it GetAccessControl or SetAccessControl
     ''' throws to the caller.
     ''' </summary>
-    Friend Sub SetRule(filePath As String, account As String, rights As FileSystemRights, controlType As AccessControlType)
+    Friend Shared Sub SetRule(filePath As String, account As String, rights As FileSystemRights, controlType As AccessControlType)
 
         ' Replace the access rule of the account on the path
         Dim fileSecurity As FileSecurity = File.GetAccessControl(filePath)

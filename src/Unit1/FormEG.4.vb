@@ -284,6 +284,59 @@ Partial Public Class FormEG
 
     End Sub
 
+    ''' <summary>
+    ''' A threat's part as a row of the results, its kind first ("File", "Directory" or "Registry"),
+    ''' then the threat's name and the path or key; each row is also a threat in THRLISTTMP.
+    ''' </summary>
+    Friend Sub DetectedThratAdd(ThreatName As String, Kind As String, DirectoryPath As String, FilePath As String, RegistryPath As String, ProcessName As String)
+        Dim row As New ListViewItem(Kind)
+        row.SubItems.Add(ThreatName)
+        row.SubItems.Add(DirectoryPath & FilePath & RegistryPath & ProcessName)
+        listViewThrats.Items.Add(row)
+        Dim threat As New egThreatUP
+        threat.THRObjectName = ThreatName
+        threat.THRDirectory = {DirectoryPath}
+        threat.THRFiles = {FilePath}
+        threat.THRRegistry = {RegistryPath}
+        threat.THRProcess = {ProcessName}
+        THRLISTTMP.Add(threat)
+        label25.Text = listViewThrats.Items.Count.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Every file of a found threat folder, and of its subfolders when IncludeSub is set, is a
+    ''' "File" row of that threat and a line of the log.
+    ''' </summary>
+    Friend Sub EnumThreatFiles(ThreatName As String, Folder As String, IncludeSub As Boolean)
+        Try
+            For Each f As String In Directory.GetFiles(Folder, "*", If(IncludeSub, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly))
+                DetectedThratAdd(ThreatName, "File", "", f, "", "")
+                AddDetectedLog(f)
+            Next
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The root key of a registry path's first part, such as HKEY_CURRENT_USER; Nothing for any
+    ''' other name.
+    ''' </summary>
+    Friend Function GetHeader(RootName As String) As RegistryKey
+        Select Case RootName
+            Case "HKEY_CLASSES_ROOT"
+                Return Registry.ClassesRoot
+            Case "HKEY_CURRENT_USER"
+                Return Registry.CurrentUser
+            Case "HKEY_LOCAL_MACHINE"
+                Return Registry.LocalMachine
+            Case "HKEY_USERS"
+                Return Registry.Users
+            Case "HKEY_CURRENT_CONFIG"
+                Return Registry.CurrentConfig
+        End Select
+        Return Nothing
+    End Function
+
     Friend Sub linkLabel4FastScan_Click(sender As Object, e As EventArgs)
         Dim load As Boolean = True
 
@@ -464,6 +517,76 @@ Partial Public Class FormEG
         End If
     End Sub
 
+    ''' <summary>
+    ''' The Directory, Files and Registry sections of a threat: the section's own link expands it
+    ''' and collapses the others, or collapses it when it is open, as linkLabel4_Click does for
+    ''' Process.
+    ''' </summary>
+    Friend Sub ExpandThreatSection(section As Panel)
+        Dim expand As Boolean = section.Height = 23
+        For Each p As Panel In New Panel() {panel10, panel12, panel15, panel21, panel31}
+            p.Height = 23
+        Next
+        If expand Then
+            section.Height = 175
+            button2Sgnat.Enabled = False
+        End If
+        panel12.Top = panel10.Height + panel10.Top + 5
+        panel15.Top = panel12.Height + panel12.Top + 5
+        panel21.Top = panel15.Height + panel15.Top + 5
+        panel31.Top = panel21.Height + panel21.Top + 5
+    End Sub
+
+    Friend Sub linkLabel10_Click(sender As Object, e As EventArgs)
+        ExpandThreatSection(panel10)
+    End Sub
+
+    Friend Sub linkLabel11_Click(sender As Object, e As EventArgs)
+        ExpandThreatSection(panel12)
+    End Sub
+
+    Friend Sub linkLabel12_Click(sender As Object, e As EventArgs)
+        ExpandThreatSection(panel15)
+    End Sub
+
+    ''' <summary>
+    ''' Add Threat: the name of textBox5 with the lines of the four sections, listed in comboBox1
+    ''' under the same name string, so that picking it finds it.
+    ''' </summary>
+    Friend Sub button1AddThr_Click(sender As Object, e As EventArgs)
+        NewTHR = New egThreatUP
+        NewTHR.THRObjectName = textBox5.Text
+        NewTHR.THRDirectory = textBox2.Lines
+        NewTHR.THRFiles = textBox3.Lines
+        NewTHR.THRRegistry = textBox4.Lines
+        NewTHR.THRProcess = textBox6.Lines
+        THRLIST.Add(NewTHR)
+        comboBox1.Items.Add(NewTHR.THRObjectName)
+        label45.Text = THRLIST.Count.ToString
+    End Sub
+
+    ''' <summary>
+    ''' comboBox1 lists THRLIST in its order, so the picked index is the threat's index.
+    ''' </summary>
+    Friend Sub linkLabel13RemoveThrData_Click(sender As Object, e As EventArgs)
+        Dim picked As Integer = comboBox1.SelectedIndex
+        If picked >= 0 Then
+            THRLIST.RemoveAt(picked)
+            comboBox1.Items.RemoveAt(picked)
+            label45.Text = THRLIST.Count.ToString
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Save Database: THRLIST written as the start reads it.
+    ''' </summary>
+    Friend Sub button1_Click(sender As Object, e As EventArgs)
+        Dim file__ As FileStream = File.Create(AuthodTH)
+        Dim Writer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        Writer.Serialize(file__, THRLIST)
+        file__.Close()
+    End Sub
+
     Friend Sub panel6SmartScan_Paint(sender As Object, e As PaintEventArgs)
         Dim p1 As New Point(0, 0)
         Dim p2 As New Point(0, panel6SmartScan.Height + 1)
@@ -498,6 +621,14 @@ Partial Public Class FormEG
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel11.Width + 20, panel11.Height + 20))
     End Sub
 
+    Friend Sub panel1_Paint(sender As Object, e As PaintEventArgs)
+        Dim p1 As New Point(0, 0)
+        Dim p2 As New Point(0, panel1.Height + 1)
+        Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Red, Color.Black)
+        ' Erase the Background and Draws the Paint
+        e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel1.Width + 20, panel1.Height + 20))
+    End Sub
+
     Friend Sub panel8_Paint(sender As Object, e As PaintEventArgs)
         Dim p1 As New Point(0, 0)
         Dim p2 As New Point(0, panel8.Height + 1)
@@ -524,6 +655,50 @@ Partial Public Class FormEG
         Me.Hide()
         FileBlockForce.ShowDialog()
         Me.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Delete tool: the chosen file is deleted as the threat delete does it, or queued for the
+    ''' next restart when it stays.
+    ''' </summary>
+    Friend Sub button2RunFile_Click(sender As Object, e As EventArgs)
+        If openFileDialog1.ShowDialog() = DialogResult.OK Then
+            DeleteThrFile(openFileDialog1.FileName)
+            If File.Exists(openFileDialog1.FileName) Then
+                DMRRemoveForce(openFileDialog1.FileName)
+            End If
+            If RedemareWindows = True Then
+                MessageBox.Show("Please restart windows to complete delete threats", "Redemarre to delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                RedemareWindows = False
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' View Log: the detection log window; its deletes change the log, so the count is read again.
+    ''' </summary>
+    Friend Sub linkLabel2_Click(sender As Object, e As EventArgs)
+        LogForm1.ShowDialog()
+        If File.Exists(LogFile) Then
+            label52.Text = File.ReadAllLines(LogFile).Length.ToString
+        End If
+    End Sub
+
+    Friend Sub checkBox1Topmost_CheckedChanged(sender As Object, e As EventArgs)
+        Me.TopMost = checkBox1Topmost.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Startup: the program is named under the current user's Run key, which starts it at logon.
+    ''' </summary>
+    Friend Sub checkBox1Startup_CheckedChanged(sender As Object, e As EventArgs)
+        Dim runKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        If checkBox1Startup.Checked = True Then
+            runKey.SetValue("Antivirus EG", Application.ExecutablePath)
+        Else
+            runKey.DeleteValue("Antivirus EG", False)
+        End If
+        runKey.Close()
     End Sub
 
     Friend Sub button2RunService_Click(sender As Object, e As EventArgs)

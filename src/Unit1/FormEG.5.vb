@@ -283,6 +283,33 @@ Partial Public Class FormEG
 
         End If
     End Sub
+    ''' <summary>
+    ''' The day of a time given as text, so that two times of the same day give the same text.
+    ''' </summary>
+    Public Function GetCreatedTime(DateText As String) As String
+        Return DateTime.Parse(DateText).ToShortDateString()
+    End Function
+
+    ''' <summary>
+    ''' One "programPath;registryKey" entry for each program that a subkey of SubPath names by its
+    ''' AppPath and AppName values, as the elevation policies do; the registry part is that subkey.
+    ''' </summary>
+    Public Function GetPatchFromRegystry(RootKey As RegistryKey, SubPath As String) As ArrayList
+        Dim programs As New ArrayList
+        Dim parentKey As RegistryKey = RootKey.OpenSubKey(SubPath)
+        If parentKey IsNot Nothing Then
+            For Each name As String In parentKey.GetSubKeyNames()
+                Dim programKey As RegistryKey = parentKey.OpenSubKey(name)
+                Dim appPath As Object = programKey.GetValue("AppPath")
+                Dim appName As Object = programKey.GetValue("AppName")
+                If appPath IsNot Nothing AndAlso appName IsNot Nothing Then
+                    programs.Add(Path.Combine(appPath, appName) & ";" & programKey.Name)
+                End If
+            Next
+        End If
+        Return programs
+    End Function
+
     Public Sub linkLabel18_Click(sender As System.Object, e As System.EventArgs)
 
         ' A background thread does not keep the process alive when the form closes.

@@ -268,6 +268,10 @@ Namespace Unit1
             Me.panel1.Name = "panel1"
             Me.panel1.Size = New System.Drawing.Size(795, 25)
             Me.panel1.TabIndex = 0
+            AddHandler Me.panel1.MouseDown, AddressOf Me.FormEG_MouseDown
+            AddHandler Me.panel1.MouseMove, AddressOf Me.FormEG_MouseMove
+            AddHandler Me.panel1.MouseUp, AddressOf Me.panel1_MouseUp
+            AddHandler Me.panel1.MouseEnter, AddressOf Me.panel1_MouseEnter
             '
             'button1exit
             '
@@ -284,6 +288,8 @@ Namespace Unit1
             Me.button1exit.TabIndex = 6
             Me.button1exit.Text = "X"
             Me.button1exit.UseVisualStyleBackColor = False
+            AddHandler Me.button1exit.Click, AddressOf Me.button1exit_Click
+            AddHandler Me.button1exit.MouseEnter, AddressOf Me.button1exit_MouseEnter
             '
             'label53
             '
@@ -297,6 +303,8 @@ Namespace Unit1
             Me.label53.TabIndex = 7
             Me.label53.Text = "MENU"
             Me.label53.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.label53.Click, AddressOf Me.Panel1ScrolDown
+            AddHandler Me.label53.MouseEnter, AddressOf Me.label53_MouseEnter
             '
             'linkLabel4Home
             '
@@ -310,6 +318,8 @@ Namespace Unit1
             Me.linkLabel4Home.TabIndex = 0
             Me.linkLabel4Home.TabStop = True
             Me.linkLabel4Home.Text = "Home"
+            AddHandler Me.linkLabel4Home.Click, AddressOf Me.linkLabel4Home_Click
+            AddHandler Me.linkLabel4Home.MouseEnter, AddressOf Me.linkLabel4Home_MouseEnter
             '
             'linkLabel7
             '
@@ -323,6 +333,7 @@ Namespace Unit1
             Me.linkLabel7.TabIndex = 4
             Me.linkLabel7.TabStop = True
             Me.linkLabel7.Text = "Options"
+            AddHandler Me.linkLabel7.Click, AddressOf Me.linkLabel7_Click
             '
             'linkLabel5
             '
@@ -336,6 +347,7 @@ Namespace Unit1
             Me.linkLabel5.TabIndex = 2
             Me.linkLabel5.TabStop = True
             Me.linkLabel5.Text = "Tools"
+            AddHandler Me.linkLabel5.Click, AddressOf Me.linkLabel5_Click
             '
             'linkLabel6
             '
@@ -349,6 +361,7 @@ Namespace Unit1
             Me.linkLabel6.TabIndex = 3
             Me.linkLabel6.TabStop = True
             Me.linkLabel6.Text = "Authorization"
+            AddHandler Me.linkLabel6.Click, AddressOf Me.linkLabel6_Click
             '
             'linkLabel3
             '
@@ -362,6 +375,7 @@ Namespace Unit1
             Me.linkLabel3.TabIndex = 1
             Me.linkLabel3.TabStop = True
             Me.linkLabel3.Text = "Scan PC"
+            AddHandler Me.linkLabel3.Click, AddressOf Me.linkLabel3_Click
             '
             'linkLabel8
             '
@@ -376,6 +390,8 @@ Namespace Unit1
             Me.linkLabel8.TabIndex = 5
             Me.linkLabel8.TabStop = True
             Me.linkLabel8.Text = "About"
+            AddHandler Me.linkLabel8.Click, AddressOf Me.linkLabel8_Click
+            AddHandler Me.linkLabel8.MouseEnter, AddressOf Me.linkLabel8_MouseEnter
             '
             'imageList2
             '
@@ -394,6 +410,8 @@ Namespace Unit1
             Me.panel2.Name = "panel2"
             Me.panel2.Size = New System.Drawing.Size(795, 35)
             Me.panel2.TabIndex = 1
+            AddHandler Me.panel2.Paint, AddressOf Me.panel2_Paint
+            AddHandler Me.panel2.MouseEnter, AddressOf Me.panel2_MouseEnter
             '
             'linkLabel9
             '
@@ -407,6 +425,8 @@ Namespace Unit1
             Me.linkLabel9.TabIndex = 11
             Me.linkLabel9.TabStop = True
             Me.linkLabel9.Text = "Show Database"
+            AddHandler Me.linkLabel9.Click, AddressOf Me.linkLabel9_Click
+            AddHandler Me.linkLabel9.MouseEnter, AddressOf Me.linkLabel9_MouseEnter
             '
             'panel3
             '
@@ -424,6 +444,8 @@ Namespace Unit1
             Me.panel3.Name = "panel3"
             Me.panel3.Size = New System.Drawing.Size(795, 386)
             Me.panel3.TabIndex = 2
+            AddHandler Me.panel3.Paint, AddressOf Me.panel3_Paint
+            AddHandler Me.panel3.MouseEnter, AddressOf Me.panel3_MouseEnter
             '
             'panel18
             '
@@ -460,6 +482,7 @@ Namespace Unit1
             Me.checkBox2.TabIndex = 14
             Me.checkBox2.Text = "Show Warning"
             Me.checkBox2.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox2.CheckedChanged, AddressOf Me.checkBox2_CheckedChanged
             '
             'checkBox1
             '
@@ -473,6 +496,7 @@ Namespace Unit1
             Me.checkBox1.TabIndex = 13
             Me.checkBox1.Text = "Quarantine"
             Me.checkBox1.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox1.CheckedChanged, AddressOf Me.checkBox1_CheckedChanged
             '
             'label19
             '
@@ -497,6 +521,7 @@ Namespace Unit1
             Me.checkBox3.TabIndex = 12
             Me.checkBox3.Text = "Delete"
             Me.checkBox3.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox3.CheckedChanged, AddressOf Me.checkBox3_CheckedChanged
             '
             'panel30ProtectionST
             '
@@ -653,6 +678,7 @@ Namespace Unit1
             Me.checkBox2GuardProcess.Size = New System.Drawing.Size(15, 14)
             Me.checkBox2GuardProcess.TabIndex = 9
             Me.checkBox2GuardProcess.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox2GuardProcess.CheckedChanged, AddressOf Me.checkBox2GuardProcess_CheckedChanged
             '
             'checkBox1ForceProtect
             '
@@ -729,6 +755,7 @@ Namespace Unit1
             Me.checkBoxRealTimeProtect.Size = New System.Drawing.Size(15, 14)
             Me.checkBoxRealTimeProtect.TabIndex = 7
             Me.checkBoxRealTimeProtect.UseVisualStyleBackColor = True
+            AddHandler Me.checkBoxRealTimeProtect.CheckedChanged, AddressOf Me.checkBoxRealTimeProtect_CheckedChanged
             '
             'panel32AdwancedST
             '
@@ -753,6 +780,7 @@ Namespace Unit1
             Me.linkLabel20.TabIndex = 32
             Me.linkLabel20.TabStop = True
             Me.linkLabel20.Text = "Clear Ignored Driver"
+            AddHandler Me.linkLabel20.Click, AddressOf Me.linkLabel20_Click
             '
             'label35
             '
@@ -782,6 +810,7 @@ Namespace Unit1
             Me.checkBox1Startup.TabIndex = 15
             Me.checkBox1Startup.Text = "checkBox1"
             Me.checkBox1Startup.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox1Startup.CheckedChanged, AddressOf Me.checkBox1Startup_CheckedChanged
             '
             'checkBox1Topmost
             '
@@ -795,6 +824,7 @@ Namespace Unit1
             Me.checkBox1Topmost.TabIndex = 16
             Me.checkBox1Topmost.Text = "Top Most"
             Me.checkBox1Topmost.UseVisualStyleBackColor = True
+            AddHandler Me.checkBox1Topmost.CheckedChanged, AddressOf Me.checkBox1Topmost_CheckedChanged
             '
             'checkBox1AutoClick
             '
@@ -831,6 +861,7 @@ Namespace Unit1
             Me.panel29.Name = "panel29"
             Me.panel29.Size = New System.Drawing.Size(771, 32)
             Me.panel29.TabIndex = 31
+            AddHandler Me.panel29.Paint, AddressOf Me.panel29_Paint
             '
             'linkLabel22DT
             '
@@ -844,6 +875,7 @@ Namespace Unit1
             Me.linkLabel22DT.TabIndex = 2
             Me.linkLabel22DT.TabStop = True
             Me.linkLabel22DT.Text = "Detected"
+            AddHandler Me.linkLabel22DT.Click, AddressOf Me.linkLabel22DT_Click
             '
             'linkLabel21AD
             '
@@ -857,6 +889,7 @@ Namespace Unit1
             Me.linkLabel21AD.TabIndex = 1
             Me.linkLabel21AD.TabStop = True
             Me.linkLabel21AD.Text = "Adwanced"
+            AddHandler Me.linkLabel21AD.Click, AddressOf Me.linkLabel21AD_Click
             '
             'linkLabel20PRT
             '
@@ -870,6 +903,7 @@ Namespace Unit1
             Me.linkLabel20PRT.TabIndex = 0
             Me.linkLabel20PRT.TabStop = True
             Me.linkLabel20PRT.Text = "Protection"
+            AddHandler Me.linkLabel20PRT.Click, AddressOf Me.linkLabel20PRT_Click
             '
             'panel13
             '
@@ -886,6 +920,7 @@ Namespace Unit1
             Me.panel13.Name = "panel13"
             Me.panel13.Size = New System.Drawing.Size(771, 372)
             Me.panel13.TabIndex = 1
+            AddHandler Me.panel13.MouseEnter, AddressOf Me.panel13_MouseEnter
             '
             'panel23
             '
@@ -900,6 +935,7 @@ Namespace Unit1
             Me.panel23.Name = "panel23"
             Me.panel23.Size = New System.Drawing.Size(235, 172)
             Me.panel23.TabIndex = 42
+            AddHandler Me.panel23.Paint, AddressOf Me.panel23_Paint
             '
             'label57
             '
@@ -931,6 +967,8 @@ Namespace Unit1
             Me.linkLabel17.TabIndex = 39
             Me.linkLabel17.TabStop = True
             Me.linkLabel17.Text = "Authorization"
+            AddHandler Me.linkLabel17.Click, AddressOf Me.linkLabel6_Click
+            AddHandler Me.linkLabel17.MouseEnter, AddressOf Me.linkLabel17_MouseEnter
             '
             'linkLabel16
             '
@@ -943,6 +981,8 @@ Namespace Unit1
             Me.linkLabel16.TabIndex = 0
             Me.linkLabel16.TabStop = True
             Me.linkLabel16.Text = "Options"
+            AddHandler Me.linkLabel16.Click, AddressOf Me.linkLabel7_Click
+            AddHandler Me.linkLabel16.MouseEnter, AddressOf Me.linkLabel16_MouseEnter
             '
             'linkLabel15
             '
@@ -955,6 +995,8 @@ Namespace Unit1
             Me.linkLabel15.TabIndex = 16
             Me.linkLabel15.TabStop = True
             Me.linkLabel15.Text = "Tools"
+            AddHandler Me.linkLabel15.Click, AddressOf Me.linkLabel5_Click
+            AddHandler Me.linkLabel15.MouseEnter, AddressOf Me.linkLabel15_MouseEnter
             '
             'label12
             '
@@ -994,6 +1036,8 @@ Namespace Unit1
             Me.linkLabel14.TabIndex = 15
             Me.linkLabel14.TabStop = True
             Me.linkLabel14.Text = "Show Monitoring"
+            AddHandler Me.linkLabel14.Click, AddressOf Me.linkLabel14_Click
+            AddHandler Me.linkLabel14.MouseEnter, AddressOf Me.linkLabel14_MouseEnter
             '
             'label13
             '
@@ -1080,6 +1124,7 @@ Namespace Unit1
             Me.panel4.Name = "panel4"
             Me.panel4.Size = New System.Drawing.Size(235, 80)
             Me.panel4.TabIndex = 33
+            AddHandler Me.panel4.MouseEnter, AddressOf Me.panel4_MouseEnter
             '
             'panel8
             '
@@ -1090,6 +1135,7 @@ Namespace Unit1
             Me.panel8.Name = "panel8"
             Me.panel8.Size = New System.Drawing.Size(235, 80)
             Me.panel8.TabIndex = 9
+            AddHandler Me.panel8.Paint, AddressOf Me.panel8_Paint
             '
             'linkLabel2Smart
             '
@@ -1105,6 +1151,8 @@ Namespace Unit1
             Me.linkLabel2Smart.TabIndex = 4
             Me.linkLabel2Smart.TabStop = True
             Me.linkLabel2Smart.Text = "Scan PC ..."
+            AddHandler Me.linkLabel2Smart.Click, AddressOf Me.linkLabel2Smart_Click
+            AddHandler Me.linkLabel2Smart.MouseEnter, AddressOf Me.linkLabel2Smart_MouseEnter
             '
             'panel9
             '
@@ -1118,6 +1166,7 @@ Namespace Unit1
             Me.panel9.Name = "panel9"
             Me.panel9.Size = New System.Drawing.Size(235, 0)
             Me.panel9.TabIndex = 10
+            AddHandler Me.panel9.Paint, AddressOf Me.panel9_Paint
             '
             'label52
             '
@@ -1145,6 +1194,7 @@ Namespace Unit1
             Me.linkLabel2.TabIndex = 8
             Me.linkLabel2.TabStop = True
             Me.linkLabel2.Text = "View Log >>"
+            AddHandler Me.linkLabel2.Click, AddressOf Me.linkLabel2_Click
             '
             'label27
             '
@@ -1221,6 +1271,7 @@ Namespace Unit1
             Me.button2RunService.TabIndex = 11
             Me.button2RunService.Text = "Run"
             Me.button2RunService.UseVisualStyleBackColor = False
+            AddHandler Me.button2RunService.Click, AddressOf Me.button2RunService_Click
             '
             'label50
             '
@@ -1256,6 +1307,7 @@ Namespace Unit1
             Me.button2BlockFile.TabIndex = 8
             Me.button2BlockFile.Text = "Run"
             Me.button2BlockFile.UseVisualStyleBackColor = False
+            AddHandler Me.button2BlockFile.Click, AddressOf Me.button2BlockFile_Click
             '
             'button1Clieaner
             '
@@ -1269,6 +1321,7 @@ Namespace Unit1
             Me.button1Clieaner.TabIndex = 7
             Me.button1Clieaner.Text = "Run"
             Me.button1Clieaner.UseVisualStyleBackColor = False
+            AddHandler Me.button1Clieaner.Click, AddressOf Me.deleteFileToolStripMenuItem1_Click
             '
             'label28
             '
@@ -1304,6 +1357,7 @@ Namespace Unit1
             Me.button1RunProcess.TabIndex = 2
             Me.button1RunProcess.Text = "Run"
             Me.button1RunProcess.UseVisualStyleBackColor = False
+            AddHandler Me.button1RunProcess.Click, AddressOf Me.button1RunProcess_Click
             '
             'button2RunFile
             '
@@ -1317,6 +1371,7 @@ Namespace Unit1
             Me.button2RunFile.TabIndex = 3
             Me.button2RunFile.Text = "Run"
             Me.button2RunFile.UseVisualStyleBackColor = False
+            AddHandler Me.button2RunFile.Click, AddressOf Me.button2RunFile_Click
             '
             'label29
             '
@@ -1353,6 +1408,7 @@ Namespace Unit1
             Me.linkLabel13.TabIndex = 5
             Me.linkLabel13.TabStop = True
             Me.linkLabel13.Text = ">> Antivirus scaning PC files. Click Here to return  <<"
+            AddHandler Me.linkLabel13.Click, AddressOf Me.linkLabel13_Click
             '
             'linkLabel13CheckFiles
             '
@@ -1364,6 +1420,7 @@ Namespace Unit1
             Me.linkLabel13CheckFiles.TabIndex = 4
             Me.linkLabel13CheckFiles.TabStop = True
             Me.linkLabel13CheckFiles.Text = "Check All Files"
+            AddHandler Me.linkLabel13CheckFiles.Click, AddressOf Me.linkLabel13CheckFiles_Click
             '
             'button1DelThr
             '
@@ -1376,6 +1433,7 @@ Namespace Unit1
             Me.button1DelThr.TabIndex = 3
             Me.button1DelThr.Text = "Delete"
             Me.button1DelThr.UseVisualStyleBackColor = False
+            AddHandler Me.button1DelThr.Click, AddressOf Me.button1DelThr_Click
             '
             'label24
             '
@@ -1460,6 +1518,7 @@ Namespace Unit1
             Me.button2Sgnat.TabIndex = 20
             Me.button2Sgnat.Text = "Save Signature"
             Me.button2Sgnat.UseVisualStyleBackColor = False
+            AddHandler Me.button2Sgnat.Click, AddressOf Me.button2Sgnat_Click
             '
             'panel20
             '
@@ -1503,6 +1562,7 @@ Namespace Unit1
             Me.linkLabel4.TabStop = True
             Me.linkLabel4.Text = "Process"
             Me.linkLabel4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.linkLabel4.Click, AddressOf Me.linkLabel4_Click
             '
             'textBox6
             '
@@ -1537,6 +1597,7 @@ Namespace Unit1
             Me.linkLabel19.TabStop = True
             Me.linkLabel19.Text = "Create or Repaire file signature here"
             Me.linkLabel19.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.linkLabel19.Click, AddressOf Me.linkLabel19_Click
             '
             'textBox7
             '
@@ -1579,6 +1640,7 @@ Namespace Unit1
             Me.linkLabel4AutoGet.TabIndex = 4
             Me.linkLabel4AutoGet.TabStop = True
             Me.linkLabel4AutoGet.Text = "Get Directory and auto insert files"
+            AddHandler Me.linkLabel4AutoGet.Click, AddressOf Me.linkLabel4AutoGet_Click
             '
             'linkLabel10
             '
@@ -1593,6 +1655,7 @@ Namespace Unit1
             Me.linkLabel10.TabStop = True
             Me.linkLabel10.Text = "Directory"
             Me.linkLabel10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.linkLabel10.Click, AddressOf Me.linkLabel10_Click
             '
             'textBox2
             '
@@ -1637,6 +1700,7 @@ Namespace Unit1
             Me.linkLabel11.TabStop = True
             Me.linkLabel11.Text = "Files"
             Me.linkLabel11.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.linkLabel11.Click, AddressOf Me.linkLabel11_Click
             '
             'textBox3
             '
@@ -1662,6 +1726,7 @@ Namespace Unit1
             Me.comboBox1.Name = "comboBox1"
             Me.comboBox1.Size = New System.Drawing.Size(150, 21)
             Me.comboBox1.TabIndex = 5
+            AddHandler Me.comboBox1.SelectedIndexChanged, AddressOf Me.comboBox1_SelectedIndexChanged
             '
             'panel15
             '
@@ -1684,6 +1749,7 @@ Namespace Unit1
             Me.linkLabel12.TabStop = True
             Me.linkLabel12.Text = "Registry"
             Me.linkLabel12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            AddHandler Me.linkLabel12.Click, AddressOf Me.linkLabel12_Click
             '
             'textBox4
             '
@@ -1763,6 +1829,7 @@ Namespace Unit1
             Me.linkLabel4Clear.TabIndex = 16
             Me.linkLabel4Clear.TabStop = True
             Me.linkLabel4Clear.Text = "Clear All"
+            AddHandler Me.linkLabel4Clear.Click, AddressOf Me.linkLabel4Clear_Click
             '
             'button1AddThr
             '
@@ -1774,6 +1841,7 @@ Namespace Unit1
             Me.button1AddThr.TabIndex = 13
             Me.button1AddThr.Text = "Add Threat"
             Me.button1AddThr.UseVisualStyleBackColor = False
+            AddHandler Me.button1AddThr.Click, AddressOf Me.button1AddThr_Click
             '
             'button1
             '
@@ -1785,6 +1853,7 @@ Namespace Unit1
             Me.button1.TabIndex = 14
             Me.button1.Text = "Save Database"
             Me.button1.UseVisualStyleBackColor = False
+            AddHandler Me.button1.Click, AddressOf Me.button1_Click
             '
             'linkLabel13RemoveThrData
             '
@@ -1796,6 +1865,7 @@ Namespace Unit1
             Me.linkLabel13RemoveThrData.TabIndex = 19
             Me.linkLabel13RemoveThrData.TabStop = True
             Me.linkLabel13RemoveThrData.Text = "Remove"
+            AddHandler Me.linkLabel13RemoveThrData.Click, AddressOf Me.linkLabel13RemoveThrData_Click
             '
             'panel14
             '
@@ -1832,6 +1902,7 @@ Namespace Unit1
             Me.linkLabel18.TabIndex = 12
             Me.linkLabel18.TabStop = True
             Me.linkLabel18.Text = "Scan ToDay"
+            AddHandler Me.linkLabel18.Click, AddressOf Me.linkLabel18_Click
             '
             'panel6SmartScan
             '
@@ -1842,6 +1913,7 @@ Namespace Unit1
             Me.panel6SmartScan.Name = "panel6SmartScan"
             Me.panel6SmartScan.Size = New System.Drawing.Size(181, 54)
             Me.panel6SmartScan.TabIndex = 3
+            AddHandler Me.panel6SmartScan.Paint, AddressOf Me.panel6SmartScan_Paint
             '
             'label7
             '
@@ -1867,6 +1939,7 @@ Namespace Unit1
             Me.linkLabel1SmarScan.TabIndex = 2
             Me.linkLabel1SmarScan.TabStop = True
             Me.linkLabel1SmarScan.Text = "Smart Scan"
+            AddHandler Me.linkLabel1SmarScan.Click, AddressOf Me.linkLabel1SmarScan_Click
             '
             'label51
             '
@@ -1887,6 +1960,7 @@ Namespace Unit1
             Me.panel6CustomScan.Name = "panel6CustomScan"
             Me.panel6CustomScan.Size = New System.Drawing.Size(181, 54)
             Me.panel6CustomScan.TabIndex = 5
+            AddHandler Me.panel6CustomScan.Paint, AddressOf Me.panel6CustomScan_Paint
             '
             'label8
             '
@@ -1912,6 +1986,7 @@ Namespace Unit1
             Me.linkLabel1Custom.TabIndex = 0
             Me.linkLabel1Custom.TabStop = True
             Me.linkLabel1Custom.Text = "Custom Scan"
+            AddHandler Me.linkLabel1Custom.Click, AddressOf Me.linkLabel1Custom_Click
             '
             'panel22
             '
@@ -1930,6 +2005,7 @@ Namespace Unit1
             Me.panel22.Size = New System.Drawing.Size(555, 147)
             Me.panel22.TabIndex = 11
             Me.panel22.Visible = False
+            AddHandler Me.panel22.Paint, AddressOf Me.panel22_Paint
             '
             'label42
             '
@@ -1956,6 +2032,7 @@ Namespace Unit1
             Me.button1StopScan.TabIndex = 0
             Me.button1StopScan.Text = "Stop"
             Me.button1StopScan.UseVisualStyleBackColor = False
+            AddHandler Me.button1StopScan.Click, AddressOf Me.button1StopScan_Click
             '
             'label15
             '
@@ -2038,6 +2115,7 @@ Namespace Unit1
             Me.panel7.Name = "panel7"
             Me.panel7.Size = New System.Drawing.Size(181, 54)
             Me.panel7.TabIndex = 6
+            AddHandler Me.panel7.Paint, AddressOf Me.panel7_Paint
             '
             'label6
             '
@@ -2062,6 +2140,7 @@ Namespace Unit1
             Me.linkLabel4FastScan.TabIndex = 0
             Me.linkLabel4FastScan.TabStop = True
             Me.linkLabel4FastScan.Text = "Scan Heuristics"
+            AddHandler Me.linkLabel4FastScan.Click, AddressOf Me.linkLabel4FastScan_Click
             '
             'panel11
             '
@@ -2073,6 +2152,7 @@ Namespace Unit1
             Me.panel11.Name = "panel11"
             Me.panel11.Size = New System.Drawing.Size(555, 0)
             Me.panel11.TabIndex = 7
+            AddHandler Me.panel11.Paint, AddressOf Me.panel11_Paint
             '
             'label10
             '
@@ -2099,6 +2179,7 @@ Namespace Unit1
             Me.linkLabel1.TabIndex = 0
             Me.linkLabel1.TabStop = True
             Me.linkLabel1.Text = "View Threat >>"
+            AddHandler Me.linkLabel1.Click, AddressOf Me.linkLabel1_Click
             '
             'label10Found
             '
@@ -2183,6 +2264,7 @@ Namespace Unit1
             Me.label60.Name = "label60"
             Me.label60.Size = New System.Drawing.Size(339, 15)
             Me.label60.TabIndex = 7
+            AddHandler Me.label60.Paint, AddressOf Me.panel30_Paint
             '
             'listView1Authorizated
             '
@@ -2217,6 +2299,7 @@ Namespace Unit1
             Me.button1Block.TabIndex = 4
             Me.button1Block.Text = "Block"
             Me.button1Block.UseVisualStyleBackColor = False
+            AddHandler Me.button1Block.Click, AddressOf Me.button1Block_Click
             '
             'linkLabel9Clear
             '
@@ -2228,6 +2311,7 @@ Namespace Unit1
             Me.linkLabel9Clear.TabIndex = 6
             Me.linkLabel9Clear.TabStop = True
             Me.linkLabel9Clear.Text = "Clear Checked"
+            AddHandler Me.linkLabel9Clear.Click, AddressOf Me.linkLabel9Clear_Click
             '
             'linkLabel17AddProcees
             '
@@ -2240,6 +2324,7 @@ Namespace Unit1
             Me.linkLabel17AddProcees.TabIndex = 11
             Me.linkLabel17AddProcees.TabStop = True
             Me.linkLabel17AddProcees.Text = "Verifie Process before block ?"
+            AddHandler Me.linkLabel17AddProcees.Click, AddressOf Me.linkLabel17AddProcees_Click
             '
             'panel25
             '
@@ -2248,6 +2333,9 @@ Namespace Unit1
             Me.panel25.Name = "panel25"
             Me.panel25.Size = New System.Drawing.Size(166, 24)
             Me.panel25.TabIndex = 9
+            AddHandler Me.panel25.Paint, AddressOf Me.panel25_Paint
+            AddHandler Me.panel25.Click, AddressOf Me.panel25_Click
+            AddHandler Me.panel25.MouseEnter, AddressOf Me.panel25_MouseEnter
             '
             'label26
             '
@@ -2269,6 +2357,9 @@ Namespace Unit1
             Me.panel24.Name = "panel24"
             Me.panel24.Size = New System.Drawing.Size(167, 24)
             Me.panel24.TabIndex = 8
+            AddHandler Me.panel24.Paint, AddressOf Me.panel24_Paint
+            AddHandler Me.panel24.Click, AddressOf Me.panel24_Click
+            AddHandler Me.panel24.MouseEnter, AddressOf Me.panel24_MouseEnter
             '
             'label20
             '
@@ -2301,6 +2392,7 @@ Namespace Unit1
             Me.label61.Name = "label61"
             Me.label61.Size = New System.Drawing.Size(339, 15)
             Me.label61.TabIndex = 8
+            AddHandler Me.label61.Paint, AddressOf Me.label61_Paint
             '
             'linkLabel9ClearBlocked
             '
@@ -2312,6 +2404,7 @@ Namespace Unit1
             Me.linkLabel9ClearBlocked.TabIndex = 7
             Me.linkLabel9ClearBlocked.TabStop = True
             Me.linkLabel9ClearBlocked.Text = "Clear Checked"
+            AddHandler Me.linkLabel9ClearBlocked.Click, AddressOf Me.linkLabel9ClearBlocked_Click
             '
             'button2Authorizer
             '
@@ -2324,6 +2417,7 @@ Namespace Unit1
             Me.button2Authorizer.TabIndex = 5
             Me.button2Authorizer.Text = "Authorizer"
             Me.button2Authorizer.UseVisualStyleBackColor = False
+            AddHandler Me.button2Authorizer.Click, AddressOf Me.button2Authorizer_Click
             '
             'listView1Blocked
             '
@@ -2354,13 +2448,19 @@ Namespace Unit1
             Me.imageList1.Images.SetKeyName(0, "s1.PNG")
             Me.imageList1.Images.SetKeyName(1, "s2.png")
             '
+            'timer1
+            '
+            AddHandler Me.timer1.Tick, AddressOf Me.timer1_Tick
+            '
             'timer2
             '
             Me.timer2.Enabled = True
+            AddHandler Me.timer2.Tick, AddressOf Me.timer2_Tick
             '
             'timer3
             '
             Me.timer3.Enabled = True
+            AddHandler Me.timer3.Tick, AddressOf Me.ForceBlocklist
             '
             'contextMenuStrip1
             '
@@ -2373,6 +2473,7 @@ Namespace Unit1
             Me.selraTorS7AntivirusToolStripMenuItem.Name = "selraTorS7AntivirusToolStripMenuItem"
             Me.selraTorS7AntivirusToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.selraTorS7AntivirusToolStripMenuItem.Text = "Show Antivirus"
+            AddHandler Me.selraTorS7AntivirusToolStripMenuItem.Click, AddressOf Me.galvaLin7AntivirusToolStripMenuItem_Click
             '
             'ProtectProcessToolStripMenuItem
             '
@@ -2386,12 +2487,14 @@ Namespace Unit1
             Me.enableToolStripMenuItem.Name = "enableToolStripMenuItem"
             Me.enableToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
             Me.enableToolStripMenuItem.Text = "Enable"
+            AddHandler Me.enableToolStripMenuItem.Click, AddressOf Me.enableToolStripMenuItem_Click
             '
             'disableToolStripMenuItem
             '
             Me.disableToolStripMenuItem.Name = "disableToolStripMenuItem"
             Me.disableToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
             Me.disableToolStripMenuItem.Text = "Disable"
+            AddHandler Me.disableToolStripMenuItem.Click, AddressOf Me.disableToolStripMenuItem_Click
             '
             'authorizatedProcessToolStripMenuItem
             '
@@ -2404,18 +2507,21 @@ Namespace Unit1
             Me.KillProcToolStripMenuItem.Name = "KillProcToolStripMenuItem"
             Me.KillProcToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.KillProcToolStripMenuItem.Text = "Process"
+            AddHandler Me.KillProcToolStripMenuItem.Click, AddressOf Me.KillProcToolStripMenuItem_Click
             '
             'deleteFileToolStripMenuItem1
             '
             Me.deleteFileToolStripMenuItem1.Name = "deleteFileToolStripMenuItem1"
             Me.deleteFileToolStripMenuItem1.Size = New System.Drawing.Size(187, 22)
             Me.deleteFileToolStripMenuItem1.Text = "System Cleaner"
+            AddHandler Me.deleteFileToolStripMenuItem1.Click, AddressOf Me.deleteFileToolStripMenuItem1_Click
             '
             'exitToolStripMenuItem
             '
             Me.exitToolStripMenuItem.Name = "exitToolStripMenuItem"
             Me.exitToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.exitToolStripMenuItem.Text = "Exit"
+            AddHandler Me.exitToolStripMenuItem.Click, AddressOf Me.exitToolStripMenuItem_Click
             '
             'notifyIcon1
             '
@@ -2447,6 +2553,8 @@ Namespace Unit1
             Me.ShowInTaskbar = False
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
             Me.Text = "Windows Antivirus Light 2015"
+            AddHandler Me.Load, AddressOf Me.FormEG_Load
+            AddHandler Me.FormClosing, AddressOf Me.FormEG_FormClosing
             Me.panel1.ResumeLayout(False)
             Me.panel1.PerformLayout()
             Me.panel3.ResumeLayout(False)

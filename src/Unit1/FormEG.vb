@@ -453,6 +453,22 @@ Public Partial Class FormEG
         threadDriver.Start()
     End Sub
 
+    Friend Sub EveThreadShutdown(sender As Object, e As EventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' The session ends: the lists and settings are saved as Exit saves them.
+    ''' </summary>
+    Friend Sub SessionEndingg(sender As Object, e As SessionEndingEventArgs)
+        ShutDownAntivirus()
+    End Sub
+
+    Friend Sub PowerModeChangedd(sender As Object, e As PowerModeChangedEventArgs)
+    End Sub
+
+    Friend Sub TimerElapsedd(sender As Object, e As TimerElapsedEventArgs)
+    End Sub
+
     Friend Sub FormEG_Load(sender As Object, e As EventArgs)
         notifyIcon1.Visible = False
         LoadFirst = False
@@ -515,10 +531,11 @@ Public Partial Class FormEG
                         Application.DoEvents()
                         If Not String.IsNullOrEmpty(VirusDataBase) Then
                             Dim If__Virus As Integer = DatabaseArrayCRC.IndexOf(VirusDataBase)
-                            If If__Virus > 0 Then
+                            If If__Virus >= 0 Then
                                 AddDetectedLog(myFiles.FullName)
                                 If DetecedFilesArray.Contains(myFiles.FullName) = Stops = False Then
                                     DetecedFilesArray.Add(myFiles.FullName)
+                                    DetectedThratAdd("(Signature)", "File", "", myFiles.FullName, "", "")
                                 End If
                             End If
                         End If

@@ -26,6 +26,18 @@ Namespace Unit1
             InitializeComponent()
         End Sub
 
+        ''' <summary>
+        ''' The loading and driver threads show and hide the window; the change is made on the
+        ''' window's own thread, since Mono's X11 driver hangs when it is made from another.
+        ''' </summary>
+        Protected Overrides Sub SetVisibleCore(value As Boolean)
+            If InvokeRequired Then
+                Invoke(New Action(Of Boolean)(AddressOf SetVisibleCore), value)
+            Else
+                MyBase.SetVisibleCore(value)
+            End If
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -205,6 +217,29 @@ Namespace Unit1
         Public Shared Button1WarningDel As New Button
 
 #End Region
+
+        ''' <summary>
+        ''' Handles of the predefined registry root keys, as RegOpenKey takes them.
+        ''' </summary>
+        Public Enum ROOT_KEYS As Integer
+            HKEY_CLASSES_ROOT = &H80000000
+            HKEY_CURRENT_USER = &H80000001
+            HKEY_LOCAL_MACHINE = &H80000002
+            HKEY_USERS = &H80000003
+            HKEY_PERFORMANCE_DATA = &H80000004
+            HKEY_CURRENT_CONFIG = &H80000005
+            HKEY_DYN_DATA = &H80000006
+        End Enum
+
+        ''' <summary>
+        ''' Change filters of RegNotifyChangeKeyValue; they combine with Or.
+        ''' </summary>
+        Public Enum NOTIFY_EVENTS As Integer
+            REG_NOTIFY_CHANGE_NAME = &H1
+            REG_NOTIFY_CHANGE_ATTRIBUTES = &H2
+            REG_NOTIFY_CHANGE_LAST_SET = &H4
+            REG_NOTIFY_CHANGE_SECURITY = &H8
+        End Enum
 
 
 #End Region

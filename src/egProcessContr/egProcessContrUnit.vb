@@ -27,6 +27,10 @@ Namespace egProcessContr_implementation______
         Public Shared Function OpenProcess(access As Integer, inherit As Boolean, processId As Integer) As IntPtr
         End Function
 
+        <DllImport("kernel32.dll", EntryPoint:="CloseHandle", CharSet:=CharSet.Ansi)>
+        Public Shared Function CloseHandle(handle As IntPtr) As Boolean
+        End Function
+
         <DllImport("kernel32.dll", EntryPoint:="MoveFileEx", CharSet:=CharSet.Ansi)>
         Public Shared Function MoveFileEx(lpExistingFileName As String, lpNewFileName As String, dwFlags As Integer) As Integer
         End Function

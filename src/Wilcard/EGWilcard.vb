@@ -1,0 +1,10 @@
+Namespace Wilcard
+    ''' <summary>
+    ''' The file and hash of the last real-time match, which OnChanged sets and
+    ''' ShowWarningMessage lists.
+    ''' </summary>
+    Public Class EGWilcard
+        Public wthImpement As String = ""
+        Public wthImpementMD5 As String = ""
+    End Class
+End Namespace
