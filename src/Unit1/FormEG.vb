@@ -479,6 +479,9 @@ Public Partial Class FormEG
         FirstLoadingThread.Priority = ThreadPriority.Normal
         FirstLoadingThread.Start()
         RunSplachForm.ShowDialog()
+        ' The loading thread hid the window while Load was still running, and a form is shown once
+        ' its Load returns, so the hide is made again after that.
+        BeginInvoke(New MethodInvoker(AddressOf Hide))
     End Sub
 
     Friend Function IsAttr(info As FileInfo) As Boolean

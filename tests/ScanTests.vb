@@ -1,0 +1,176 @@
+Imports System.Threading
+Imports DriverMessage
+Imports egThreatResult
+Imports LoadLog
+Imports Microsoft.Win32
+
+''' <summary>Jobs 3 to 10: the scans, their results, the delete and the detection log.</summary>
+<Collection("Program")>
+Public Class ScanTests
+
+    Private Shared Function ReadOnlyFile(folder As String, name As String, content As String) As String
+        Dim file As String = NewFile(folder, name, content)
+        IO.File.SetAttributes(file, FileAttributes.ReadOnly)
+        Return file
+    End Function
+
+    Private Shared Sub WaitForScan()
+        WaitUntil(Function() Not AnalyzeStarted AndAlso Not threadAnalyzer.IsAlive, 120)
+    End Sub
+
+    Private Shared Function Rows() As String()
+        Return Ui(Function() Window.listViewThrats.Items.Cast(Of ListViewItem)().Select(Function(r) r.Text & "|" & r.SubItems(1).Text & "|" & r.SubItems(2).Text).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub CustomScanFindsTheEicarFileListsLogsAndDeletesIt()
+        Dim eicarFile As String = ReadOnlyFile("custom", "eicar.com", Eicar)
+        ReadOnlyFile("custom", "clean.com", "a clean program")
+        ReadOnlyFile("custom/sub", "clean.exe", "another clean program")
+        Dim folder As String = Path.GetDirectoryName(eicarFile)
+        Ui(Sub() Window.folderBrowserDialog1.SelectedPath = folder)
+        AnswerSystemDialog(DialogResult.OK)
+        Raise(Window.linkLabel1Custom, "Click")
+        WaitForScan()
+        Assert.Equal(folder, CustomDirfaye)
+        Assert.Equal("Found !", Window.label51.Text)
+        Assert.Equal({eicarFile}, DetecedFilesArray.Cast(Of String)().ToArray())
+        Assert.Contains(eicarFile, File.ReadAllLines(LogFile))
+        ' View Threat lists it, Check All Files ticks it and Delete removes it.
+        Raise(Window.selraTorS7AntivirusToolStripMenuItem, "Click")
+        Raise(Window.linkLabel1, "Click")
+        Assert.True(Ui(Function() Window.panelResultt.Visible))
+        Assert.Equal({"File|(Signature)|" & eicarFile}, Rows())
+        Raise(Window.linkLabel13CheckFiles, "Click")
+        Raise(Window.button1DelThr, "Click")
+        WaitUntil(Function() Rows().Length = 0)
+        Assert.False(File.Exists(eicarFile))
+    End Sub
+
+    <Fact>
+    Public Sub SmartScanOfCleanFilesDetectsNothing()
+        Dim root As String = Path.GetDirectoryName(ReadOnlyFile("smart", "clean.dll", "clean"))
+        Dim drive As String = SmarScanDirectory
+        SmarScanDirectory = root
+        Raise(Window.linkLabel1SmarScan, "Click")
+        WaitForScan()
+        SmarScanDirectory = drive
+        Assert.Equal("No Detected", Window.label51.Text)
+        Assert.Equal(0, DetecedFilesArray.Count)
+        Assert.Equal("0", Window.label10Found.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NewDrivePromptIgnoresADeclinedDriveUntilCleared()
+        Dim drive As String = Window.FindDriver()
+        IgnoredDriver.Clear()
+        AnswerWith(Of FormDRVMessage)(DialogResult.Cancel)
+        DriverSert = True
+        threadDriver = New Thread(AddressOf Window.ColbackDriver)
+        threadDriver.Start()
+        WaitUntil(Function() IgnoredDriver.Contains(drive))
+        DriverSert = False
+        threadDriver.Join()
+        Assert.Equal("Ignored 1", Window.label35.Text)
+        Assert.Equal("Scan This Driver " & drive & " ?", FormDRVMessage1.label1.Text)
+        Raise(Window.linkLabel20, "Click")
+        Assert.Equal("Ignored 0", Window.label35.Text)
+        IgnoredDriver.Add(drive)
+    End Sub
+
+    <Fact>
+    Public Sub AcceptedDriveIsScannedAndStopEndsTheScan()
+        Dim drive As String = Window.FindDriver()
+        IgnoredDriver.Clear()
+        AnswerWith(Of FormDRVMessage)(DialogResult.OK)
+        DriverSert = True
+        threadDriver = New Thread(AddressOf Window.ColbackDriver)
+        threadDriver.Start()
+        threadDriver.Join()
+        Assert.Equal(drive, SmartDirectory.Name)
+        Assert.True(AnalyzeStarted)
+        Assert.True(Ui(Function() Window.Visible))
+        Raise(Window.button1StopScan, "Click")
+        Assert.True(threadAnalyzer.Join(30000))
+        Assert.False(AnalyzeStarted)
+        Assert.Equal({"0", "0", "0"}, {Window.TotalCount.Text, Window.ScannedCount.Text, Window.label10Found.Text})
+        Assert.Equal(0, ArrayListFL.Count)
+        DriverSert = False
+        Raise(Window.button1exit, "Click")
+    End Sub
+
+    <Fact>
+    Public Sub HeuristicsFindsAThreatsPartsAndDeleteRemovesThem()
+        Dim threatFile As String = NewFile("heuristic", "dropper.exe", "x")
+        Dim threatDir As String = Path.GetDirectoryName(NewFile("heuristic/folder", "payload.dll", "y"))
+        Registry.CurrentUser.CreateSubKey("Software\SecurityTestThreat").Close()
+        Dim program As String = Path.Combine(Scratch, "thrproc")
+        File.Copy("/bin/sleep", program, True)
+        Dim running As Process = StartProcess(program, "60")
+        Dim threat As New egThreatUP With {.THRObjectName = "Test.Threat", .THRDirectory = {threatDir}, .THRFiles = {threatFile},
+                                           .THRRegistry = {"HKEY_CURRENT_USER\Software\SecurityTestThreat"}, .THRProcess = {"thrproc"}}
+        THRLIST.Add(threat)
+        Raise(Window.linkLabel4FastScan, "Click")
+        ThreadThreats.Join()
+        THRLIST.Remove(threat)
+        Assert.True(running.WaitForExit(5000))
+        Dim found As String() = Rows()
+        Assert.Contains("Directory|Test.Threat|" & threatDir, found)
+        Assert.Contains("File|Test.Threat|" & Path.Combine(threatDir, "payload.dll"), found)
+        Assert.Contains("File|Test.Threat|" & threatFile, found)
+        Assert.Contains("Registry|Test.Threat|HKEY_CURRENT_USER\Software\SecurityTestThreat", found)
+        Assert.Equal(found.Length, THRLISTTMP.Count)
+        Ui(Sub()
+               For Each row As ListViewItem In Window.listViewThrats.Items
+                   row.Checked = True
+               Next
+           End Sub)
+        Raise(Window.button1DelThr, "Click")
+        WaitUntil(Function() Rows().Length = 0)
+        Assert.False(File.Exists(threatFile))
+        Assert.False(Directory.Exists(threatDir))
+        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\SecurityTestThreat"))
+    End Sub
+
+    <Fact>
+    Public Sub ScanToDayMatchesWarnedFilesWithProgramsOfTheRegistry()
+        Dim warned As String = NewFile("today", "setup.exe", "z")
+        Dim policy As String = "SOFTWARE\Microsoft\Internet Explorer\Low Rights\ElevationPolicy\{5EC7E4E1-0000-4000-8000-000000000001}"
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(policy)
+            key.SetValue("AppPath", Path.GetDirectoryName(warned))
+            key.SetValue("AppName", "setup.exe")
+        End Using
+        Ui(Sub() Window.listViewThrats.Items.Clear())
+        THRLISTTMP.Clear()
+        str_Log_ListTMP.Add(warned)
+        Raise(Window.linkLabel18, "Click")
+        ThreadThreats.Join()
+        str_Log_ListTMP.Remove(warned)
+        Registry.LocalMachine.DeleteSubKeyTree(policy)
+        Assert.Equal({"File|(Today Created)|" & warned, "Registry|(Today Created)|HKEY_LOCAL_MACHINE\" & policy}, Rows(), StringComparer.OrdinalIgnoreCase)
+        Assert.Equal("2", Window.label51.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DetectionLogDeletesTheCheckedFilesAndRewritesTheLog()
+        Dim logged As String = NewFile("log", "logged.com", "x")
+        Dim kept As String = NewFile("log", "kept.com", "y")
+        Window.AddDetectedLog(logged)
+        Window.AddDetectedLog(kept)
+        Answer(Function(f) TypeOf f Is Form1Log,
+               Sub(f)
+                   LoadLog.LoadLog.LogThread.Join()
+                   Dim logWindow As Form1Log = CType(f, Form1Log)
+                   logWindow.listView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = logged).Checked = True
+                   logWindow.button1Delete.PerformClick()
+                   logWindow.Close()
+               End Sub)
+        Raise(Window.linkLabel2, "Click")
+        Assert.False(File.Exists(logged))
+        Assert.True(File.Exists(kept))
+        Dim lines As String() = File.ReadAllLines(LogFile)
+        Assert.DoesNotContain(logged, lines)
+        Assert.Contains(kept, lines)
+        Assert.Equal(lines.Length.ToString(), Window.label52.Text)
+    End Sub
+End Class
