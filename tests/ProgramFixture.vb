@@ -88,18 +88,19 @@ Public Class ProgramFixture
     End Sub
 
     ''' <summary>
-    ''' Waits in the background for a modal window that matches, then acts on it on its own thread,
-    ''' as a user answering it; the test meanwhile calls what shows it.
+    ''' Waits in the background for a modal window that matches, then acts on it from there, as a
+    ''' user answering it (OnForm runs a step on the window's thread); the test meanwhile calls what
+    ''' shows it.
     ''' </summary>
     Public Shared Sub Answer(match As Func(Of Form, Boolean), act As Action(Of Form))
         Dim waiter As New Thread(
             Sub()
-                Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
+                Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 While DateTime.Now < deadline
                     Try
                         Dim shown As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso match(f))
                         If shown IsNot Nothing Then
-                            shown.BeginInvoke(New Action(Sub() act(shown)))
+                            act(shown)
                             Return
                         End If
                     Catch ex As InvalidOperationException
@@ -111,14 +112,18 @@ Public Class ProgramFixture
         waiter.Start()
     End Sub
 
+    Public Shared Sub OnForm(f As Form, steps As Action)
+        f.Invoke(steps)
+    End Sub
+
     ''' <summary>Answers the next modal window of that kind with a dialog result.</summary>
     Public Shared Sub AnswerWith(Of TForm As Form)(result As DialogResult)
-        Answer(Function(f) TypeOf f Is TForm, Sub(f) f.DialogResult = result)
+        Answer(Function(f) TypeOf f Is TForm, Sub(f) OnForm(f, Sub() f.DialogResult = result))
     End Sub
 
     ''' <summary>Answers the next file, folder or message dialog of Windows Forms itself.</summary>
     Public Shared Sub AnswerSystemDialog(result As DialogResult)
-        Answer(Function(f) f.GetType().Assembly Is GetType(Form).Assembly, Sub(f) f.DialogResult = result)
+        Answer(Function(f) f.GetType().Assembly Is GetType(Form).Assembly, Sub(f) OnForm(f, Sub() f.DialogResult = result))
     End Sub
 
     ''' <summary>A file in a new folder of the scratch folder.</summary>

@@ -160,10 +160,12 @@ Public Class ScanTests
         Answer(Function(f) TypeOf f Is Form1Log,
                Sub(f)
                    LoadLog.LoadLog.LogThread.Join()
-                   Dim logWindow As Form1Log = CType(f, Form1Log)
-                   logWindow.listView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = logged).Checked = True
-                   logWindow.button1Delete.PerformClick()
-                   logWindow.Close()
+                   OnForm(f, Sub()
+                                 Dim logWindow As Form1Log = CType(f, Form1Log)
+                                 logWindow.listView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = logged).Checked = True
+                                 logWindow.button1Delete.PerformClick()
+                                 logWindow.Close()
+                             End Sub)
                End Sub)
         Raise(Window.linkLabel2, "Click")
         Assert.False(File.Exists(logged))

@@ -84,11 +84,11 @@ Public Class WindowTests
         AnalyzeStarted = True
         Dim message As String = ""
         Answer(Function(f) TypeOf f Is FormSplach,
-               Sub(f)
-                   Dim splash As FormSplach = CType(f, FormSplach)
-                   If splash.panelMessage.Visible Then message = splash.labelMessage.Text
-                   splash.button1OK.PerformClick()
-               End Sub)
+               Sub(f) OnForm(f, Sub()
+                                    Dim splash As FormSplach = CType(f, FormSplach)
+                                    If splash.panelMessage.Visible Then message = splash.labelMessage.Text
+                                    splash.button1OK.PerformClick()
+                                End Sub))
         Ui(Sub() Window.linkLabel1SmarScan_Click(Window.linkLabel1SmarScan, EventArgs.Empty))
         AnalyzeStarted = False
         Assert.Equal("Please Stop Analyzer !", message)

@@ -38,7 +38,7 @@ Namespace egMonitoring
 
         Public Sub StopWatcher()
             StartWTC = False
-            If Watcher IsNot Nothing Then Watcher.EnableRaisingEvents = False
+            If Watcher IsNot Nothing Then Watcher.Dispose()
         End Sub
     End Class
 End Namespace
