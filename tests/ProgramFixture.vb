@@ -24,6 +24,8 @@ Public Class ProgramFixture
 
     Public Shared Window As FormEG
     Public Shared HiddenAtStart As Boolean
+    Public Shared StepsAtStart As String()
+    Public Shared BalloonAtStart As String
     Public Shared ProgramDir As String = AppDomain.CurrentDomain.BaseDirectory
     Public Shared Scratch As String = Path.Combine(Path.GetTempPath(), "security-tests")
     Public Shared Errors As New List(Of Exception)
@@ -33,9 +35,9 @@ Public Class ProgramFixture
         If Directory.Exists(Scratch) Then Directory.Delete(Scratch, True)
         Directory.CreateDirectory(Scratch)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Scratch, "xdg"))
-        For Each name As String In {"Data/AETLControllWin32.dll", "Data/BETLControllWin32.dll", "Data/settings.dll", "LogDetected.txt"}
-            File.Delete(Path.Combine(ProgramDir, name))
-        Next
+        File.Delete(Path.Combine(ProgramDir, "LogDetected.txt"))
+        File.WriteAllLines(Path.Combine(ProgramDir, "Data/AETLControllWin32.dll"), {Convert.ToBase64String(Text.Encoding.Default.GetBytes("listed;/bin/true"))})
+        File.WriteAllLines(Path.Combine(ProgramDir, "Data/BETLControllWin32.dll"), {Convert.ToBase64String(Text.Encoding.Default.GetBytes("banned;/bin/false"))})
         Dim saved As New egThreatUP With {.THRObjectName = "Saved.Threat", .THRDirectory = {"SavedDir"}, .THRFiles = {"\saved.exe"}, .THRRegistry = {"HKEY_CURRENT_USER\Software\SavedThreat"}, .THRProcess = {"savedproc"}}
         Using db As FileStream = File.Create(Path.Combine(ProgramDir, "Data/ETLVTH.db"))
             Call New BinaryFormatter().Serialize(db, New List(Of egThreatUP) From {saved})
@@ -57,6 +59,8 @@ Public Class ProgramFixture
             Thread.Sleep(50)
         End While
         HiddenAtStart = Not Ui(Function() Window.Visible)
+        StepsAtStart = RunSplachForm.StepStates.Select(Function(l) l.Text).ToArray()
+        BalloonAtStart = If(Window.notifyIcon1.Visible, Window.notifyIcon1.BalloonTipText, "")
         DriverSert = False
         threadDriver.Join()
     End Sub

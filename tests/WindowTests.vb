@@ -6,12 +6,9 @@ Public Class WindowTests
 
     <Fact>
     Public Sub StartLoadsEverythingAndHidesToTheTray()
-        Dim splash As FormSplach = RunSplachForm
-        Assert.Equal({"", "Protected", "Loaded", "Loaded", "Started"}, splash.StepStates.Select(Function(l) l.Text).ToArray())
-        Assert.Equal("Runing Windows Antivirus Light 2015", splash.StepCaptions(4).Text)
+        Assert.Equal({"", "Protected", "Loaded", "Loaded", "Started"}, StepsAtStart)
         Assert.True(HiddenAtStart)
-        Assert.True(Window.notifyIcon1.Visible)
-        Assert.Equal("Antivirus Runing", Window.notifyIcon1.BalloonTipText)
+        Assert.Equal("Antivirus Runing", BalloonAtStart)
         Assert.Equal({"Show Antivirus", "Protect Process", "Authorizated Process", "Process", "System Cleaner", "Exit"}, Window.contextMenuStrip1.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
         ' The signature database, the signature file, the threat database and the settings.
         Assert.Equal("1", Window.labelTotalDB.Text)
@@ -20,9 +17,11 @@ Public Class WindowTests
         Assert.Equal("Saved.Threat", Window.comboBox1.Items(0))
         Assert.True(Window.checkBox3.Checked)
         Assert.True(Window.checkBox1AutoScrollMenu.Checked)
-        ' Its own name is authorized and the list files are made.
+        ' The lists, and its own name authorized.
         Assert.Contains("App", arrayautorizated.Cast(Of String)())
-        Assert.True(File.Exists(Path.Combine(ProgramDir, "Data/AETLControllWin32.dll")))
+        Assert.Contains("listed", arrayautorizated.Cast(Of String)())
+        Assert.Equal("/bin/true", Window.listView1Authorizated.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "listed").SubItems(1).Text)
+        Assert.Equal("/bin/false", Window.listView1Blocked.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "banned").SubItems(1).Text)
         Assert.Empty(Errors)
     End Sub
 

@@ -19,10 +19,11 @@ Public Class FormSplach
 
     ''' <summary>
     ''' Shows the caption in the row of the step under way and, for steps 0 to 4, that step's
-    ''' state; an empty caption keeps the row's caption.
+    ''' state; an empty caption keeps the row's caption. Once the window exists, the change is
+    ''' made on its thread.
     ''' </summary>
     Public Sub UpdateContent(Caption As String, State As String, StepIndex As Integer)
-        If InvokeRequired Then
+        If IsHandleCreated AndAlso InvokeRequired Then
             Invoke(New Action(Of String, String, Integer)(AddressOf UpdateContent), Caption, State, StepIndex)
         ElseIf StepIndex >= 0 AndAlso StepIndex <= 4 Then
             If Caption <> "" Then StepCaptions(StepIndex).Text = Caption
@@ -43,7 +44,7 @@ Public Class FormSplach
     ''' shown again.
     ''' </summary>
     Public Shadows Sub Close()
-        If InvokeRequired Then
+        If IsHandleCreated AndAlso InvokeRequired Then
             Invoke(New MethodInvoker(AddressOf Close))
         ElseIf Visible Then
             MyBase.Close()

@@ -1,0 +1,149 @@
+Imports DriverMessage
+
+''' <summary>
+''' Jobs 15 to 17: the process guard, the authorization lists and the tray menu. The guard ends
+''' every process that is not authorized, so these tests run only in a PID namespace of their own
+''' (the README's test command), and they authorize what runs there before switching it on.
+''' </summary>
+<Collection("Program")>
+Public Class GuardTests
+
+    Private Shared Sub AuthorizeRunningProcesses()
+        For Each p As Process In Process.GetProcesses()
+            If Not arrayautorizated.Contains(p.ProcessName) Then arrayautorizated.Add(p.ProcessName)
+        Next
+    End Sub
+
+    ''' <summary>A program of that name (a copy of sleep) started for a minute.</summary>
+    Private Shared Function StartProgram(name As String) As Process
+        Dim file As String = Path.Combine(Scratch, name)
+        IO.File.Copy("/bin/sleep", file, True)
+        Return StartProcess(file, "60")
+    End Function
+
+    Private Shared Function Names(list As ListView) As String()
+        Return Ui(Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+    End Function
+
+    Private Shared Sub Check(list As ListView, ParamArray names As String())
+        Ui(Sub()
+               For Each row As ListViewItem In list.Items
+                   row.Checked = names.Contains(row.Text)
+               Next
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuardEndsUnknownProgramsAndItsPromptBlocksOrAuthorizesThem()
+        AuthorizeRunningProcesses()
+        AnswerWith(Of FormDRVMessage)(DialogResult.Cancel)
+        Ui(Sub() Window.checkBox2GuardProcess.Checked = True)
+        Assert.Equal("Verifier process before Blocker ?", FormDRVMessage1.label1.Text)
+        Assert.Equal("OK", Window.label18.Text)
+        ' Authorizer: the button becomes an OK button on the first click, so a user clicks twice.
+        Dim visitor As Process = StartProgram("visitor")
+        WaitUntil(Function() frmGuard.Visible)
+        Assert.True(visitor.WaitForExit(5000))
+        Assert.Equal(Path.Combine(Scratch, "visitor"), Label3Guard.Text)
+        OnForm(frmGuard, Sub()
+                             RadioButton1Guard.Checked = True
+                             Button1Guard.PerformClick()
+                             Button1Guard.PerformClick()
+                         End Sub)
+        WaitUntil(Function() Names(Window.listView1Authorizated).Contains("visitor"))
+        Assert.Contains("visitor", arrayautorizated.Cast(Of String)())
+        ' Block: while the prompt is open, every other unknown program is ended and blocked.
+        Dim intruder As Process = StartProgram("intruder")
+        WaitUntil(Function() frmGuard.Visible)
+        Dim second As Process = StartProgram("second")
+        WaitUntil(Function() Names(Window.listView1Blocked).Contains("second"))
+        Assert.True(second.WaitForExit(5000))
+        OnForm(frmGuard, Sub()
+                             RadioButton2Guard.Checked = True
+                             Button1Guard.PerformClick()
+                         End Sub)
+        WaitUntil(Function() Names(Window.listView1Blocked).Contains("intruder"))
+        Assert.True(intruder.WaitForExit(5000))
+        Ui(Sub() Window.checkBox2GuardProcess.Checked = False)
+        Assert.Equal("No", Window.label18.Text)
+    End Sub
+
+    <Fact>
+    Public Sub BlockAuthorizeAndClearCheckedMoveNamesBetweenTheLists()
+        Ui(Sub()
+               Window.AddInList(True, False, "alpha", "/opt/alpha")
+               Window.AddInList(True, False, "beta", "/opt/beta")
+           End Sub)
+        Check(Window.listView1Authorizated, "alpha")
+        Raise(Window.button1Block, "Click")
+        Assert.DoesNotContain("alpha", Names(Window.listView1Authorizated))
+        Assert.Contains("alpha", Names(Window.listView1Blocked))
+        Assert.Contains("alpha", BlockedArray.Cast(Of String)())
+        Check(Window.listView1Blocked, "alpha")
+        Raise(Window.button2Authorizer, "Click")
+        Assert.DoesNotContain("alpha", Names(Window.listView1Blocked))
+        Assert.Contains("alpha", arrayautorizated.Cast(Of String)())
+        Check(Window.listView1Authorizated, "alpha", "beta")
+        Raise(Window.linkLabel9Clear, "Click")
+        Assert.Empty(Names(Window.listView1Authorizated).Intersect({"alpha", "beta"}))
+        Assert.Empty(arrayautorizated.Cast(Of String)().Intersect({"alpha", "beta"}))
+        Ui(Sub() Window.AddInList(False, True, "gamma", "/opt/gamma"))
+        Check(Window.listView1Blocked, "gamma")
+        Raise(Window.linkLabel9ClearBlocked, "Click")
+        Assert.DoesNotContain("gamma", Names(Window.listView1Blocked))
+        Check(Window.listView1Blocked)
+        Check(Window.listView1Authorizated)
+    End Sub
+
+    <Fact>
+    Public Sub VerifyBeforeBlockListsTheProcessesAndBlocksTheChecked()
+        Dim suspect As Process = StartProgram("suspect")
+        Dim status As String = ""
+        Answer(Function(f) f Is frmProcessAddAB AndAlso ListviewGuardProcess.Items.Cast(Of ListViewItem)().Any(Function(i) i.Text = "suspect"),
+               Sub(f) OnForm(f, Sub()
+                                    Dim row As ListViewItem = ListviewGuardProcess.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "suspect")
+                                    status = row.SubItems(4).Text
+                                    row.Checked = True
+                                    RadioButton2aGuard.Checked = True
+                                    Button1GuardAddAB.PerformClick()
+                                    Button1GuardABExit.PerformClick()
+                                End Sub))
+        Raise(Window.linkLabel17AddProcees, "Click")
+        Assert.Equal("Ignored", status)
+        Assert.True(suspect.WaitForExit(5000))
+        Assert.Contains("suspect", Names(Window.listView1Blocked))
+    End Sub
+
+    <Fact>
+    Public Sub TrayEnableAndDisableSwitchTheGuardAndTheProtection()
+        AuthorizeRunningProcesses()
+        AnswerWith(Of FormDRVMessage)(DialogResult.Cancel)
+        Raise(Window.enableToolStripMenuItem, "Click")
+        Assert.True(Window.checkBox2GuardProcess.Checked AndAlso Window.checkBoxRealTimeProtect.Checked)
+        Assert.Equal({"OK", "Protected"}, {Window.label18.Text, Window.labelRealTime.Text})
+        Raise(Window.disableToolStripMenuItem, "Click")
+        Assert.False(Window.checkBox2GuardProcess.Checked OrElse Window.checkBoxRealTimeProtect.Checked)
+        Assert.Equal({"No", "Alert"}, {Window.label18.Text, Window.labelRealTime.Text})
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesTheListsAndSettingsAndEndsTheProgram()
+        Ui(Sub()
+               Window.AddInList(True, False, "keeper", "/opt/keeper")
+               Window.checkBox1Topmost.Checked = True
+           End Sub)
+        ' The program ends itself by its name, App.
+        Dim program As Process = StartProgram("App")
+        Raise(Window.exitToolStripMenuItem, "Click")
+        Assert.True(program.WaitForExit(5000))
+        Assert.Equal({"", "Stoped", "Saved", "Saved", "Exit"}, RunSplachForm.StepStates.Select(Function(l) l.Text).ToArray())
+        Dim decode As Func(Of String, String) = Function(line) Text.Encoding.Default.GetString(Convert.FromBase64String(line))
+        Assert.Contains("keeper;/opt/keeper", File.ReadAllLines(AuthodDt).Select(decode))
+        Assert.Contains("banned;/bin/false", File.ReadAllLines(AuthodBL).Select(decode))
+        Dim settings As String() = File.ReadAllLines(SaveSetings)
+        Assert.Equal(7, settings.Length)
+        Assert.Equal({"True", "True"}, {settings(3), settings(6)})
+        Assert.False(Window.notifyIcon1.Visible)
+        Ui(Sub() Window.checkBox1Topmost.Checked = False)
+    End Sub
+End Class
