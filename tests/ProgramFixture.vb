@@ -130,6 +130,11 @@ Public Class ProgramFixture
         Answer(Function(f) f.GetType().Assembly Is GetType(Form).Assembly, Sub(f) OnForm(f, Sub() f.DialogResult = result))
     End Sub
 
+    ''' <summary>Opens the file that the next file dialog offers, with its own Open button.</summary>
+    Public Shared Sub AnswerFileDialog()
+        Answer(Function(f) f.GetType().Assembly Is GetType(Form).Assembly AndAlso TypeOf f.AcceptButton Is Button, Sub(f) OnForm(f, AddressOf CType(f.AcceptButton, Button).PerformClick))
+    End Sub
+
     ''' <summary>A file in a new folder of the scratch folder.</summary>
     Public Shared Function NewFile(folder As String, name As String, content As String) As String
         Dim dir As String = Path.Combine(Scratch, folder)

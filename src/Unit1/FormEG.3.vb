@@ -664,6 +664,9 @@ Partial Public Class FormEG
         Else
             If Not ClieanerPC.Visible Then
                 ClieanerPC.ShowDialog()
+                ' The cleaner hides itself in place of closing, and Mono then leaves this window
+                ' disabled after the dialog.
+                Me.Enabled = True
             End If
 
         End If
