@@ -76,8 +76,8 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub SignatureEditorSavesItsLines()
-        Dim signatures As String = "C:\PABCWork.NET\Antivirus EG\Data\cinki.txt"
-        Directory.CreateDirectory(Path.GetDirectoryName(signatures))
+        Dim signatures As String = Path.Combine(ProgramDir, "Data/cinki.txt")
+        Dim original As String() = File.ReadAllLines(signatures)
         Raise(Window.linkLabel19, "Click")
         Assert.Equal(500, Window.panel31.Height)
         Assert.True(Window.button2Sgnat.Enabled)
@@ -86,6 +86,6 @@ Public Class DatabaseTests
         Raise(Window.linkLabel19, "Click")
         Assert.False(Window.button2Sgnat.Enabled)
         Assert.Equal(Window.textBox7.Lines, File.ReadAllLines(signatures))
-        Directory.Delete("C:\PABCWork.NET", True)
+        File.WriteAllLines(signatures, original)
     End Sub
 End Class

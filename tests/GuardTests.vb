@@ -40,14 +40,13 @@ Public Class GuardTests
         Ui(Sub() Window.checkBox2GuardProcess.Checked = True)
         Assert.Equal("Verifier process before Blocker ?", FormDRVMessage1.label1.Text)
         Assert.Equal("OK", Window.label18.Text)
-        ' Authorizer: the button becomes an OK button on the first click, so a user clicks twice.
+        ' Authorizer: one click closes the prompt.
         Dim visitor As Process = StartProgram("visitor")
         WaitUntil(Function() frmGuard.Visible)
         Assert.True(visitor.WaitForExit(5000))
         Assert.Equal(Path.Combine(Scratch, "visitor"), Label3Guard.Text)
         OnForm(frmGuard, Sub()
                              RadioButton1Guard.Checked = True
-                             Button1Guard.PerformClick()
                              Button1Guard.PerformClick()
                          End Sub)
         WaitUntil(Function() Names(Window.listView1Authorizated).Contains("visitor"))
@@ -64,6 +63,10 @@ Public Class GuardTests
                          End Sub)
         WaitUntil(Function() Names(Window.listView1Blocked).Contains("intruder"))
         Assert.True(intruder.WaitForExit(5000))
+        ' A blocked program is ended again without a second prompt.
+        intruder = StartProgram("intruder")
+        Assert.True(intruder.WaitForExit(5000))
+        Assert.False(frmGuard.Visible)
         Ui(Sub() Window.checkBox2GuardProcess.Checked = False)
         Assert.Equal("No", Window.label18.Text)
     End Sub

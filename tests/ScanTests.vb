@@ -34,6 +34,7 @@ Public Class ScanTests
         WaitForScan()
         Assert.Equal(folder, CustomDirfaye)
         Assert.Equal("Found !", Window.label51.Text)
+        Assert.Equal(38, Window.panel11.Height)
         Assert.Equal({eicarFile}, DetecedFilesArray.Cast(Of String)().ToArray())
         Assert.Contains(eicarFile, File.ReadAllLines(LogFile))
         ' View Threat lists it, Check All Files ticks it and Delete removes it.
@@ -45,6 +46,7 @@ Public Class ScanTests
         Raise(Window.button1DelThr, "Click")
         WaitUntil(Function() Rows().Length = 0)
         Assert.False(File.Exists(eicarFile))
+        Assert.Equal("0", Window.label25.Text)
     End Sub
 
     <Fact>
@@ -90,6 +92,7 @@ Public Class ScanTests
         Assert.Equal(drive, SmartDirectory.Name)
         Assert.True(AnalyzeStarted)
         Assert.True(Ui(Function() Window.Visible))
+        WaitUntil(Function() Window.label15.Text <> "00:00:00", 5)
         Raise(Window.button1StopScan, "Click")
         Assert.True(threadAnalyzer.Join(30000))
         Assert.False(AnalyzeStarted)
@@ -110,9 +113,11 @@ Public Class ScanTests
         Dim threat As New egThreatUP With {.THRObjectName = "Test.Threat", .THRDirectory = {threatDir}, .THRFiles = {threatFile},
                                            .THRRegistry = {"HKEY_CURRENT_USER\Software\SecurityTestThreat"}, .THRProcess = {"thrproc"}}
         THRLIST.Add(threat)
+        Ui(Sub() Window.panel11.Height = 0)
         Raise(Window.linkLabel4FastScan, "Click")
         ThreadThreats.Join()
         THRLIST.Remove(threat)
+        Assert.Equal(38, Window.panel11.Height)
         Assert.True(running.WaitForExit(5000))
         Dim found As String() = Rows()
         Assert.Contains("Directory|Test.Threat|" & threatDir, found)
@@ -174,5 +179,6 @@ Public Class ScanTests
         Assert.DoesNotContain(logged, lines)
         Assert.Contains(kept, lines)
         Assert.Equal(lines.Length.ToString(), Window.label52.Text)
+        Assert.True(Window.label52.Height >= Window.label52.Font.Height + 6, "a lower label draws no text")
     End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports egSPL
 
 ''' <summary>Jobs 1 and 2: the start, the tray, the window and its navigation.</summary>
@@ -9,6 +10,9 @@ Public Class WindowTests
         Assert.Equal({"", "Protected", "Loaded", "Loaded", "Started"}, StepsAtStart)
         Assert.True(HiddenAtStart)
         Assert.Equal("Antivirus Runing", BalloonAtStart)
+        ' The icon's window (and so its menu and balloon) belongs to the window's thread.
+        Dim iconWindow As Control = CType(GetType(NotifyIcon).GetField("window", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Window.notifyIcon1), Control)
+        Assert.False(Ui(Function() iconWindow.InvokeRequired))
         Assert.Equal({"Show Antivirus", "Protect Process", "Authorizated Process", "Process", "System Cleaner", "Exit"}, Window.contextMenuStrip1.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
         ' The signature database, the signature file, the threat database and the settings.
         Assert.Equal("1", Window.labelTotalDB.Text)
@@ -27,8 +31,9 @@ Public Class WindowTests
 
     <Fact>
     Public Sub TrayShowsTheWindowAndTheMenusShowTheirPanels()
-        Raise(Window.selraTorS7AntivirusToolStripMenuItem, "Click")
+        Raise(Window.authorizatedProcessToolStripMenuItem, "Click")
         Assert.True(Ui(Function() Window.Visible))
+        Assert.True(Window.panel17.Visible)
         Dim shownBy As New Dictionary(Of LinkLabel, Panel) From {
             {Window.linkLabel3, Window.panel14}, {Window.linkLabel5, Window.panel16}, {Window.linkLabel6, Window.panel17},
             {Window.linkLabel7, Window.panel18}, {Window.linkLabel8, Window.panel19}, {Window.linkLabel9, Window.panel5},

@@ -378,7 +378,6 @@ Partial Public Class FormEG
 
                     End Try
                 End If
-                label25.Text = listViewThrats.Items.Count.ToString
             Catch
             End Try
         End If
@@ -386,6 +385,7 @@ Partial Public Class FormEG
         ' so the caller can then queue it for deletion at restart.
         If Not System.IO.File.Exists(VRFile) Then
             itemFile.Remove()
+            label25.Text = listViewThrats.Items.Count.ToString
         End If
     End Sub
 #End Region

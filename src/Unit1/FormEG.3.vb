@@ -135,13 +135,13 @@ Partial Public Class FormEG
             For Each l As ListViewItem In listView1Authorizated.Items
                 If l.Text = Name Then l.Remove()
             Next
-            ' BlockedArray receives Name here only when it is taken out of the authorized array.
             If arrayautorizated.Contains(Name) Then
                 arrayautorizated.Remove(Name)
-                BlockedArray.Add(Name)
             End If
 
             If Not CopareList1(Name) = True Then
+                ' A name joins BlockedArray with its blocked row, so the guard ends it silently.
+                BlockedArray.Add(Name)
                 Try
                     Dim fInfo As FileInfo = New FileInfo(FL)
                     ' A Debugger value under Image File Execution Options makes Windows start that
@@ -206,12 +206,17 @@ Partial Public Class FormEG
 
         While DriverSert = True
             Dim DriverDetect As String = FindDriver()
-            Application.DoEvents()
+            ' A pause in place of Application.DoEvents: this thread has no window of its own, and
+            ' under Mono DoEvents here reads the X events that the window's thread waits for.
+            Thread.Sleep(100)
             If Directory.Exists(DriverDetect) = True Then
                 If Not IgnoredDriver.Contains(DriverDetect) Then
 
                     If FormDRVMessage1.Visible = False Then
                         DriverSert = False
+                        ' The prompt and the scan it starts run on the window's thread, which
+                        ' owns the window, its controls and timer1.
+                        Invoke(New MethodInvoker(Sub()
                         Me.Hide()
                         FormDRVMessage1.UpdateText("Scan This Driver " + DriverDetect + " ?")
                         Dim result As DialogResult = FormDRVMessage1.ShowDialog
@@ -233,8 +238,6 @@ Partial Public Class FormEG
                             Application.DoEvents()
                             If SmartDirectory.Exists Then
                                 BeginAnalyzer()
-                            Else
-                                Continue While
                             End If
 
                         Else
@@ -244,6 +247,7 @@ Partial Public Class FormEG
                             label35.Text = "Ignored " + IgnoredDriver.Count.ToString
                             DriverSert = True
                         End If
+                        End Sub))
 
                     Else
                         Continue While
@@ -332,13 +336,12 @@ Partial Public Class FormEG
     End Function
 
     ''' <summary>
-    ''' Only radio 1 turns the button into an OK button. Radio 2 sets the form's DialogResult to No,
-    ''' which closes the modal dialog at once. Any result other than OK is treated as a block by
-    ''' timer2_Tick.
+    ''' Radio 1 sets the form's DialogResult to OK and radio 2 to No; either closes the modal dialog
+    ''' at once. Any result other than OK is treated as a block by timer2_Tick.
     ''' </summary>
     Friend Sub ButtonForce(sender As Object, e As EventArgs)
         If RadioButton1Guard.Checked = True Then
-            Button1Guard.DialogResult = Windows.Forms.DialogResult.OK
+            frmGuard.DialogResult = Windows.Forms.DialogResult.OK
         End If
         If RadioButton2Guard.Checked = True Then
             frmGuard.DialogResult = Windows.Forms.DialogResult.No
@@ -733,7 +736,8 @@ Partial Public Class FormEG
 
         RunSplachForm.UpdateContent("", "Saved", 3)
         RunSplachForm.UpdateContent("Antivirus exit !", "", 4)
-        notifyIcon1.Visible = False
+        ' The tray icon is removed on the window's thread, which made it (Mono waits for it there).
+        Invoke(New MethodInvoker(Sub() notifyIcon1.Visible = False))
         Application.DoEvents()
         RunSplachForm.UpdateContent("", "Exit", 4)
 

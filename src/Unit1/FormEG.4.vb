@@ -274,6 +274,7 @@ Partial Public Class FormEG
 
         If THRLISTTMP.Count > 0 Then
             panel11.Visible = True
+            panel11.Height = 38
             label51.Text = "Found !"
             Sleep(1500)
             label51.Text = ""

@@ -363,8 +363,9 @@ Partial Public Class FormEG
     End Sub
 
     Public Sub button2Sgnat_Click(sender As System.Object, e As System.EventArgs)
-        ' Overwrites the whole file with the editor's lines, and no exception is caught here.
-        System.IO.File.WriteAllLines("C:\PABCWork.NET\Antivirus EG\Data\cinki.txt", textBox7.Lines)
+        ' Overwrites the whole signature file that the start reads with the editor's lines, and no
+        ' exception is caught here.
+        System.IO.File.WriteAllLines(Path.GetDirectoryName(Application.ExecutablePath) + "\Data\" + "cinki.txt", textBox7.Lines)
     End Sub
 
     Public Sub FormEG_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)

@@ -1175,7 +1175,7 @@ Namespace Unit1
             Me.label52.ForeColor = System.Drawing.Color.White
             Me.label52.Location = New System.Drawing.Point(55, 31)
             Me.label52.Name = "label52"
-            Me.label52.Size = New System.Drawing.Size(117, 16)
+            Me.label52.Size = New System.Drawing.Size(117, 22)
             Me.label52.TabIndex = 10
             Me.label52.Text = "0"
             Me.label52.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -2501,6 +2501,8 @@ Namespace Unit1
             Me.authorizatedProcessToolStripMenuItem.Name = "authorizatedProcessToolStripMenuItem"
             Me.authorizatedProcessToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.authorizatedProcessToolStripMenuItem.Text = "Authorizated Process"
+            AddHandler Me.authorizatedProcessToolStripMenuItem.Click, AddressOf Me.galvaLin7AntivirusToolStripMenuItem_Click
+            AddHandler Me.authorizatedProcessToolStripMenuItem.Click, AddressOf Me.linkLabel6_Click
             '
             'KillProcToolStripMenuItem
             '

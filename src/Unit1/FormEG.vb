@@ -439,8 +439,6 @@ Public Partial Class FormEG
         notifyIcon1.BalloonTipTitle = "Windows Antivirus Light"
         notifyIcon1.BalloonTipText = "Antivirus Runing"
         notifyIcon1.Text = "Windows Antivirus Light 2015"
-        notifyIcon1.Visible = True
-        notifyIcon1.ShowBalloonTip(1000)
         LoadFirst = True
         Thread.Sleep(1000)
         RunSplachForm.Close()
@@ -479,6 +477,10 @@ Public Partial Class FormEG
         FirstLoadingThread.Priority = ThreadPriority.Normal
         FirstLoadingThread.Start()
         RunSplachForm.ShowDialog()
+        ' The tray icon and its balloon are shown here, on the window's thread once the splash is
+        ' closed: under Mono only the thread that shows them serves their clicks and closes them.
+        notifyIcon1.Visible = True
+        notifyIcon1.ShowBalloonTip(1000)
         ' The loading thread hid the window while Load was still running, and a form is shown once
         ' its Load returns, so the hide is made again after that.
         BeginInvoke(New MethodInvoker(AddressOf Hide))
@@ -545,7 +547,7 @@ Public Partial Class FormEG
                         label10Found.Text = DetecedFilesArray.Count.ToString
 
                         If DetecedFilesArray.Count > 0 Then
-                            If panel11.Height = 0 Then
+                            If panel11.Height < 38 Then
                                 Application.DoEvents()
 
                                 Dim ii As Integer
