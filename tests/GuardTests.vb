@@ -40,6 +40,12 @@ Public Class GuardTests
         Ui(Sub() Window.checkBox2GuardProcess.Checked = True)
         Assert.Equal("Verifier process before Blocker ?", FormDRVMessage1.label1.Text)
         Assert.Equal("OK", Window.label18.Text)
+        ' A scan pauses the guard and switches it on again when it ends.
+        Dim drive As String = SmarScanDirectory
+        SmarScanDirectory = Path.GetDirectoryName(NewFile("guard", "clean.dll", "clean"))
+        Raise(Window.linkLabel1SmarScan, "Click")
+        WaitUntil(Function() Not AnalyzeStarted AndAlso Not threadAnalyzer.IsAlive, 120)
+        SmarScanDirectory = drive
         ' Authorizer: one click closes the prompt.
         Dim visitor As Process = StartProgram("visitor")
         WaitUntil(Function() frmGuard.Visible)

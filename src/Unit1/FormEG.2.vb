@@ -62,8 +62,11 @@ Partial Public Class FormEG
         Application.DoEvents()
         'Go to analyze files detected and fill into list the threats detected
         EnumDirektories(SmartDirectory, True)
-        timer2.Enabled = True
-        timer3.Enabled = True
+        ' A timer belongs to the thread that switches it on, so the window's thread does it.
+        Invoke(New MethodInvoker(Sub()
+                                     timer2.Enabled = True
+                                     timer3.Enabled = True
+                                 End Sub))
         panel22.Visible = False
         label15.Text = "00:00:00"
         label11.Text = ""
