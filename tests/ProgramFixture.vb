@@ -117,6 +117,8 @@ Public Class ProgramFixture
     End Sub
 
     Public Shared Sub OnForm(f As Form, steps As Action)
+        ' Under Mono a shown window is Visible a moment before its handle exists.
+        WaitUntil(Function() f.IsHandleCreated)
         f.Invoke(steps)
     End Sub
 
