@@ -31,12 +31,13 @@ Public Class ProtectionTests
         Ui(Sub() action.Checked = True)
         Dim watched As String = Path.Combine(Scratch, folder)
         Directory.CreateDirectory(watched)
-        Dim earlier As FileSystemWatcher = WatchScan.Watcher
         WatchScan.WatchOptions(watched, Window)
         WatchScan.StartWTC = True
         Dim watcher As New Thread(AddressOf WatchScan.WatcherFiles)
         watcher.Start()
-        WaitUntil(Function() WatchScan.Watcher IsNot earlier AndAlso WatchScan.Watcher.EnableRaisingEvents)
+        ' Under Mono EnableRaisingEvents reads True before the watch is set up; the thread sleeps
+        ' in its loop only once the watch is.
+        WaitUntil(Function() (watcher.ThreadState And ThreadState.WaitSleepJoin) <> 0)
         Dim dropped As String = Path.Combine(watched, "eicar.com")
         File.WriteAllText(dropped, Eicar)
         Return dropped

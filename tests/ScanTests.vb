@@ -44,9 +44,8 @@ Public Class ScanTests
         Assert.Equal({"File|(Signature)|" & eicarFile}, Rows())
         Raise(Window.linkLabel13CheckFiles, "Click")
         Raise(Window.button1DelThr, "Click")
-        WaitUntil(Function() Rows().Length = 0)
+        WaitUntil(Function() Rows().Length = 0 AndAlso Window.label25.Text = "0")
         Assert.False(File.Exists(eicarFile))
-        Assert.Equal("0", Window.label25.Text)
     End Sub
 
     <Fact>
