@@ -88,6 +88,9 @@ Partial Public Class FormEG
             label42.Text = ""
         ElseIf DetecedFilesArray.Count > 0 Then
             panel11.Visible = True
+            ' Under Mono the strip's last step from this thread can be lost, so the window's thread
+            ' gives it its full height.
+            Invoke(New MethodInvoker(Sub() panel11.Height = 38))
             label51.Text = "Found !"
         End If
         AnalyzeStarted = False
