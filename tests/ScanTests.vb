@@ -109,6 +109,9 @@ Public Class ScanTests
         Dim program As String = Path.Combine(Scratch, "thrproc")
         File.Copy("/bin/sleep", program, True)
         Dim running As Process = StartProcess(program, "60")
+        ' Process.Start returns before the new process runs the program, and until then it is not
+        ' found under the program's name.
+        WaitUntil(Function() Process.GetProcessesByName("thrproc").Length > 0)
         Dim threat As New egThreatUP With {.THRObjectName = "Test.Threat", .THRDirectory = {threatDir}, .THRFiles = {threatFile},
                                            .THRRegistry = {"HKEY_CURRENT_USER\Software\SecurityTestThreat"}, .THRProcess = {"thrproc"}}
         THRLIST.Add(threat)

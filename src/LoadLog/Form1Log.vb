@@ -23,13 +23,16 @@ Public Class Form1Log
     ''' Runs on LogThread; LoadLogFile tells whether there was a log to read.
     ''' </summary>
     Friend Sub LoadLogLines()
-        listView1.Items.Clear()
         LoadLog.LoadLogFile = File.Exists(LoadLog.LogFile)
-        If LoadLog.LoadLogFile Then
-            For Each line As String In File.ReadAllLines(LoadLog.LogFile)
-                listView1.Items.Add(line)
-            Next
-        End If
+        Dim lines As String() = If(LoadLog.LoadLogFile, File.ReadAllLines(LoadLog.LogFile), New String() {})
+        ' The rows are added on the window's thread: the list lays itself out as they come, and the
+        ' window's thread walks its controls as it shows the window.
+        Invoke(New MethodInvoker(Sub()
+                                     listView1.Items.Clear()
+                                     For Each line As String In lines
+                                         listView1.Items.Add(line)
+                                     Next
+                                 End Sub))
     End Sub
 
     ''' <summary>

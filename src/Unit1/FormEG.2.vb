@@ -62,12 +62,14 @@ Partial Public Class FormEG
         Application.DoEvents()
         'Go to analyze files detected and fill into list the threats detected
         EnumDirektories(SmartDirectory, True)
-        ' A timer belongs to the thread that switches it on, so the window's thread does it.
+        ' A timer belongs to the thread that switches it on, and a change of a panel's controls lays
+        ' out and measures its link labels as the window paints them, so the window's thread makes
+        ' these changes and the ones below.
         Invoke(New MethodInvoker(Sub()
                                      timer2.Enabled = True
                                      timer3.Enabled = True
+                                     panel22.Visible = False
                                  End Sub))
-        panel22.Visible = False
         label15.Text = "00:00:00"
         label11.Text = ""
         label23.Text = ""
@@ -80,23 +82,26 @@ Partial Public Class FormEG
         progressBar1.Value = 0
 
         If DetecedFilesArray.Count = 0 Then
-            panel11.Visible = False
-            label51.Text = "No Detected"
+            Invoke(New MethodInvoker(Sub()
+                                         panel11.Visible = False
+                                         label51.Text = "No Detected"
+                                     End Sub))
             ' This sleeps the scan thread, not the UI, so the "No Detected" text stays visible for
             ' 1.5 s.
             Thread.Sleep(1500)
             label42.Text = ""
         ElseIf DetecedFilesArray.Count > 0 Then
-            panel11.Visible = True
-            ' Under Mono the strip's last step from this thread can be lost, so the window's thread
-            ' gives it its full height.
-            Invoke(New MethodInvoker(Sub() panel11.Height = 38))
-            label51.Text = "Found !"
+            Invoke(New MethodInvoker(Sub()
+                                         panel11.Visible = True
+                                         label51.Text = "Found !"
+                                     End Sub))
         End If
         AnalyzeStarted = False
-        linkLabel13.Visible = False
-        linkLabel13CheckFiles.Visible = True
-        button1DelThr.Visible = True
+        Invoke(New MethodInvoker(Sub()
+                                     linkLabel13.Visible = False
+                                     linkLabel13CheckFiles.Visible = True
+                                     button1DelThr.Visible = True
+                                 End Sub))
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
         timer1.Enabled = False
@@ -391,7 +396,8 @@ Partial Public Class FormEG
         ' so the caller can then queue it for deletion at restart.
         If Not System.IO.File.Exists(VRFile) Then
             itemFile.Remove()
-            label25.Text = listViewThrats.Items.Count.ToString
+            ' Set on the window's thread, as in DetectedThratAdd.
+            Invoke(New MethodInvoker(Sub() label25.Text = listViewThrats.Items.Count.ToString))
         End If
     End Sub
 #End Region

@@ -248,7 +248,8 @@ Partial Public Class FormEG
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
         timer1.Enabled = False
-        panel22.Visible = False
+        ' As in Searching, the window's thread makes the changes that lay out link labels.
+        Invoke(New MethodInvoker(Sub() panel22.Visible = False))
         progressBar1.Value = 0
         TotalCount.Text = "0"
         ScannedCount.Text = "0"
@@ -256,28 +257,34 @@ Partial Public Class FormEG
         label42.Text = ""
         label15.Text = "00:00:00"
 
-        linkLabel13.Visible = False
-        linkLabel13CheckFiles.Visible = True
-        button1DelThr.Visible = True
-        button1StopScan.Visible = True
+        Invoke(New MethodInvoker(Sub()
+                                     linkLabel13.Visible = False
+                                     linkLabel13CheckFiles.Visible = True
+                                     button1DelThr.Visible = True
+                                     button1StopScan.Visible = True
+                                 End Sub))
         ' Clearing the flag re-enables the start handler and the panel1 expander.
         AnalyzeStarted = False
 
 
         ' The outcome message is shown for 1.5 seconds and then cleared.
         If THRLISTTMP.Count = 0 Then
-            panel11.Visible = False
-            label51.Text = "No Detected"
+            Invoke(New MethodInvoker(Sub()
+                                         panel11.Visible = False
+                                         label51.Text = "No Detected"
+                                     End Sub))
             Sleep(1500)
-            label51.Text = ""
+            Invoke(New MethodInvoker(Sub() label51.Text = ""))
         End If
 
         If THRLISTTMP.Count > 0 Then
-            panel11.Visible = True
-            panel11.Height = 38
-            label51.Text = "Found !"
+            Invoke(New MethodInvoker(Sub()
+                                         panel11.Visible = True
+                                         panel11.Height = 38
+                                         label51.Text = "Found !"
+                                     End Sub))
             Sleep(1500)
-            label51.Text = ""
+            Invoke(New MethodInvoker(Sub() label51.Text = ""))
         End If
 
         GC.Collect()
@@ -301,7 +308,9 @@ Partial Public Class FormEG
         threat.THRRegistry = {RegistryPath}
         threat.THRProcess = {ProcessName}
         THRLISTTMP.Add(threat)
-        label25.Text = listViewThrats.Items.Count.ToString
+        ' The scans call this from their threads, and panelResultt lays out its link labels when
+        ' the count changes, so the window's thread sets it.
+        Invoke(New MethodInvoker(Sub() label25.Text = listViewThrats.Items.Count.ToString))
     End Sub
 
     ''' <summary>

@@ -277,7 +277,8 @@ Partial Public Class FormEG
             If THRLISTTMP.Count > 0 Then
                 ' Only a nonzero count is written, so an empty result leaves the previous label
                 ' text in place.
-                label51.Text = THRLISTTMP.Count.ToString()
+                ' Set on the window's thread, as panel6 lays out its link labels when it changes.
+                Invoke(New MethodInvoker(Sub() label51.Text = THRLISTTMP.Count.ToString()))
             End If
 
 

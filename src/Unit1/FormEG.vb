@@ -544,7 +544,8 @@ Public Partial Class FormEG
                                 End If
                             End If
                         End If
-                        label10Found.Text = DetecedFilesArray.Count.ToString
+                        ' panel11 lays out its link label when this text changes, so the window's thread sets it.
+                        Invoke(New MethodInvoker(Sub() label10Found.Text = DetecedFilesArray.Count.ToString))
 
                         If DetecedFilesArray.Count > 0 Then
                             If panel11.Height < 38 Then
@@ -556,15 +557,22 @@ Public Partial Class FormEG
                                 If ii <= HEIGHT___ Then
                                     Do While True
                                         Thread.Sleep(10)
+                                        ' Each step is made on the window's thread: from this thread the
+                                        ' layout of panel6 could set the strip back to a height not yet
+                                        ' updated, and could measure its link labels as the window paints them.
                                         If panel11.Height < 38 Then
-                                            panel11.Height = ii
-                                            panel22.Top = panel11.Top + ii
+                                            Invoke(New MethodInvoker(Sub()
+                                                                         panel11.Height = ii
+                                                                         panel22.Top = panel11.Top + ii
+                                                                     End Sub))
                                         End If
                                         If panel11.Height = 38 Then
-                                            panel11.Height = 38
-                                            panel22.Top = 152
-                                            AddHandler panel1.Paint, AddressOf panel1_Paint
-                                            panel11.Refresh()
+                                            Invoke(New MethodInvoker(Sub()
+                                                                         panel11.Height = 38
+                                                                         panel22.Top = 152
+                                                                         AddHandler panel1.Paint, AddressOf panel1_Paint
+                                                                         panel11.Refresh()
+                                                                     End Sub))
                                             Exit Do
                                         End If
                                         If Not ii < HEIGHT___ Then Exit Do
