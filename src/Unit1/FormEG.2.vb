@@ -395,7 +395,9 @@ Partial Public Class FormEG
         ' The row is removed only once the file is really gone. A file that survived stays listed,
         ' so the caller can then queue it for deletion at restart.
         If Not System.IO.File.Exists(VRFile) Then
-            itemFile.Remove()
+            ' The delete thread leaves each row's removal to the window's thread, which paints the
+            ' list.
+            Invoke(New MethodInvoker(AddressOf itemFile.Remove))
             ' Set on the window's thread, as in DetectedThratAdd.
             Invoke(New MethodInvoker(Sub() label25.Text = listViewThrats.Items.Count.ToString))
         End If
@@ -410,7 +412,7 @@ Partial Public Class FormEG
             Try
                 ' The delete is recursive, and the row is removed only if it succeeds.
                 Directory.Delete(VRDirectory, True)
-                itemDir.Remove()
+                Invoke(New MethodInvoker(AddressOf itemDir.Remove))
             Catch
             End Try
         End If
@@ -442,7 +444,7 @@ Partial Public Class FormEG
                 registryKeyString = valueString
                 registryKey = rootKey.OpenSubKey(regKey, True)
                 registryKey.DeleteValue(registryKeyString)
-                itemReg.Remove()
+                Invoke(New MethodInvoker(AddressOf itemReg.Remove))
             Catch ex As Exception
             End Try
         End If
@@ -467,7 +469,7 @@ Partial Public Class FormEG
             If registryKey1 IsNot Nothing Then
                 Try
                     registryKey1.DeleteSubKeyTree(lastPart)
-                    itemReg.Remove()
+                    Invoke(New MethodInvoker(AddressOf itemReg.Remove))
                 Catch ex As Exception
                     Try
 
@@ -481,7 +483,7 @@ Partial Public Class FormEG
         If regKey1.Contains("\") = False Then
             Try
                 RegistryKey2.DeleteSubKeyTree(regKey1)
-                itemReg.Remove()
+                Invoke(New MethodInvoker(AddressOf itemReg.Remove))
             Catch
             End Try
         End If
@@ -517,7 +519,7 @@ Partial Public Class FormEG
                 If itemThrat.Text = "Directory" Then
                     EnumDetectedDirectory(itemThrat.SubItems(2).Text, itemThrat)
                     If Not System.IO.Directory.Exists(itemThrat.SubItems(2).Text) Then
-                        itemThrat.Remove()
+                        Invoke(New MethodInvoker(AddressOf itemThrat.Remove))
                     End If
                 End If
             End While

@@ -61,7 +61,9 @@ Partial Public Class FormEG
                                 notifyIcon1.Text = "Killing threat " & oneProcess.ProcessName & _
                                     Environment.NewLine & oneProcess.MainModule.FileName
 
-                                notifyIcon1.ShowBalloonTip(100)
+                                ' A new balloon closes the one before, which the window's thread
+                                ' may be closing at the same time, so that thread shows it.
+                                Invoke(New MethodInvoker(Sub() notifyIcon1.ShowBalloonTip(100)))
                                 oneProcess.Kill()
                             End If
                         Catch
@@ -300,7 +302,9 @@ Partial Public Class FormEG
         Dim row As New ListViewItem(Kind)
         row.SubItems.Add(ThreatName)
         row.SubItems.Add(DirectoryPath & FilePath & RegistryPath & ProcessName)
-        listViewThrats.Items.Add(row)
+        ' The scans call this from their threads; the window's thread, which paints the list, adds
+        ' the row.
+        Invoke(New MethodInvoker(Sub() listViewThrats.Items.Add(row)))
         Dim threat As New egThreatUP
         threat.THRObjectName = ThreatName
         threat.THRDirectory = {DirectoryPath}
