@@ -104,7 +104,9 @@ Partial Public Class FormEG
                                  End Sub))
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
-        timer1.Enabled = False
+        ' Switching the timer off takes it out of the timers that the window's thread goes
+        ' through while it waits for messages, so that thread does it.
+        Invoke(New MethodInvoker(Sub() timer1.Enabled = False))
         DriverSert = True
         GC.Collect()
     End Sub

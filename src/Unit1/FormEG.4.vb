@@ -249,8 +249,9 @@ Partial Public Class FormEG
         Application.DoEvents()
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
-        timer1.Enabled = False
-        ' As in Searching, the window's thread makes the changes that lay out link labels.
+        ' As in Searching, the window's thread switches the timer off and makes the changes that
+        ' lay out link labels.
+        Invoke(New MethodInvoker(Sub() timer1.Enabled = False))
         Invoke(New MethodInvoker(Sub() panel22.Visible = False))
         progressBar1.Value = 0
         TotalCount.Text = "0"
