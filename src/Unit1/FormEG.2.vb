@@ -398,10 +398,11 @@ Partial Public Class FormEG
         ' so the caller can then queue it for deletion at restart.
         If Not System.IO.File.Exists(VRFile) Then
             ' The delete thread leaves each row's removal to the window's thread, which paints the
-            ' list.
-            Invoke(New MethodInvoker(AddressOf itemFile.Remove))
-            ' Set on the window's thread, as in DetectedThratAdd.
-            Invoke(New MethodInvoker(Sub() label25.Text = listViewThrats.Items.Count.ToString))
+            ' list, and the count with it, as in DetectedThratAdd.
+            Invoke(New MethodInvoker(Sub()
+                                         itemFile.Remove()
+                                         label25.Text = listViewThrats.Items.Count.ToString
+                                     End Sub))
         End If
     End Sub
 #End Region

@@ -251,8 +251,10 @@ Partial Public Class FormEG
         ScanStopwatch.Reset()
         ' As in Searching, the window's thread switches the timer off and makes the changes that
         ' lay out link labels.
-        Invoke(New MethodInvoker(Sub() timer1.Enabled = False))
-        Invoke(New MethodInvoker(Sub() panel22.Visible = False))
+        Invoke(New MethodInvoker(Sub()
+                                     timer1.Enabled = False
+                                     panel22.Visible = False
+                                 End Sub))
         progressBar1.Value = 0
         TotalCount.Text = "0"
         ScannedCount.Text = "0"
@@ -303,9 +305,6 @@ Partial Public Class FormEG
         Dim row As New ListViewItem(Kind)
         row.SubItems.Add(ThreatName)
         row.SubItems.Add(DirectoryPath & FilePath & RegistryPath & ProcessName)
-        ' The scans call this from their threads; the window's thread, which paints the list, adds
-        ' the row.
-        Invoke(New MethodInvoker(Sub() listViewThrats.Items.Add(row)))
         Dim threat As New egThreatUP
         threat.THRObjectName = ThreatName
         threat.THRDirectory = {DirectoryPath}
@@ -313,9 +312,12 @@ Partial Public Class FormEG
         threat.THRRegistry = {RegistryPath}
         threat.THRProcess = {ProcessName}
         THRLISTTMP.Add(threat)
-        ' The scans call this from their threads, and panelResultt lays out its link labels when
-        ' the count changes, so the window's thread sets it.
-        Invoke(New MethodInvoker(Sub() label25.Text = listViewThrats.Items.Count.ToString))
+        ' The scans call this from their threads. The window's thread, which paints the list, adds
+        ' the row and sets the count, as panelResultt lays out its link labels when it changes.
+        Invoke(New MethodInvoker(Sub()
+                                     listViewThrats.Items.Add(row)
+                                     label25.Text = listViewThrats.Items.Count.ToString
+                                 End Sub))
     End Sub
 
     ''' <summary>
