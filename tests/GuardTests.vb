@@ -14,11 +14,20 @@ Public Class GuardTests
         Next
     End Sub
 
-    ''' <summary>A program of that name (a copy of sleep) started for a minute.</summary>
+    ''' <summary>
+    ''' A program of that name (a copy of sleep) started for a minute. Until the new process runs
+    ''' the program, Mono names it by mono-sgen's or the program's full path; the guard ticks on the
+    ''' window's thread, so the program is started there and found under its name before the guard
+    ''' can meet it.
+    ''' </summary>
     Private Shared Function StartProgram(name As String) As Process
         Dim file As String = Path.Combine(Scratch, name)
         IO.File.Copy("/bin/sleep", file, True)
-        Return StartProcess(file, "60")
+        Return Ui(Function()
+                      Dim started As Process = StartProcess(file, "60")
+                      WaitUntil(Function() Process.GetProcessesByName(name).Any(Function(p) p.Id = started.Id))
+                      Return started
+                  End Function)
     End Function
 
     Private Shared Function Names(list As ListView) As String()

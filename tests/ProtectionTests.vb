@@ -51,10 +51,11 @@ Public Class ProtectionTests
     Public Sub QuarantineMovesTheDetectedFile()
         Dim dropped As String = DropIntoWatchedFolder(Window.checkBox1, "watch-quarantine")
         Dim quarantined As String = "C:\PABCWork.NET\Antivirus EG\Quarantine\eicar0"
-        WaitUntil(Function() Not File.Exists(dropped))
+        ' The engine lists the file after it has moved it.
+        WaitUntil(Function() MonitorEntries().Any(Function(m) m.StartsWith("Quarantine") AndAlso m.EndsWith(dropped)))
         WatchScan.StopWatcher()
+        Assert.False(File.Exists(dropped))
         Assert.Equal(Eicar, File.ReadAllText(quarantined))
-        Assert.Contains(MonitorEntries(), Function(m) m.StartsWith("Quarantine") AndAlso m.EndsWith(dropped))
         Directory.Delete("C:\PABCWork.NET", True)
         Ui(Sub() Window.checkBox3.Checked = True)
     End Sub
@@ -62,9 +63,9 @@ Public Class ProtectionTests
     <Fact>
     Public Sub DeleteRemovesTheDetectedFile()
         Dim dropped As String = DropIntoWatchedFolder(Window.checkBox3, "watch-delete")
-        WaitUntil(Function() Not File.Exists(dropped))
+        WaitUntil(Function() MonitorEntries().Any(Function(m) m.StartsWith("Deleted") AndAlso m.EndsWith(dropped)))
         WatchScan.StopWatcher()
-        Assert.Contains(MonitorEntries(), Function(m) m.StartsWith("Deleted") AndAlso m.EndsWith(dropped))
+        Assert.False(File.Exists(dropped))
     End Sub
 
     <Fact>

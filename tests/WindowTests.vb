@@ -62,6 +62,9 @@ Public Class WindowTests
 
     <Fact>
     Public Sub MenuBarExpandsDragsTheWindowAndXHidesIt()
+        ' Xvfb's pointer rests in the middle of the screen, over the content, which collapses the bar
+        ' when the window is shown under it; a user hovering the bar has the pointer elsewhere.
+        Ui(Sub() Cursor.Position = Point.Empty)
         Raise(Window.selraTorS7AntivirusToolStripMenuItem, "Click")
         ' Auto Scroll Menu (loaded from the settings) expands the bar on hover; the content restores it.
         Raise(Window.panel1, "MouseEnter")

@@ -33,7 +33,8 @@ Partial Public Class FormEG
                 If Not (ArrayListFL.Contains(fInfo.FullName)) Then
                     ArrayListFL.Add(fInfo.FullName)
                 End If
-                label38.Text = "Indexing... "
+                ' The text changes once a scan, and the window's thread changes it, as in Searching.
+                If label38.Text <> "Indexing... " Then Invoke(New MethodInvoker(Sub() label38.Text = "Indexing... "))
             Catch
 
             End Try
@@ -58,7 +59,10 @@ Partial Public Class FormEG
     Friend Sub Searching()
         'Fill the list with all files to test if the file is a threads
         CalculateDirectorySize(SmartDirectory, True)
-        label38.Text = ""
+        ' A label's new text makes it drop and remake the GDI+ region of its drawing buffer, which
+        ' the window's thread uses as it paints the label, so that thread sets the texts and the
+        ' progress bar of a scan.
+        Invoke(New MethodInvoker(Sub() label38.Text = ""))
         Application.DoEvents()
         'Go to analyze files detected and fill into list the threats detected
         EnumDirektories(SmartDirectory, True)
@@ -69,17 +73,17 @@ Partial Public Class FormEG
                                      timer2.Enabled = True
                                      timer3.Enabled = True
                                      panel22.Visible = False
+                                     label15.Text = "00:00:00"
+                                     label11.Text = ""
+                                     label23.Text = ""
+                                     label42.Text = ""
+                                     TotalCount.Text = "0"
+                                     ScannedCount.Text = "0"
+                                     progressBar1.Value = 0
                                  End Sub))
-        label15.Text = "00:00:00"
-        label11.Text = ""
-        label23.Text = ""
-        label42.Text = ""
         'Clear array for setup new analysis
         ArrayListFL.Clear()
         TemporaryFilesArray.Clear()
-        TotalCount.Text = "0"
-        ScannedCount.Text = "0"
-        progressBar1.Value = 0
 
         If DetecedFilesArray.Count = 0 Then
             Invoke(New MethodInvoker(Sub()
@@ -89,7 +93,7 @@ Partial Public Class FormEG
             ' This sleeps the scan thread, not the UI, so the "No Detected" text stays visible for
             ' 1.5 s.
             Thread.Sleep(1500)
-            label42.Text = ""
+            Invoke(New MethodInvoker(Sub() label42.Text = ""))
         ElseIf DetecedFilesArray.Count > 0 Then
             Invoke(New MethodInvoker(Sub()
                                          panel11.Visible = True

@@ -394,8 +394,9 @@ Partial Public Class FormEG
                 Try
                     Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(p.MainModule.FileName)
                     ' The row's image index is the icon just added. A process that throws before
-                    ' this line gets no icon and no row.
-                    imageList3.Images.Add(Icon.ExtractAssociatedIcon(p.MainModule.FileName))
+                    ' this line gets no icon and no row. The window's thread, which paints the list
+                    ' with its icons, adds them and the rows.
+                    Invoke(New MethodInvoker(Sub() imageList3.Images.Add(Icon.ExtractAssociatedIcon(p.MainModule.FileName))))
 
                     Dim lis As New ListViewItem(p.ProcessName, imageList3.Images.Count - 1)
                     lis.SubItems.Add(p.Id.ToString())
@@ -404,13 +405,13 @@ Partial Public Class FormEG
                     If arrayautorizated.Contains(p.ProcessName) Then
                         lis.SubItems.Add(("Authorizated"))
                         lis.BackColor = Color.AliceBlue
-                        ListviewGuardProcess.Items.Add(lis)
+                        Invoke(New MethodInvoker(Sub() ListviewGuardProcess.Items.Add(lis)))
 
                     End If
                     If BlockedArray.Contains(p.ProcessName) Then
                         lis.SubItems.Add(("Blocked"))
                         lis.BackColor = Color.Red
-                        ListviewGuardProcess.Items.Add(lis)
+                        Invoke(New MethodInvoker(Sub() ListviewGuardProcess.Items.Add(lis)))
 
                     End If
 
@@ -418,7 +419,7 @@ Partial Public Class FormEG
                     If (Not arrayautorizated.Contains(p.ProcessName)) And (Not BlockedArray.Contains(p.ProcessName)) Then
                         lis.SubItems.Add(("Ignored"))
                         lis.BackColor = Color.Yellow
-                        ListviewGuardProcess.Items.Add(lis)
+                        Invoke(New MethodInvoker(Sub() ListviewGuardProcess.Items.Add(lis)))
 
                     End If
 

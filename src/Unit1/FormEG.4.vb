@@ -37,11 +37,13 @@ Partial Public Class FormEG
             ThreatProcess = t.THRProcess
 
             Application.DoEvents()
-            TotalCount.Text = THRLIST.Count
-            ' With a String operand, + converts the label text to Double and adds numerically, so
-            ' "3" + 1 gives "4". This counter relies on the reset to "0" at the end of the
-            ' previous scan.
-            ScannedCount.Text = ScannedCount.Text + 1
+            ' As in Searching, the window's thread sets the texts and the progress bar. With a
+            ' String operand, + converts the label text to Double and adds numerically, so "3" + 1
+            ' gives "4". This counter relies on the reset to "0" at the end of the previous scan.
+            Invoke(New MethodInvoker(Sub()
+                                         TotalCount.Text = THRLIST.Count
+                                         ScannedCount.Text = ScannedCount.Text + 1
+                                     End Sub))
             Dim thrProcessName As String = ""
             For Each ThreadProcessesDetected2 As String In ThreatProcess
 
@@ -243,24 +245,26 @@ Partial Public Class FormEG
             ' to even, so 3 of 12 gives 25, 1 of 8 (12.5) gives 12 and 3 of 8 (37.5) gives 38. The
             ' last threat gives 100. An empty THRLIST never reaches this line, so there is no
             ' division by zero.
-            progressBar1.Value = Math.Round((ScannedCount.Text / TotalCount.Text * 100))
-            label42.Text = progressBar1.Value.ToString() & " %"
+            Invoke(New MethodInvoker(Sub()
+                                         progressBar1.Value = Math.Round((ScannedCount.Text / TotalCount.Text * 100))
+                                         label42.Text = progressBar1.Value.ToString() & " %"
+                                     End Sub))
         Next
         Application.DoEvents()
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
-        ' As in Searching, the window's thread switches the timer off and makes the changes that
-        ' lay out link labels.
+        ' As in Searching, the window's thread switches the timer off, makes the changes that
+        ' lay out link labels and sets the texts.
         Invoke(New MethodInvoker(Sub()
                                      timer1.Enabled = False
                                      panel22.Visible = False
+                                     progressBar1.Value = 0
+                                     TotalCount.Text = "0"
+                                     ScannedCount.Text = "0"
+                                     label23.Text = ""
+                                     label42.Text = ""
+                                     label15.Text = "00:00:00"
                                  End Sub))
-        progressBar1.Value = 0
-        TotalCount.Text = "0"
-        ScannedCount.Text = "0"
-        label23.Text = ""
-        label42.Text = ""
-        label15.Text = "00:00:00"
 
         Invoke(New MethodInvoker(Sub()
                                      linkLabel13.Visible = False

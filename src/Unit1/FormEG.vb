@@ -513,7 +513,8 @@ Public Partial Class FormEG
 
     Friend Sub EnumDirektories(DInfo As System.IO.DirectoryInfo, IncludeSub As Boolean)
         Dim Stops As Boolean = True
-        TotalCount.Text = ArrayListFL.Count
+        ' As in Searching, the window's thread sets the texts and the progress bar.
+        Invoke(New MethodInvoker(Sub() TotalCount.Text = ArrayListFL.Count))
         cnt = 0
         SmartEnum = DInfo.GetFiles.GetEnumerator
         Try
@@ -526,12 +527,14 @@ Public Partial Class FormEG
                     Dim ExfileX As String = PABCSystem.PABCSystem.ExtractFileExt(UpperSm)
                     If PABCSystem.PABCSystem.Pos(ExfileX, ".EXE.DLL.OCX.SCR.COM.INF.PIF.CAB.MP3.SYS.ASF.BAS.JAR.CHM.CPL.HLP.CMD.ASP.BPL.DCP.DOS.DRV.AX.VXD.TSK.MOD.DAT.TSP.FMT.FLL.IME") > 0 Then
                         Thread.Sleep(10)
-                        ScannedCount.Text += 1
-                        progressBar1.Value = ScannedCount.Text / TotalCount.Text * 100
+                        Invoke(New MethodInvoker(Sub()
+                                                     ScannedCount.Text += 1
+                                                     progressBar1.Value = ScannedCount.Text / TotalCount.Text * 100
+                                                     label42.Text = progressBar1.Value.ToString + " %"
+                                                     label11.Text = myFiles.Name
+                                                 End Sub))
 
                         Dim VirusDataBase As String
-                        label42.Text = progressBar1.Value.ToString + " %"
-                        label11.Text = myFiles.Name
                         VirusDataBase = FileHasher.GetMD5(myFiles.FullName)
                         Application.DoEvents()
                         If Not String.IsNullOrEmpty(VirusDataBase) Then
@@ -581,7 +584,7 @@ Public Partial Class FormEG
                                 End If
                             End If
                         End If
-                        label23.Text = String.Concat(TemporaryFilesArray.Count.ToString + " - ", ArrayListFL.Count.ToString)
+                        Invoke(New MethodInvoker(Sub() label23.Text = String.Concat(TemporaryFilesArray.Count.ToString + " - ", ArrayListFL.Count.ToString)))
                     End If
                 End If
             End While
