@@ -67,8 +67,12 @@ Public Class ToolTests
 
     <Fact>
     Public Sub CleanerDeletesTheTickedCategoriesAndEmptiesTheTrash()
-        Dim temporary As String = NewFile("xdg/Temp/session", "cache.tmp", "x")
-        IO.File.SetAttributes(temporary, FileAttributes.ReadOnly)
+        ' Enough files that the cleaner's list scrolls.
+        Dim temporary As New List(Of String)
+        For n As Integer = 1 To 30
+            temporary.Add(NewFile("xdg/Temp/session" & n Mod 6, "cache" & n & ".tmp", "x"))
+            IO.File.SetAttributes(temporary.Last(), FileAttributes.ReadOnly)
+        Next
         Dim trashed As String = NewFile("xdg/Trash/files", "old.txt", "y")
         Answer(Function(f) TypeOf f Is FormCleaner,
                Sub(f)
@@ -81,9 +85,11 @@ Public Class ToolTests
                    RalviVan.RalviVan.thread1.Join()
                    OnForm(f, AddressOf f.Close)
                End Sub)
-        Raise(Window.button1Clieaner, "Click")
-        Assert.False(File.Exists(temporary))
-        Assert.False(Directory.Exists(Path.GetDirectoryName(temporary)))
+        ' A cleaner that hangs keeps its window open: the wait for it is bounded.
+        Dim closed As IAsyncResult = Window.BeginInvoke(New Action(Sub() Raise(Window.button1Clieaner, "Click")))
+        Assert.True(closed.AsyncWaitHandle.WaitOne(60000), "the cleaner did not finish")
+        Window.EndInvoke(closed)
+        Assert.False(temporary.Any(Function(t) File.Exists(t) OrElse Directory.Exists(Path.GetDirectoryName(t))))
         Assert.False(File.Exists(trashed))
         Dim shown As Func(Of Boolean) = CloseWhenShown(Of FormCleaner)()
         Raise(Window.deleteFileToolStripMenuItem1, "Click")

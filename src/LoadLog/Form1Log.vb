@@ -26,13 +26,14 @@ Public Class Form1Log
         LoadLog.LoadLogFile = File.Exists(LoadLog.LogFile)
         Dim lines As String() = If(LoadLog.LoadLogFile, File.ReadAllLines(LoadLog.LogFile), New String() {})
         ' The rows are added on the window's thread: the list lays itself out as they come, and the
-        ' window's thread walks its controls as it shows the window.
-        Invoke(New MethodInvoker(Sub()
-                                     listView1.Items.Clear()
-                                     For Each line As String In lines
-                                         listView1.Items.Add(line)
-                                     Next
-                                 End Sub))
+        ' window's thread walks its controls as it shows the window. BeginInvoke always queues them
+        ' there; under Mono, Invoke runs them here while the window's first Load is still going on.
+        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                    listView1.Items.Clear()
+                                                    For Each line As String In lines
+                                                        listView1.Items.Add(line)
+                                                    Next
+                                                End Sub)))
     End Sub
 
     ''' <summary>

@@ -43,7 +43,7 @@ End Sub
                 If resAttr = withAl Then
                     If Not RalviVan.ArrayListFiles.Contains(path) Then
                         RalviVan.ArrayListFiles.Add(path)
-                        textBox1.AppendText(path & Environment.NewLine)
+                        Invoke(New MethodInvoker(Sub() textBox1.AppendText(path & Environment.NewLine)))
 
                     End If
                 End If
@@ -65,7 +65,7 @@ End Sub
 
     End Sub
     Sub BeginClean(ByVal RootFileList As System.Collections.ArrayList)
-        TotalCountLabel.Text = RootFileList.Count
+        Invoke(New MethodInvoker(Sub() TotalCountLabel.Text = RootFileList.Count))
         Dim strFilename As String
         For Each strFilename In RootFileList
             Try
@@ -75,14 +75,14 @@ End Sub
                 File.SetAttributes(strPath, FileAttributes.Normal)
                 ' The counter counts every path reached, including files that no longer exist, and
                 ' the labels hold the counts as text.
-                ProcessedCountLabel.Text = ProcessedCountLabel.Text + 1
+                Invoke(New MethodInvoker(Sub() ProcessedCountLabel.Text = ProcessedCountLabel.Text + 1))
                 Thread.Sleep(10)
                 Dim File1 As New FileInfo(strPath)
                 If File1.Exists Then
                     File1.Delete()
                     ' Example: 50 of 200 processed gives 25. The bar stays within 0 to 100 because
                     ' processed never exceeds the total.
-                    progressBar1.Value = (ProcessedCountLabel.Text / TotalCountLabel.Text) * 100
+                    Invoke(New MethodInvoker(Sub() progressBar1.Value = (ProcessedCountLabel.Text / TotalCountLabel.Text) * 100))
                 End If
             Catch
             End Try
@@ -97,28 +97,28 @@ End Sub
     Sub CalculateFiles()
         Dim withAl As Boolean = True
         If checkBoxICache.Checked = withAl Then
-            label2.Text = checkBoxICache.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxICache.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.InternetCachDir)
             CalculateFiless(rootinfo, True)
 
         End If
         If checkBoxCookies.Checked = withAl Then
-            label2.Text = checkBoxCookies.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxCookies.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.CookiesDir)
             CalculateFiless(rootinfo, True)
         End If
         If checkBoxRecent.Checked = withAl Then
-            label2.Text = checkBoxRecent.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxRecent.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.RecentDir)
             CalculateFiless(rootinfo, True)
         End If
         If checkBoxHistory.Checked = withAl Then
-            label2.Text = checkBoxHistory.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxHistory.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.HistoryDir)
             CalculateFiless(rootinfo, True)
         End If
         If checkBoxTemporary.Checked = withAl Then
-            label2.Text = checkBoxTemporary.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxTemporary.Text))
             Dim rootinfo3 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Temp3)
             If rootinfo3.Exists Then
                 CalculateFiless(rootinfo3, True)
@@ -133,7 +133,7 @@ End Sub
             End If
         End If
         If checkBox2Recycl.Checked = withAl Then
-            label2.Text = checkBox2Recycl.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBox2Recycl.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Reckl)
             If rootinfo.Exists Then
                 CalculateFiless(rootinfo, True)
@@ -144,7 +144,7 @@ End Sub
             End If
         End If
         If checkBoxError.Checked = withAl Then
-            label2.Text = checkBoxError.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxError.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Craches)
             If rootinfo.Exists Then
                 CalculateFiless(rootinfo, True)
@@ -152,7 +152,7 @@ End Sub
         End If
 
         If checkBoxDump.Checked = withAl Then
-            label2.Text = checkBoxDump.Text
+            Invoke(New MethodInvoker(Sub() label2.Text = checkBoxDump.Text))
             Dim rootinfo As New System.IO.DirectoryInfo(RalviVan.MiniDumpDir)
             If rootinfo.Exists Then
                 CalculateFiless(rootinfo, True)
@@ -160,9 +160,11 @@ End Sub
         End If
         Application.DoEvents()
         If RalviVan.ArrayListFiles.Count > 0 Then
-            label3.Text = "Found - " & RalviVan.ArrayListFiles.Count.ToString
             RalviVan.StartClean = True
-            label2.Text = "Deleting..."
+            Invoke(New MethodInvoker(Sub()
+                                         label3.Text = "Found - " & RalviVan.ArrayListFiles.Count.ToString
+                                         label2.Text = "Deleting..."
+                                     End Sub))
             BeginClean(RalviVan.ArrayListFiles)
             Application.DoEvents()
             If checkBox2Recycl.Checked = withAl Then
@@ -217,23 +219,25 @@ End Sub
             ' The list is cleared in both branches so the next run starts empty. Otherwise the
             ' duplicate check would skip paths from the last run.
             RalviVan.ArrayListFiles.Clear()
-            label2.Text = ""
+            Invoke(New MethodInvoker(Sub()
+                                         label2.Text = ""
 
-            label3.Text = ""
-            textBox1.Text = ""
-            progressBar1.Value = 0
-            TotalCountLabel.Text = "0"
-            ProcessedCountLabel.Text = "0"
-            label2.Text = "All File(s) is deleted !"
+                                         label3.Text = ""
+                                         textBox1.Text = ""
+                                         progressBar1.Value = 0
+                                         TotalCountLabel.Text = "0"
+                                         ProcessedCountLabel.Text = "0"
+                                         label2.Text = "All File(s) is deleted !"
+                                     End Sub))
             ' This runs on the worker thread, so the message stays visible for a second without
             ' blocking the form.
             Thread.Sleep(1000)
-            label2.Text = ""
+            Invoke(New MethodInvoker(Sub() label2.Text = ""))
         Else
             RalviVan.ArrayListFiles.Clear()
-            label2.Text = "File not Found"
+            Invoke(New MethodInvoker(Sub() label2.Text = "File not Found"))
             Thread.Sleep(1000)
-            label2.Text = ""
+            Invoke(New MethodInvoker(Sub() label2.Text = ""))
         End If
         GC.Collect()
     End Sub
