@@ -36,8 +36,9 @@ Public Class ProgramFixture
         Directory.CreateDirectory(Scratch)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Scratch, "xdg"))
         File.Delete(Path.Combine(ProgramDir, "LogDetected.txt"))
-        File.WriteAllLines(Path.Combine(ProgramDir, "Data/AETLControllWin32.dll"), {Convert.ToBase64String(Text.Encoding.Default.GetBytes("listed;/bin/true"))})
-        File.WriteAllLines(Path.Combine(ProgramDir, "Data/BETLControllWin32.dll"), {Convert.ToBase64String(Text.Encoding.Default.GetBytes("banned;/bin/false"))})
+        ' Lists long enough to scroll.
+        File.WriteAllLines(Path.Combine(ProgramDir, "Data/AETLControllWin32.dll"), {"listed;/bin/true"}.Concat(Enumerable.Range(1, 59).Select(Function(n) "prog" & n & ";/bin/true")).Select(Function(l) Convert.ToBase64String(Text.Encoding.Default.GetBytes(l))))
+        File.WriteAllLines(Path.Combine(ProgramDir, "Data/BETLControllWin32.dll"), {"banned;/bin/false"}.Concat(Enumerable.Range(1, 39).Select(Function(n) "bad" & n & ";/bin/false")).Select(Function(l) Convert.ToBase64String(Text.Encoding.Default.GetBytes(l))))
         Dim saved As New egThreatUP With {.THRObjectName = "Saved.Threat", .THRDirectory = {"SavedDir"}, .THRFiles = {"\saved.exe"}, .THRRegistry = {"HKEY_CURRENT_USER\Software\SavedThreat"}, .THRProcess = {"savedproc"}}
         Using db As FileStream = File.Create(Path.Combine(ProgramDir, "Data/ETLVTH.db"))
             Call New BinaryFormatter().Serialize(db, New List(Of egThreatUP) From {saved})
@@ -54,6 +55,9 @@ Public Class ProgramFixture
         uiThread.Start()
         WaitUntil(Function() LoadFirst AndAlso Not FirstLoadingThread.IsAlive AndAlso Not RunSplachForm.Visible, 60)
         Window = Application.OpenForms.OfType(Of FormEG)().First()
+        ' Under Mono, Invoke runs on the calling thread until the window's first Load has returned and
+        ' its handle is made; from then on it queues behind the Hide that Load queued.
+        WaitUntil(Function() Window.InvokeRequired)
         Dim deadline As DateTime = DateTime.Now.AddSeconds(5)
         While Ui(Function() Window.Visible) AndAlso DateTime.Now < deadline
             Thread.Sleep(50)
@@ -72,6 +76,14 @@ Public Class ProgramFixture
 
     Public Shared Function Ui(Of T)(f As Func(Of T)) As T
         Return CType(Window.Invoke(f), T)
+    End Function
+
+    ''' <summary>
+    ''' A list's vertical scroll bar. It answers only on the thread that made its window, and only
+    ''' that thread serves its clicks and paints.
+    ''' </summary>
+    Public Shared Function ScrollBarOf(list As ListView) As Control
+        Return CType(GetType(ListView).GetField("v_scroll", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(list), Control)
     End Function
 
     Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 30)

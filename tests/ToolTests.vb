@@ -43,7 +43,10 @@ Public Class ToolTests
         Dim file As String = Path.Combine(Scratch, "victim")
         IO.File.Copy("/bin/sleep", file, True)
         Dim victim As Process = StartProcess(file, "60")
+        ' More processes than the list shows, so that it scrolls.
+        Dim others As Process() = Enumerable.Range(1, 30).Select(Function(n) StartProcess("/bin/sleep", "60")).ToArray()
         Dim listedId As String = ""
+        Dim barOnWindowThread As Boolean = False
         Answer(Function(f) TypeOf f Is egProcessContr.Form1,
                Sub(f)
                    egProcessContr.egProcessContr.ThreadProcess.Join()
@@ -51,13 +54,16 @@ Public Class ToolTests
                                  Dim tool As egProcessContr.Form1 = CType(f, egProcessContr.Form1)
                                  Dim row As ListViewItem = tool.listView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "victim")
                                  listedId = row.SubItems(1).Text
+                                 barOnWindowThread = ScrollBarOf(tool.listView1).Visible AndAlso Not ScrollBarOf(tool.listView1).InvokeRequired
                                  row.Checked = True
                                  tool.button1EndProcess.PerformClick()
                                  tool.Close()
                              End Sub)
                End Sub)
         Raise(Window.button1RunProcess, "Click")
+        Array.ForEach(others, Sub(p) p.Kill())
         Assert.Equal(victim.Id.ToString(), listedId)
+        Assert.True(barOnWindowThread)
         Assert.True(victim.WaitForExit(5000))
         Assert.Contains(file, egProcessContr.egProcessContr.FileDebugged.Cast(Of String)())
         Dim shown As Func(Of Boolean) = CloseWhenShown(Of egProcessContr.Form1)()

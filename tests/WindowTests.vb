@@ -26,6 +26,9 @@ Public Class WindowTests
         Assert.Contains("listed", arrayautorizated.Cast(Of String)())
         Assert.Equal("/bin/true", Window.listView1Authorizated.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "listed").SubItems(1).Text)
         Assert.Equal("/bin/false", Window.listView1Blocked.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "banned").SubItems(1).Text)
+        For Each list As ListView In {Window.listView1Authorizated, Window.listView1Blocked}
+            Assert.False(Ui(Function() ScrollBarOf(list).InvokeRequired))
+        Next
         Assert.Empty(Errors)
     End Sub
 

@@ -251,14 +251,19 @@ Public Partial Class FormEG
         DbFile = DirectoriApp + "\Data\" + "viruslist.txt"
         LogFile = DirectoriApp + "\" + "LogDetected.txt"
         SaveSetings = DirectoriApp + "\Data\" + "settings.dll"
-        Dim r As Integer = Unit1_implementation______.Unit1_implementation______.CreateRoundRectRgn(0, 0, Width, Height, 10, 10)
-        Unit1_implementation______.Unit1_implementation______.SetWindowRgn(Handle, r, False)
-        panel14.Visible = False
-        panel16.Visible = False
-        panel17.Visible = False
-        panel18.Visible = False
-        panel19.Visible = False
-        panelResultt.Visible = False
+        ' What this thread puts into the window, the window's thread does, in the splash's ShowDialog
+        ' meanwhile: a list makes its scroll bar on the thread that adds its rows. BeginInvoke queues it
+        ' there even while the window's first Load is still going on.
+        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                    Dim r As Integer = Unit1_implementation______.Unit1_implementation______.CreateRoundRectRgn(0, 0, Width, Height, 10, 10)
+                                                    Unit1_implementation______.Unit1_implementation______.SetWindowRgn(Handle, r, False)
+                                                    panel14.Visible = False
+                                                    panel16.Visible = False
+                                                    panel17.Visible = False
+                                                    panel18.Visible = False
+                                                    panel19.Visible = False
+                                                    panelResultt.Visible = False
+                                                End Sub)))
         ScrollSize = 0
         GuardProtectProcessForce = False
         INITGuard()
@@ -286,33 +291,35 @@ Public Partial Class FormEG
             Dim Listt() As String
             Dim BASEEEE64 As String = ""
             Listt = File.ReadAllLines(AuthodDt)
-            For Each contentt As String In Listt
-                BASEEEE64 = contentt
-                Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
-                Dim myst As String = System.Text.Encoding.Default.GetString(myss)
-                If Not String.IsNullOrEmpty(myst) Then
-                    If myst.Contains(";") = Authorization = True Then
-                        Dim index As Integer = myst.IndexOf(";"C)
-                        Dim BuildInPart As String = myst.Substring(0, index)
-                        Dim ContentPart As String = myst.Substring(index + 1)
-                        If File.Exists(ContentPart) = Authorization = True Then
-                            If Not arrayautorizated.Contains(BuildInPart) Then
-                                arrayautorizated.Add(BuildInPart)
-                                Dim listviewITE As New ListViewItem(BuildInPart)
-                                listviewITE.SubItems.Add(ContentPart)
-                                listView1Authorizated.Items.Add(listviewITE)
-                            End If
-                        End If
-                    Else
-                        If Not arrayautorizated.Contains(myst) Then
-                            arrayautorizated.Add(myst)
-                            Dim listItem As New ListViewItem(myst)
-                            listItem.SubItems.Add("")
-                            listView1Authorizated.Items.Add(listItem)
-                        End If
-                    End If
-                End If
-            Next
+            EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                        For Each contentt As String In Listt
+                                                            BASEEEE64 = contentt
+                                                            Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
+                                                            Dim myst As String = System.Text.Encoding.Default.GetString(myss)
+                                                            If Not String.IsNullOrEmpty(myst) Then
+                                                                If myst.Contains(";") = Authorization = True Then
+                                                                    Dim index As Integer = myst.IndexOf(";"C)
+                                                                    Dim BuildInPart As String = myst.Substring(0, index)
+                                                                    Dim ContentPart As String = myst.Substring(index + 1)
+                                                                    If File.Exists(ContentPart) = Authorization = True Then
+                                                                        If Not arrayautorizated.Contains(BuildInPart) Then
+                                                                            arrayautorizated.Add(BuildInPart)
+                                                                            Dim listviewITE As New ListViewItem(BuildInPart)
+                                                                            listviewITE.SubItems.Add(ContentPart)
+                                                                            listView1Authorizated.Items.Add(listviewITE)
+                                                                        End If
+                                                                    End If
+                                                                Else
+                                                                    If Not arrayautorizated.Contains(myst) Then
+                                                                        arrayautorizated.Add(myst)
+                                                                        Dim listItem As New ListViewItem(myst)
+                                                                        listItem.SubItems.Add("")
+                                                                        listView1Authorizated.Items.Add(listItem)
+                                                                    End If
+                                                                End If
+                                                            End If
+                                                        Next
+                                                    End Sub)))
         End If
         Application.DoEvents()
         Thread.Sleep(1000)
@@ -323,31 +330,33 @@ Public Partial Class FormEG
             Dim Listtt() As String
             Dim BASEEEE64 As String = ""
             Listtt = File.ReadAllLines(AuthodBL)
-            For Each contentt As String In Listtt
-                BASEEEE64 = contentt
-                Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
-                Dim myst As String = System.Text.Encoding.Default.GetString(myss)
-                If myst.Contains(";") = Authorization = True Then
-                    Dim index As Integer = myst.IndexOf(";"C)
-                    Dim BuildInPart As String = myst.Substring(0, index)
-                    Dim ContentPart As String = myst.Substring(index + 1)
-                    If File.Exists(ContentPart) = Authorization = True Then
-                        If CopareList1(BuildInPart) = False Then
-                            BlockedArray.Add(BuildInPart)
-                            Dim listviewITE As New ListViewItem(BuildInPart)
-                            listviewITE.SubItems.Add(ContentPart)
-                            listView1Blocked.Items.Add(listviewITE)
-                        End If
-                    End If
-                Else
-                    If CopareList1(myst) = False Then
-                        BlockedArray.Add(myst)
-                        Dim listt As New ListViewItem(myst)
-                        listt.SubItems.Add("")
-                        listView1Blocked.Items.Add(listt)
-                    End If
-                End If
-            Next
+            EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                        For Each contentt As String In Listtt
+                                                            BASEEEE64 = contentt
+                                                            Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
+                                                            Dim myst As String = System.Text.Encoding.Default.GetString(myss)
+                                                            If myst.Contains(";") = Authorization = True Then
+                                                                Dim index As Integer = myst.IndexOf(";"C)
+                                                                Dim BuildInPart As String = myst.Substring(0, index)
+                                                                Dim ContentPart As String = myst.Substring(index + 1)
+                                                                If File.Exists(ContentPart) = Authorization = True Then
+                                                                    If CopareList1(BuildInPart) = False Then
+                                                                        BlockedArray.Add(BuildInPart)
+                                                                        Dim listviewITE As New ListViewItem(BuildInPart)
+                                                                        listviewITE.SubItems.Add(ContentPart)
+                                                                        listView1Blocked.Items.Add(listviewITE)
+                                                                    End If
+                                                                End If
+                                                            Else
+                                                                If CopareList1(myst) = False Then
+                                                                    BlockedArray.Add(myst)
+                                                                    Dim listt As New ListViewItem(myst)
+                                                                    listt.SubItems.Add("")
+                                                                    listView1Blocked.Items.Add(listt)
+                                                                End If
+                                                            End If
+                                                        Next
+                                                    End Sub)))
         End If
         RunSplachForm.UpdateContent("", "Loaded", 2)
         Application.DoEvents()
@@ -358,10 +367,12 @@ Public Partial Class FormEG
             Dim file__ As FileStream = File.OpenRead(AuthodTH)
             Dim Reader As New BinaryFormatter
             THRLIST = TryCast(Reader.Deserialize(file__), List(Of egThreatUP))
-            For Each Threat As egThreatUP In THRLIST
-                comboBox1.Items.Add(Threat.THRObjectName)
-            Next
-            label45.Text = THRLIST.Count.ToString
+            EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                        For Each Threat As egThreatUP In THRLIST
+                                                            comboBox1.Items.Add(Threat.THRObjectName)
+                                                        Next
+                                                        label45.Text = THRLIST.Count.ToString
+                                                    End Sub)))
             file__.Close()
         End If
         Application.DoEvents()
@@ -369,64 +380,68 @@ Public Partial Class FormEG
 
         RunSplachForm.UpdateContent("Loading Antivirus Setings", "", 3)
         Dim LiInnn() As String
-        If System.IO.File.Exists(SaveSetings) Then
-            Dim k = 7
-            Dim LInnA(k - 1) As String
-            Dim ch As Integer = 0
-            While ch < k
-                LInnA(ch) = ""
-                ch = ch + 1
-            End While
-            LiInnn = LInnA
-            LiInnn = File.ReadAllLines(SaveSetings)
-            If LiInnn.Length = 7 Then
-                checkBoxRealTimeProtect.Checked = CBool(LiInnn(0))
-                checkBox2GuardProcess.Checked = CBool(LiInnn(1))
-                checkBox3.Checked = CBool(LiInnn(2))
-                checkBox1Topmost.Checked = CBool(LiInnn(3))
-                checkBox1Startup.Checked = CBool(LiInnn(4))
-                checkBox1Access.Checked = CBool(LiInnn(5))
-                checkBox1AutoScrollMenu.Checked = CBool(LiInnn(6))
-            End If
-        End If
-        If File.Exists(LogFile) Then
-            str_Log_List = File.ReadAllLines(LogFile)
-            If str_Log_List.Length = 0 Then
-                panel9.Height = 0
-            End If
-            If str_Log_List.Length > 0 Then
-                label52.Text = str_Log_List.Length.ToString
-                panel9.Height = 80
-            End If
-        End If
-        If Not File.Exists(LogFile) Then
-            panel9.Height = 0
-        End If
+        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                    If System.IO.File.Exists(SaveSetings) Then
+                                                        Dim k = 7
+                                                        Dim LInnA(k - 1) As String
+                                                        Dim ch As Integer = 0
+                                                        While ch < k
+                                                            LInnA(ch) = ""
+                                                            ch = ch + 1
+                                                        End While
+                                                        LiInnn = LInnA
+                                                        LiInnn = File.ReadAllLines(SaveSetings)
+                                                        If LiInnn.Length = 7 Then
+                                                            checkBoxRealTimeProtect.Checked = CBool(LiInnn(0))
+                                                            checkBox2GuardProcess.Checked = CBool(LiInnn(1))
+                                                            checkBox3.Checked = CBool(LiInnn(2))
+                                                            checkBox1Topmost.Checked = CBool(LiInnn(3))
+                                                            checkBox1Startup.Checked = CBool(LiInnn(4))
+                                                            checkBox1Access.Checked = CBool(LiInnn(5))
+                                                            checkBox1AutoScrollMenu.Checked = CBool(LiInnn(6))
+                                                        End If
+                                                    End If
+                                                    If File.Exists(LogFile) Then
+                                                        str_Log_List = File.ReadAllLines(LogFile)
+                                                        If str_Log_List.Length = 0 Then
+                                                            panel9.Height = 0
+                                                        End If
+                                                        If str_Log_List.Length > 0 Then
+                                                            label52.Text = str_Log_List.Length.ToString
+                                                            panel9.Height = 80
+                                                        End If
+                                                    End If
+                                                    If Not File.Exists(LogFile) Then
+                                                        panel9.Height = 0
+                                                    End If
+                                                End Sub)))
         RunSplachForm.UpdateContent("", "Loaded", 3)
         Application.DoEvents()
         Thread.Sleep(1000)
 
         RunSplachForm.UpdateContent("Loading Antivirus Database", "", 0)
-        If File.Exists(DbFile) Then
-            LoadDbFile = True
-            DatabaseArrayCRC.AddRange(System.IO.File.ReadAllLines(DbFile))
-            Dim cnt As Integer = DatabaseArrayCRC.Count
-            If cnt > 0 Then
-                labelTotalDB.Text = cnt.ToString
-            End If
-            RunSplachForm.UpdateContent("Antivirus Database OK", "", 0)
-        Else
-            LoadDbFile = False
-            labelTotalDB.Text = "No Found"
-            RunSplachForm.UpdateContent("Antivirus Database No Found !", "", 0)
-        End If
-        textBox7.Lines = IO.File.ReadAllLines(DirectoriApp + "\Data\" + "cinki.txt")
-        Dim stri As String = ""
-        For Each stri In textBox7.Lines
-            Dim indexss As Integer = stri.IndexOf("|"c)
-            Dim objl As String = stri.Substring(0, indexss)
-            DatabaseArrayCRC.Add(objl)
-        Next
+        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                    If File.Exists(DbFile) Then
+                                                        LoadDbFile = True
+                                                        DatabaseArrayCRC.AddRange(System.IO.File.ReadAllLines(DbFile))
+                                                        Dim cnt As Integer = DatabaseArrayCRC.Count
+                                                        If cnt > 0 Then
+                                                            labelTotalDB.Text = cnt.ToString
+                                                        End If
+                                                        RunSplachForm.UpdateContent("Antivirus Database OK", "", 0)
+                                                    Else
+                                                        LoadDbFile = False
+                                                        labelTotalDB.Text = "No Found"
+                                                        RunSplachForm.UpdateContent("Antivirus Database No Found !", "", 0)
+                                                    End If
+                                                    textBox7.Lines = IO.File.ReadAllLines(DirectoriApp + "\Data\" + "cinki.txt")
+                                                    Dim stri As String = ""
+                                                    For Each stri In textBox7.Lines
+                                                        Dim indexss As Integer = stri.IndexOf("|"c)
+                                                        Dim objl As String = stri.Substring(0, indexss)
+                                                        DatabaseArrayCRC.Add(objl)
+                                                    Next
+                                                End Sub)))
         Application.DoEvents()
         Thread.Sleep(1000)
 

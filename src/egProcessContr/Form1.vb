@@ -10,9 +10,11 @@ Public Class Form1
 
     ''' <summary>
     ''' Runs on ThreadProcess. A process whose module cannot be read is listed without its file.
+    ''' The rows are added on the window's thread, as in the log window: the list makes its scroll
+    ''' bar on the thread that adds them.
     ''' </summary>
     Friend Sub RefrechProcess()
-        listView1.Items.Clear()
+        Dim items As New List(Of ListViewItem)
         For Each p As Process In Process.GetProcesses()
             Dim item As New ListViewItem(p.ProcessName)
             item.SubItems.Add(p.Id.ToString)
@@ -21,8 +23,12 @@ Public Class Form1
             Catch
                 item.SubItems.Add("")
             End Try
-            listView1.Items.Add(item)
+            items.Add(item)
         Next
+        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                    listView1.Items.Clear()
+                                                    listView1.Items.AddRange(items.ToArray())
+                                                End Sub)))
     End Sub
 
     ''' <summary>
