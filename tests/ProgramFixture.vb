@@ -58,10 +58,6 @@ Public Class ProgramFixture
         ' Under Mono, Invoke runs on the calling thread until the window's first Load has returned and
         ' its handle is made; from then on it queues behind the Hide that Load queued.
         WaitUntil(Function() Window.InvokeRequired)
-        Dim deadline As DateTime = DateTime.Now.AddSeconds(5)
-        While Ui(Function() Window.Visible) AndAlso DateTime.Now < deadline
-            Thread.Sleep(50)
-        End While
         HiddenAtStart = Not Ui(Function() Window.Visible)
         StepsAtStart = RunSplachForm.StepStates.Select(Function(l) l.Text).ToArray()
         BalloonAtStart = If(Window.notifyIcon1.Visible, Window.notifyIcon1.BalloonTipText, "")
