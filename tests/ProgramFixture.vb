@@ -110,7 +110,10 @@ Public Class ProgramFixture
                 Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 While DateTime.Now < deadline
                     Try
-                        Dim shown As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso match(f))
+                        ' Under Mono a window is Visible, Modal and open while its Load still runs,
+                        ' before the thread that Load starts exists; InvokeRequired turns True once
+                        ' its first show, Load included, is done.
+                        Dim shown As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.InvokeRequired AndAlso match(f))
                         If shown IsNot Nothing Then
                             act(shown)
                             Return
