@@ -66,8 +66,10 @@ Public Class WindowTests
     <Fact>
     Public Sub MenuBarExpandsDragsTheWindowAndXHidesIt()
         ' Xvfb's pointer rests in the middle of the screen, over the content, which collapses the bar
-        ' when the window is shown under it; a user hovering the bar has the pointer elsewhere.
+        ' when the window is shown under it; a user hovering the bar has the pointer elsewhere. The
+        ' entries into the content that X still holds from the last test's panels are handled first.
         Ui(Sub() Cursor.Position = Point.Empty)
+        Ui(AddressOf Application.DoEvents)
         Raise(Window.selraTorS7AntivirusToolStripMenuItem, "Click")
         ' Auto Scroll Menu (loaded from the settings) expands the bar on hover; the content restores it.
         Raise(Window.panel1, "MouseEnter")
