@@ -69,7 +69,9 @@ Public Class ScanTests
         DriverSert = True
         threadDriver = New Thread(AddressOf Window.ColbackDriver)
         threadDriver.Start()
-        WaitUntil(Function() IgnoredDriver.Contains(drive))
+        ' The decline adds the drive, then sets DriverSert back to True to go on watching, so the
+        ' watch is stopped only after that.
+        WaitUntil(Function() IgnoredDriver.Contains(drive) AndAlso DriverSert)
         DriverSert = False
         threadDriver.Join()
         Assert.Equal("Ignored 1", Window.label35.Text)
