@@ -177,6 +177,8 @@ Public Class ScanTests
                              End Sub)
                End Sub)
         Raise(Window.linkLabel2, "Click")
+        ' Rows that are ready only once the window is closed end its thread quietly.
+        LogForm1.LoadLogLines()
         Assert.False(File.Exists(logged))
         Assert.True(File.Exists(kept))
         Dim lines As String() = File.ReadAllLines(LogFile)

@@ -69,6 +69,8 @@ Public Class ToolTests
         Dim shown As Func(Of Boolean) = CloseWhenShown(Of egProcessContr.Form1)()
         Raise(Window.KillProcToolStripMenuItem, "Click")
         Assert.True(shown())
+        ' Rows that are ready only once the tool is closed end its thread quietly.
+        Form1Proc.RefrechProcess()
     End Sub
 
     <Fact>
@@ -97,9 +99,16 @@ Public Class ToolTests
         Window.EndInvoke(closed)
         Assert.False(temporary.Any(Function(t) File.Exists(t) OrElse Directory.Exists(Path.GetDirectoryName(t))))
         Assert.False(File.Exists(trashed))
-        Dim shown As Func(Of Boolean) = CloseWhenShown(Of FormCleaner)()
+        ' Opened from the tray and closed as it starts, the cleaner goes on cleaning.
+        Dim late As String = NewFile("xdg/Temp/late", "late.tmp", "x")
+        IO.File.SetAttributes(late, FileAttributes.ReadOnly)
+        Answer(Function(f) TypeOf f Is FormCleaner, Sub(f) OnForm(f, Sub()
+                                                                      CType(f, FormCleaner).button1CL.PerformClick()
+                                                                      f.Close()
+                                                                  End Sub))
         Raise(Window.deleteFileToolStripMenuItem1, "Click")
-        Assert.True(shown())
+        RalviVan.RalviVan.thread1.Join()
+        Assert.False(File.Exists(late))
     End Sub
 
     <Fact>

@@ -28,6 +28,9 @@ Public Class Form1Log
         ' The rows are added on the window's thread: the list lays itself out as they come, and the
         ' window's thread walks its controls as it shows the window. BeginInvoke always queues them
         ' there; under Mono, Invoke runs them here while the window's first Load is still going on.
+        ' Mono destroys the handle of a window that is closed; one closed before its rows are ready
+        ' gets them at its next open.
+        If Not IsHandleCreated Then Return
         EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                     listView1.Items.Clear()
                                                     For Each line As String In lines

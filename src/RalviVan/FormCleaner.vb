@@ -9,6 +9,14 @@ Sub PreInitialize()
 End Sub
 
     ''' <summary>
+    ''' The clean's changes to the window are made on the window's thread while it is open. Mono
+    ''' destroys its handle once it is closed; the clean then goes on and makes them here.
+    ''' </summary>
+    Private Overloads Sub Invoke(changes As MethodInvoker)
+        If IsHandleCreated Then MyBase.Invoke(changes) Else changes()
+    End Sub
+
+    ''' <summary>
     ''' True when any one of Archive, ReadOnly, Hidden or System is set. A file with none of these
     ''' is never collected.
     ''' </summary>

@@ -25,6 +25,9 @@ Public Class Form1
             End Try
             items.Add(item)
         Next
+        ' Mono destroys the handle of a tool that is closed; one closed before its rows are ready
+        ' gets them at its next open.
+        If Not IsHandleCreated Then Return
         EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                     listView1.Items.Clear()
                                                     listView1.Items.AddRange(items.ToArray())
