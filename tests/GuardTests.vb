@@ -150,10 +150,28 @@ Public Class GuardTests
                Window.AddInList(True, False, "keeper", "/opt/keeper")
                Window.checkBox1Topmost.Checked = True
            End Sub)
+        ' The exit's balloon closes the one before it, which the window's thread paints, so that
+        ' thread shows it. Mono keeps the last balloon in its theme until the icon is hidden.
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+        Dim theme As Object = GetType(Form).Assembly.GetType("System.Windows.Forms.ThemeEngine").GetProperty("Current", flags).GetValue(Nothing)
+        Dim balloonField As Reflection.FieldInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.ThemeWin32Classic").GetField("balloon_window", flags)
+        Dim balloonThread As String = "not shown"
+        Dim watcher As New Threading.Thread(
+            Sub()
+                Dim balloon As Form = Nothing
+                While balloon Is Nothing OrElse balloon.Text <> "Antivirus Stoped !"
+                    Threading.Thread.Sleep(20)
+                    balloon = CType(balloonField.GetValue(theme), Form)
+                End While
+                balloonThread = If(Ui(Function() balloon.InvokeRequired), "another", "the window's")
+            End Sub)
+        watcher.IsBackground = True
+        watcher.Start()
         ' The program ends itself by its name, App.
         Dim program As Process = StartProgram("App")
         Raise(Window.exitToolStripMenuItem, "Click")
         Assert.True(program.WaitForExit(5000))
+        Assert.Equal("the window's", balloonThread)
         Assert.Equal({"", "Stoped", "Saved", "Saved", "Exit"}, RunSplachForm.StepStates.Select(Function(l) l.Text).ToArray())
         Dim decode As Func(Of String, String) = Function(line) Text.Encoding.Default.GetString(Convert.FromBase64String(line))
         Assert.Contains("keeper;/opt/keeper", File.ReadAllLines(AuthodDt).Select(decode))

@@ -695,7 +695,9 @@ Partial Public Class FormEG
         notifyIcon1.BalloonTipTitle = "Windows Antivirus Light 2015"
         notifyIcon1.BalloonTipText = "Antivirus Stoped !"
         notifyIcon1.Text = "Windows Antivirus Light"
-        notifyIcon1.ShowBalloonTip(500)
+        ' A new balloon closes the one before, which the window's thread may be painting, so that
+        ' thread shows it.
+        Invoke(New MethodInvoker(Sub() notifyIcon1.ShowBalloonTip(500)))
         Application.DoEvents()
         Thread.Sleep(1000)
         RunSplachForm.UpdateContent("", "Stoped", 1)
