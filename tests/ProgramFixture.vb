@@ -157,6 +157,13 @@ Public Class ProgramFixture
         Return file
     End Function
 
+    ''' <summary>A read-only file, which the scans and the cleaner collect.</summary>
+    Public Shared Function ReadOnlyFile(folder As String, name As String, content As String) As String
+        Dim file As String = NewFile(folder, name, content)
+        IO.File.SetAttributes(file, FileAttributes.ReadOnly)
+        Return file
+    End Function
+
     Public Const Eicar As String = "X5O!P%@AP[4\PZX54(P^)7CC)7}$EICAR-STANDARD-ANTIVIRUS-TEST-FILE!$H+H*"
 
     Public Shared Function StartProcess(file As String, args As String) As Process

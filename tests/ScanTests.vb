@@ -8,12 +8,6 @@ Imports Microsoft.Win32
 <Collection("Program")>
 Public Class ScanTests
 
-    Private Shared Function ReadOnlyFile(folder As String, name As String, content As String) As String
-        Dim file As String = NewFile(folder, name, content)
-        IO.File.SetAttributes(file, FileAttributes.ReadOnly)
-        Return file
-    End Function
-
     Private Shared Sub WaitForScan()
         WaitUntil(Function() Not AnalyzeStarted AndAlso Not threadAnalyzer.IsAlive, 120)
     End Sub

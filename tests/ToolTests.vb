@@ -100,8 +100,7 @@ Public Class ToolTests
         Assert.False(temporary.Any(Function(t) File.Exists(t) OrElse Directory.Exists(Path.GetDirectoryName(t))))
         Assert.False(File.Exists(trashed))
         ' Opened from the tray and closed as it starts, the cleaner goes on cleaning.
-        Dim late As String = NewFile("xdg/Temp/late", "late.tmp", "x")
-        IO.File.SetAttributes(late, FileAttributes.ReadOnly)
+        Dim late As String = ReadOnlyFile("xdg/Temp/late", "late.tmp", "x")
         Answer(Function(f) TypeOf f Is FormCleaner, Sub(f) OnForm(f, Sub()
                                                                       CType(f, FormCleaner).button1CL.PerformClick()
                                                                       f.Close()
