@@ -82,6 +82,14 @@ Public Class ProgramFixture
         Return CType(GetType(ListView).GetField("v_scroll", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(list), Control)
     End Function
 
+    ''' <summary>
+    ''' How many threads have a message queue of Mono's X11 driver. A thread gets one when it first
+    ''' reads X's events, as DoEvents does, or makes a window.
+    ''' </summary>
+    Public Shared Function MessageQueues() As Integer
+        Return CType(GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("MessageQueues", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Hashtable).Count
+    End Function
+
     Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 30)
         Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
         While Not condition()

@@ -24,8 +24,11 @@ Public Class ScanTests
         Dim folder As String = Path.GetDirectoryName(eicarFile)
         Ui(Sub() Window.folderBrowserDialog1.SelectedPath = folder)
         AnswerSystemDialog(DialogResult.OK)
+        Dim queues As Integer = MessageQueues()
         Raise(Window.linkLabel1Custom, "Click")
         WaitForScan()
+        ' The scan's thread read none of X's events.
+        Assert.Equal(queues, MessageQueues())
         Assert.Equal(folder, CustomDirfaye)
         Assert.Equal("Found !", Window.label51.Text)
         Assert.Equal(38, Window.panel11.Height)
@@ -112,6 +115,7 @@ Public Class ScanTests
                                            .THRRegistry = {"HKEY_CURRENT_USER\Software\SecurityTestThreat"}, .THRProcess = {"thrproc"}}
         THRLIST.Add(threat)
         Ui(Sub() Window.panel11.Height = 0)
+        Dim queues As Integer = MessageQueues()
         Raise(Window.linkLabel4FastScan, "Click")
         ThreadThreats.Join()
         THRLIST.Remove(threat)
@@ -130,6 +134,8 @@ Public Class ScanTests
            End Sub)
         Raise(Window.button1DelThr, "Click")
         WaitUntil(Function() Rows().Length = 0)
+        ' Neither the scan's thread nor the delete's read X's events.
+        Assert.Equal(queues, MessageQueues())
         Assert.False(File.Exists(threatFile))
         Assert.False(Directory.Exists(threatDir))
         Assert.Null(Registry.CurrentUser.OpenSubKey("Software\SecurityTestThreat"))

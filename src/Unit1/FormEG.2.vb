@@ -63,7 +63,8 @@ Partial Public Class FormEG
         ' the window's thread uses as it paints the label, so that thread sets the texts and the
         ' progress bar of a scan.
         Invoke(New MethodInvoker(Sub() label38.Text = ""))
-        Application.DoEvents()
+        ' No DoEvents on the threads of the scans and of the delete: under Mono it handles the
+        ' window's X events on the calling thread, and throws when the window's thread repaints.
         'Go to analyze files detected and fill into list the threats detected
         EnumDirektories(SmartDirectory, True)
         ' A timer belongs to the thread that switches it on, and a change of a panel's controls lays
@@ -516,12 +517,10 @@ Partial Public Class FormEG
                         DMRRemoveForce(itemThrat.SubItems(2).Text)
                     End If
                 End If
-                Application.DoEvents()
                 'Delete detected Registry
                 If itemThrat.Text = "Registry" Then
                     EnumDetectedRegistry(itemThrat.SubItems(2).Text, itemThrat)
                 End If
-                Application.DoEvents()
                 'Delete detected Directory
                 If itemThrat.Text = "Directory" Then
                     EnumDetectedDirectory(itemThrat.SubItems(2).Text, itemThrat)

@@ -36,7 +36,6 @@ Partial Public Class FormEG
             ThreatRegistry = t.THRRegistry
             ThreatProcess = t.THRProcess
 
-            Application.DoEvents()
             ' As in Searching, the window's thread sets the texts and the progress bar. With a
             ' String operand, + converts the label text to Double and adds numerically, so "3" + 1
             ' gives "4". This counter relies on the reset to "0" at the end of the previous scan.
@@ -250,7 +249,6 @@ Partial Public Class FormEG
                                          label42.Text = progressBar1.Value.ToString() & " %"
                                      End Sub))
         Next
-        Application.DoEvents()
         ScanStopwatch.Stop()
         ScanStopwatch.Reset()
         ' As in Searching, the window's thread switches the timer off, makes the changes that

@@ -551,7 +551,6 @@ Public Partial Class FormEG
 
                         Dim VirusDataBase As String
                         VirusDataBase = FileHasher.GetMD5(myFiles.FullName)
-                        Application.DoEvents()
                         If Not String.IsNullOrEmpty(VirusDataBase) Then
                             Dim If__Virus As Integer = DatabaseArrayCRC.IndexOf(VirusDataBase)
                             If If__Virus >= 0 Then
@@ -567,7 +566,6 @@ Public Partial Class FormEG
 
                         If DetecedFilesArray.Count > 0 Then
                             If panel11.Height < 38 Then
-                                Application.DoEvents()
 
                                 Dim ii As Integer
                                 Const HEIGHT___ As Integer = 38
