@@ -11,9 +11,13 @@ Public Class Form1Log
         InitializeComponent()
     End Sub
 
+    ''' <summary>A control made on the window's thread at its first open, for LogThread's rows.</summary>
+    Private ReadOnly WindowThread As New Control
+
     Friend Sub Form1Log_Load(sender As Object, e As EventArgs)
         LoadLog.dir = New DirectoryInfo(Path.GetDirectoryName(Application.ExecutablePath))
         LoadLog.LogFile = LoadLog.dir.FullName + "\" + "LogDetected.txt"
+        WindowThread.CreateControl()
         LoadLog.LogThread = New Thread(AddressOf LoadLogLines)
         LoadLog.LogThread.IsBackground = True
         LoadLog.LogThread.Start()
@@ -26,17 +30,15 @@ Public Class Form1Log
         LoadLog.LoadLogFile = File.Exists(LoadLog.LogFile)
         Dim lines As String() = If(LoadLog.LoadLogFile, File.ReadAllLines(LoadLog.LogFile), New String() {})
         ' The rows are added on the window's thread: the list lays itself out as they come, and the
-        ' window's thread walks its controls as it shows the window. BeginInvoke always queues them
-        ' there; under Mono, Invoke runs them here while the window's first Load is still going on.
-        ' Mono destroys the handle of a window that is closed; one closed before its rows are ready
-        ' gets them at its next open.
-        If Not IsHandleCreated Then Return
-        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+        ' window's thread walks its controls as it shows the window. They go through a control made
+        ' there, whose handle lives on: Mono destroys the window's own handle when it is closed, and
+        ' rows handed to it then throw or never come. A closed window takes them with no handle.
+        WindowThread.Invoke(New MethodInvoker(Sub()
                                                     listView1.Items.Clear()
                                                     For Each line As String In lines
                                                         listView1.Items.Add(line)
                                                     Next
-                                                End Sub)))
+                                                End Sub))
     End Sub
 
     ''' <summary>

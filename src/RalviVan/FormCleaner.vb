@@ -9,11 +9,15 @@ Sub PreInitialize()
 End Sub
 
     ''' <summary>
-    ''' The clean's changes to the window are made on the window's thread while it is open. Mono
-    ''' destroys its handle once it is closed; the clean then goes on and makes them here.
+    ''' The clean's changes to the window are made on the window's thread, through a control made
+    ''' there whose handle lives on. Mono destroys the window's own handle once it is closed, and
+    ''' a change handed to it then throws or never runs; closed, the window takes them with no
+    ''' handle.
     ''' </summary>
+    Private ReadOnly WindowThread As New Control
+
     Private Overloads Sub Invoke(changes As MethodInvoker)
-        If IsHandleCreated Then MyBase.Invoke(changes) Else changes()
+        WindowThread.Invoke(changes)
     End Sub
 
     ''' <summary>
@@ -254,6 +258,7 @@ End Sub
     Sub button1CL_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' A background thread does not keep the process alive after the form is gone. StartClean
         ' is reset here and set only once files are found.
+        WindowThread.CreateControl()
         RalviVan.thread1 = New Thread(AddressOf CalculateFiles)
         RalviVan.thread1.IsBackground = True
         RalviVan.StartClean = False

@@ -25,13 +25,12 @@ Public Class Form1
             End Try
             items.Add(item)
         Next
-        ' Mono destroys the handle of a tool that is closed; one closed before its rows are ready
-        ' gets them at its next open.
-        If Not IsHandleCreated Then Return
-        EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+        ' Mono destroys the handle of a tool that is closed, and rows handed to it then throw or never
+        ' come; a closed tool takes them with no handle.
+        WindowThread.Invoke(New MethodInvoker(Sub()
                                                     listView1.Items.Clear()
                                                     listView1.Items.AddRange(items.ToArray())
-                                                End Sub)))
+                                                End Sub))
     End Sub
 
     ''' <summary>
@@ -54,7 +53,11 @@ Public Class Form1
         Next
     End Sub
 
+    ''' <summary>A control made on the window's thread at its first open, for ThreadProcess's rows.</summary>
+    Private ReadOnly WindowThread As New Control
+
     Friend Sub Form1_Load(sender As Object, e As EventArgs)
+        WindowThread.CreateControl()
         egProcessContr.ThreadProcess = New Threading.Thread(AddressOf RefrechProcess)
         egProcessContr.ThreadProcess.IsBackground = True
         egProcessContr.ThreadProcess.Start()
