@@ -111,6 +111,14 @@ Public Class GuardTests
         Assert.DoesNotContain("gamma", Names(Window.listView1Blocked))
         Check(Window.listView1Blocked)
         Check(Window.listView1Authorizated)
+        ' A list saved empty leaves no file to bring its old names back.
+        Ui(Sub()
+               Dim rows As ListViewItem() = Window.listView1Authorizated.Items.Cast(Of ListViewItem)().ToArray()
+               Window.listView1Authorizated.Items.Clear()
+               Window.SaveGuard()
+               Window.listView1Authorizated.Items.AddRange(rows)
+           End Sub)
+        Assert.False(File.Exists(AuthodDt))
     End Sub
 
     <Fact>

@@ -44,6 +44,9 @@ Public Class ProgramFixture
             Call New BinaryFormatter().Serialize(db, New List(Of egThreatUP) From {saved})
         End Using
         File.WriteAllLines(Path.Combine(ProgramDir, "Data/settings.dll"), {"False", "False", "True", "False", "False", "False", "True"})
+        ' Signatures after a blank line, as an edit can save them.
+        Dim signatures As String = Path.Combine(ProgramDir, "Data/cinki.txt")
+        File.WriteAllLines(signatures, {""}.Concat(File.ReadAllLines(signatures).Where(Function(l) l <> "")))
         ' The new-drive prompt of the start is answered in its own test.
         For Each d As DriveInfo In DriveInfo.GetDrives()
             IgnoredDriver.Add(d.Name)

@@ -18,7 +18,8 @@ Public Class ScanTests
 
     <Fact>
     Public Sub CustomScanFindsTheEicarFileListsLogsAndDeletesIt()
-        Dim eicarFile As String = ReadOnlyFile("custom", "eicar.com", Eicar)
+        ' Read-only and, by its name, hidden.
+        Dim eicarFile As String = ReadOnlyFile("custom", ".eicar.com", Eicar)
         ReadOnlyFile("custom", "clean.com", "a clean program")
         ReadOnlyFile("custom/sub", "clean.exe", "another clean program")
         Dim folder As String = Path.GetDirectoryName(eicarFile)
@@ -43,6 +44,8 @@ Public Class ScanTests
         Raise(Window.button1DelThr, "Click")
         WaitUntil(Function() Rows().Length = 0 AndAlso Window.label25.Text = "0")
         Assert.False(File.Exists(eicarFile))
+        ' With no threat left, no log lists it.
+        WaitUntil(Function() Not File.Exists(LogFile))
     End Sub
 
     <Fact>
@@ -56,6 +59,10 @@ Public Class ScanTests
         Assert.Equal("No Detected", Window.label51.Text)
         Assert.Equal(0, DetecedFilesArray.Count)
         Assert.Equal("0", Window.label10Found.Text)
+        ' Once the scan is done, Scan PC from Home opens the scan page again.
+        Raise(Window.linkLabel4Home, "Click")
+        Raise(Window.linkLabel2Smart, "Click")
+        Assert.True(Ui(Function() Window.panel14.Visible AndAlso Not Window.panel13.Visible))
     End Sub
 
     <Fact>
@@ -105,7 +112,8 @@ Public Class ScanTests
         Dim threatFile As String = NewFile("heuristic", "dropper.exe", "x")
         Dim threatDir As String = Path.GetDirectoryName(NewFile("heuristic/folder", "payload.dll", "y"))
         Registry.CurrentUser.CreateSubKey("Software\SecurityTestThreat").Close()
-        Dim program As String = Path.Combine(Scratch, "thrproc")
+        ' A path long enough that the tray's text cuts it.
+        Dim program As String = Path.Combine(Path.GetDirectoryName(NewFile("heuristic/a program folder with quite a long name", "readme", "")), "thrproc")
         File.Copy("/bin/sleep", program, True)
         Dim running As Process = StartProcess(program, "60")
         ' Process.Start returns before the new process runs the program, and until then it is not

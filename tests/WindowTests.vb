@@ -16,7 +16,7 @@ Public Class WindowTests
         Assert.Equal({"Show Antivirus", "Protect Process", "Authorizated Process", "Process", "System Cleaner", "Exit"}, Window.contextMenuStrip1.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
         ' The signature database, the signature file, the threat database and the settings.
         Assert.Equal("1", Window.labelTotalDB.Text)
-        Assert.Equal("44d88612fea8a8f36de82e1278abb02f|EICAR-Test-File", Window.textBox7.Lines(0))
+        Assert.Contains("44d88612fea8a8f36de82e1278abb02f|EICAR-Test-File", Window.textBox7.Lines)
         Assert.Contains("44d88612fea8a8f36de82e1278abb02f", DatabaseArrayCRC.Cast(Of String)())
         Assert.Equal("Saved.Threat", Window.comboBox1.Items(0))
         Assert.True(Window.checkBox3.Checked)

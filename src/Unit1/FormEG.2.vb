@@ -180,13 +180,12 @@ Partial Public Class FormEG
 #Region "StopScan click"
     Friend Sub button1StopScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            ' ThreadState is a flag set. This comparison matches only a thread whose state is
-            ' exactly Background. Any exception from these checks is ignored, so the UI reset
-            ' below always runs.
-            If threadAnalyzer.ThreadState = System.Threading.ThreadState.Background Then
+            ' A scan's thread that still runs is aborted, whether it is working or waiting. Any
+            ' exception from these checks is ignored, so the UI reset below always runs.
+            If threadAnalyzer.IsAlive Then
                 threadAnalyzer.Abort()
             End If
-            If ThreadThreats.ThreadState = System.Threading.ThreadState.Background Then
+            If ThreadThreats.IsAlive Then
                 ThreadThreats.Abort()
             End If
         Catch
@@ -319,7 +318,7 @@ Partial Public Class FormEG
         Dim registryKey2 As Microsoft.Win32.RegistryKey
         ' The subkey must exist. Otherwise OpenSubKey returns Nothing and SetAccessControl below
         ' throws.
-        registryKey2 = TRKey.OpenSubKey(openkey, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.ReadPermissions)
+        registryKey2 = TRKey.OpenSubKey(openkey, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.ReadPermissions Or System.Security.AccessControl.RegistryRights.ChangePermissions)
         If authorizeAccess = bv Then
             Dim rule As New System.Security.AccessControl.RegistryAccessRule("System", System.Security.AccessControl.RegistryRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
             Dim sec As New System.Security.AccessControl.RegistrySecurity
@@ -337,11 +336,12 @@ Partial Public Class FormEG
             sec.AddAccessRule(rule)
             registryKey2.SetAccessControl(sec)
         End If
+        registryKey2.Close()
     End Sub
 #End Region
 #Region "unregister DLL"
     ''' <summary>
-    ''' Errors starting the process are ignored, and the call does not wait for it to finish.
+    ''' Errors starting the process are ignored; the call waits for it to finish.
     ''' </summary>
     Friend Sub UnregisterDll(ByVal fname As String, ByVal arg As String)
         Try
@@ -349,6 +349,7 @@ Partial Public Class FormEG
             unregisterDll.StartInfo.FileName = fname
             unregisterDll.StartInfo.Arguments = arg
             unregisterDll.Start()
+            unregisterDll.WaitForExit()
         Catch ex As Exception
         End Try
     End Sub
@@ -452,6 +453,7 @@ Partial Public Class FormEG
                 registryKeyString = valueString
                 registryKey = rootKey.OpenSubKey(regKey, True)
                 registryKey.DeleteValue(registryKeyString)
+                registryKey.Close()
                 Invoke(New MethodInvoker(AddressOf itemReg.Remove))
             Catch ex As Exception
             End Try
@@ -484,6 +486,7 @@ Partial Public Class FormEG
                     Catch
                     End Try
                 End Try
+                registryKey1.Close()
             End If
         End If
         ' A key directly under the hive has no parent to open, so it is deleted from the root key
@@ -504,7 +507,8 @@ Partial Public Class FormEG
     Friend Sub DeleteAllDetectedInList()
         Dim bv As Boolean = True
         'Enumerate detected files in listview and delete if exists
-        SmartEnum = listViewThrats.CheckedItems.GetEnumerator
+        ' The window's thread reads the checked rows, which it removes as their threats go.
+        SmartEnum = CType(Invoke(New Func(Of ListViewItem())(Function() listViewThrats.CheckedItems.Cast(Of ListViewItem)().ToArray())), ListViewItem()).GetEnumerator
         Try
             While SmartEnum.MoveNext = True
                 Dim itemThrat = TryCast(SmartEnum.Current, ListViewItem)
@@ -531,13 +535,12 @@ Partial Public Class FormEG
             End While
         Catch
         End Try
-        ' The log is rebuilt only from the rows still listed. If the list is empty, the existing
-        ' log is left untouched.
-        If listViewThrats.Items.Count > 0 Then
-            If System.IO.File.Exists(LogFile) Then
-                System.IO.File.Delete(LogFile)
-                panel9.Height = 0
-            End If
+        ' The log is rebuilt from the rows still listed, on the window's thread, which owns the
+        ' list and the log's panel. If the list is empty, no log is left.
+        Invoke(New MethodInvoker(Sub()
+        If System.IO.File.Exists(LogFile) Then
+            System.IO.File.Delete(LogFile)
+            panel9.Height = 0
         End If
         If listViewThrats.Items.Count > 0 Then
             For Each itemTh As ListViewItem In listViewThrats.Items
@@ -550,6 +553,7 @@ Partial Public Class FormEG
                 panel9.Height = 80
             End If
         End If
+                                 End Sub))
         ' The restart prompt is shown once per pass, and the flag is then cleared for the next
         ' one.
         If RedemareWindows = bv Then
@@ -574,17 +578,19 @@ Partial Public Class FormEG
             panel14.Visible = True
             linkLabel3_Click(sender, e)
         End If
-        If threadAnalyzer.ThreadState = System.Threading.ThreadState.Aborted Then
+        ' ThreadState is a flag set, and a started scan's thread is a background one, so its
+        ' states are tested as flags.
+        If threadAnalyzer.ThreadState.HasFlag(System.Threading.ThreadState.Aborted) Then
             panel13.Visible = False
             panel14.Visible = True
             linkLabel3_Click(sender, e)
         End If
-        If threadAnalyzer.ThreadState = System.Threading.ThreadState.Stopped Then
+        If threadAnalyzer.ThreadState.HasFlag(System.Threading.ThreadState.Stopped) Then
             panel13.Visible = False
             panel14.Visible = True
             linkLabel3_Click(sender, e)
         End If
-        If threadAnalyzer.ThreadState = System.Threading.ThreadState.Background Then
+        If threadAnalyzer.IsAlive Then
             panel13.Visible = False
             panel14.Visible = True
         End If

@@ -115,12 +115,14 @@ Partial Public Class FormEG
                 arrayautorizated.Add(Name)
                 Dim fInfo As FileInfo = New FileInfo(FL)
                 Try
-                    ' Deleting the subkey named after the bare file name lifts the block for every
-                    ' executable with that name, in any folder. The exception when no such subkey
-                    ' exists (or when HKLM cannot be written) is swallowed, so authorizing a
-                    ' never-blocked program still adds it to the list.
-                    Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options", True)
-                    regKey.DeleteSubKeyTree(fInfo.Name)
+                    ' Deleting the Debugger value of the subkey named after the bare file name lifts
+                    ' the block for every executable with that name, in any folder; the subkey's
+                    ' other options stay. The exception when no such subkey or value exists (or
+                    ' when HKLM cannot be written) is swallowed, so authorizing a never-blocked
+                    ' program still adds it to the list.
+                    Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options\" & fInfo.Name, True)
+                    regKey.DeleteValue("Debugger")
+                    regKey.Close()
                 Catch
                 End Try
 
@@ -151,6 +153,8 @@ Partial Public Class FormEG
                     Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options", RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
                     Dim subKey As RegistryKey = regKey.CreateSubKey(fInfo.Name)
                     subKey.SetValue("Debugger", "rundll32.exe -d")
+                    subKey.Close()
+                    regKey.Close()
                 Catch
                 End Try
 
@@ -353,6 +357,7 @@ Partial Public Class FormEG
         Dim point1 As New Point(0, Panel1Guard.Height + 1)
         Dim new_brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(point, point1, Color.Crimson, Color.Black)
         e.Graphics.FillRectangle(new_brush, New Rectangle(0, 0, Panel1Guard.Width + 20, Panel1Guard.Height + 20))
+        new_brush.Dispose()
     End Sub
 
 
@@ -509,6 +514,8 @@ Partial Public Class FormEG
                     Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options", RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
                     Dim subKey As RegistryKey = regKey.CreateSubKey(fInfo.Name)
                     subKey.SetValue("Debugger", "rundll32.exe -d")
+                    subKey.Close()
+                    regKey.Close()
                 Catch
                 End Try
             End If
@@ -518,8 +525,8 @@ Partial Public Class FormEG
     End Sub
 
     Friend Sub button2Authorizer_Click(sender As Object, e As EventArgs)
-        ' Same as button1Block_Click in the other direction: the Debugger subkey is deleted and a
-        ' missing subkey is ignored.
+        ' Same as button1Block_Click in the other direction: the Debugger value is deleted and a
+        ' missing subkey or value is ignored.
         For Each l As ListViewItem In listView1Blocked.CheckedItems
             BlockedArray.Remove(l.Text)
             If Not CopareList2(l.Text) = True Then
@@ -532,8 +539,9 @@ Partial Public Class FormEG
                 Try
 
                     Dim fInfo As FileInfo = New FileInfo(l.SubItems(1).Text)
-                    Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options", True)
-                    regKey.DeleteSubKeyTree(fInfo.Name)
+                    Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Image File Execution Options\" & fInfo.Name, True)
+                    regKey.DeleteValue("Debugger")
+                    regKey.Close()
 
                 Catch
                 End Try
@@ -573,7 +581,7 @@ Partial Public Class FormEG
                             Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(p.MainModule.FileName)
                             If Not fv.CompanyName = "Microsoft Corporation" Then
                                 If Not arrayautorizated.Contains(p.ProcessName) Then
-                                    AddInList(False, True, p.MainModule.ModuleName, p.MainModule.FileName)
+                                    AddInList(False, True, p.ProcessName, p.MainModule.FileName)
                                     p.Kill()
                                     If BlockedArray.IndexOf(p.ProcessName) > -1 Then p.Kill()
                                 End If
@@ -597,8 +605,14 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Sub SaveGuard()
 
-        ' The authorized file is rewritten only when there is at least one entry; with none, the
-        ' previous file stays.
+        ' As the blocked file below, the authorized file is deleted when there is no entry, and
+        ' rewritten when there is at least one.
+        If listView1Authorizated.Items.Count = 0 Then
+            Try
+                File.Delete(AuthodDt)
+            Catch
+            End Try
+        End If
         If listView1Authorizated.Items.Count > 0 Then
             Try
                 ' Each save starts a new file. Lines are appended one stream at a time, so an
@@ -677,32 +691,39 @@ Partial Public Class FormEG
     End Sub
 
     ''' <summary>
-    ''' Runs on a background thread while the UI thread sits in RunSplachForm.ShowDialog. The final
-    ''' Close ends that dialog and lets the exit handler continue.
+    ''' Runs on a background thread while the UI thread sits in RunSplachForm.ShowDialog, which
+    ''' makes the changes to the window, its timers and its icon. The final Close ends that dialog
+    ''' and lets the exit handler continue.
     ''' </summary>
     Friend Sub ShutDownAntivirus()
         RunSplachForm.UpdateContent("Stoping Protection", "", 1)
         ' The guard, timers and watcher are stopped before saving so no prompt or block changes
         ' the lists while they are written.
         GuardProtectProcess = False
-        timer2.Enabled = False
-        timer3.Enabled = False
+        ' The timers belong to the window's thread, which switches them off.
+        Invoke(New MethodInvoker(Sub()
+                                     timer2.Enabled = False
+                                     timer3.Enabled = False
+                                 End Sub))
         threadDriver.Abort()
         WatchScan.StopWatcher()
         Application.DoEvents()
         Thread.Sleep(1000)
-        notifyIcon1.BalloonTipIcon = ToolTipIcon.Info
-        notifyIcon1.BalloonTipTitle = "Windows Antivirus Light 2015"
-        notifyIcon1.BalloonTipText = "Antivirus Stoped !"
-        notifyIcon1.Text = "Windows Antivirus Light"
         ' A new balloon closes the one before, which the window's thread may be painting, so that
-        ' thread shows it.
-        Invoke(New MethodInvoker(Sub() notifyIcon1.ShowBalloonTip(500)))
+        ' thread sets the icon's texts and shows it.
+        Invoke(New MethodInvoker(Sub()
+                                     notifyIcon1.BalloonTipIcon = ToolTipIcon.Info
+                                     notifyIcon1.BalloonTipTitle = "Windows Antivirus Light 2015"
+                                     notifyIcon1.BalloonTipText = "Antivirus Stoped !"
+                                     notifyIcon1.Text = "Windows Antivirus Light"
+                                     notifyIcon1.ShowBalloonTip(500)
+                                 End Sub))
         Application.DoEvents()
         Thread.Sleep(1000)
         RunSplachForm.UpdateContent("", "Stoped", 1)
         RunSplachForm.UpdateContent("Saving List...", "", 2)
-        SaveGuard()
+        ' The lists are read on the window's thread, which owns them.
+        Invoke(New MethodInvoker(AddressOf SaveGuard))
         Application.DoEvents()
         Thread.Sleep(1000)
         RunSplachForm.UpdateContent("", "Saved", 2)

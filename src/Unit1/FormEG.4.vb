@@ -57,15 +57,19 @@ Partial Public Class FormEG
 
                                 notifyIcon1.BalloonTipIcon = ToolTipIcon.Warning
                                 notifyIcon1.BalloonTipTitle = "Detected Process"
-                                ' If reading MainModule or calling Kill throws, the inner Catch
-                                ' drops only this process and moves on to the next one.
-                                notifyIcon1.Text = "Killing threat " & oneProcess.ProcessName & _
-                                    Environment.NewLine & oneProcess.MainModule.FileName
+                                ' The tray text holds at most 63 characters. If reading MainModule
+                                ' throws, the process is still killed, and the inner Catch then
+                                ' moves on to the next one.
+                                Try
+                                    notifyIcon1.Text = Strings.Left("Killing threat " & oneProcess.ProcessName & _
+                                        Environment.NewLine & oneProcess.MainModule.FileName, 63)
 
-                                ' A new balloon closes the one before, which the window's thread
-                                ' may be closing at the same time, so that thread shows it.
-                                Invoke(New MethodInvoker(Sub() notifyIcon1.ShowBalloonTip(100)))
-                                oneProcess.Kill()
+                                    ' A new balloon closes the one before, which the window's thread
+                                    ' may be closing at the same time, so that thread shows it.
+                                    Invoke(New MethodInvoker(Sub() notifyIcon1.ShowBalloonTip(100)))
+                                Finally
+                                    oneProcess.Kill()
+                                End Try
                             End If
                         Catch
                         End Try
@@ -201,6 +205,7 @@ Partial Public Class FormEG
 
                     If foundKey IsNot Nothing Then
                         DetectedThratAdd(ThreatObjectName, "Registry", "", "", header & "\" & subKeys, "")
+                        foundKey.Close()
                     End If
 
                     'se o subkey contiver ";" entao a key possui value verificar
@@ -210,10 +215,8 @@ Partial Public Class FormEG
                         Dim getsubKeyses As String = subKeys.Substring(0, sp)
 
                         Dim remValue As String = subKeys.Substring(sp + 1)
-                        ' Passing True requests write access. If that is refused, OpenSubKey
-                        ' throws and the value check for this entry is skipped through the outer
-                        ' Catch.
-                        Dim subkeyRem As RegistryKey = hkroot.OpenSubKey(getsubKeyses, True)
+                        ' Only the value names are read, so the key is opened read-only.
+                        Dim subkeyRem As RegistryKey = hkroot.OpenSubKey(getsubKeyses)
 
                         If subkeyRem IsNot Nothing Then
 
@@ -221,15 +224,13 @@ Partial Public Class FormEG
                             For Each v As String In subkeyRem.GetValueNames
 
                                 rNames = v
-                                ' A value matches when its name occurs anywhere in remValue, so
-                                ' remValue may list several names. The default value has an empty
-                                ' name, and every string contains an empty string.
-                                If remValue.ToUpper().Contains(rNames.ToUpper()) Then
-                                    ' One row is added per matching value name, so several matches
-                                    ' give several identical rows.
+                                ' A value matches when its name is remValue, ignoring case, as the
+                                ' delete removes the value named remValue.
+                                If String.Equals(remValue, rNames, StringComparison.OrdinalIgnoreCase) Then
                                     DetectedThratAdd(ThreatObjectName, "Registry", "", "", header & "\" & getsubKeyses & ";" & remValue, "")
                                 End If
                             Next
+                            subkeyRem.Close()
 
                         End If
 
@@ -485,6 +486,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Crimson, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel2.Width + 20, panel2.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub comboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -612,6 +614,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.LightSeaGreen, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel6SmartScan.Width + 20, panel6SmartScan.Height + 20))
+        proTit1.Dispose()
 
     End Sub
 
@@ -621,6 +624,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.LightSeaGreen, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel6CustomScan.Width + 20, panel6CustomScan.Height + 20))
+        proTit1.Dispose()
 
     End Sub
 
@@ -630,6 +634,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.LightSeaGreen, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel7.Width + 20, panel7.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel11_Paint(sender As Object, e As PaintEventArgs)
@@ -638,6 +643,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Red, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel11.Width + 20, panel11.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel1_Paint(sender As Object, e As PaintEventArgs)
@@ -646,6 +652,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Red, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel1.Width + 20, panel1.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel8_Paint(sender As Object, e As PaintEventArgs)
@@ -654,6 +661,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.AliceBlue, Color.White)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel8.Width + 20, panel8.Height + 20))
+        proTit1.Dispose()
 
     End Sub
 
@@ -663,6 +671,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Red, Color.Black)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel9.Width + 20, panel9.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub checkBox1ForceProtect_CheckedChanged(sender As Object, e As EventArgs)
@@ -748,6 +757,7 @@ Partial Public Class FormEG
         Dim p2 As New Point(0, panel22.Height + 1)
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.White, Color.WhiteSmoke)
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel22.Width + 20, panel22.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel23_Paint(sender As Object, e As PaintEventArgs)
@@ -756,6 +766,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.AliceBlue, Color.White)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel23.Width + 20, panel23.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel24_Paint(sender As Object, e As PaintEventArgs)
@@ -764,6 +775,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Black, Color.LightSeaGreen)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel24.Width + 20, panel24.Height + 20))
+        proTit1.Dispose()
     End Sub
 
     Friend Sub panel25_Paint(sender As Object, e As PaintEventArgs)
@@ -772,6 +784,7 @@ Partial Public Class FormEG
         Dim proTit1 As Brush = New LinearGradientBrush(p1, p2, Color.Black, Color.Red)
         ' Erase the Background and Draws the Paint
         e.Graphics.FillRectangle(proTit1, New Rectangle(0, 0, panel25.Width + 20, panel25.Height + 20))
+        proTit1.Dispose()
 
     End Sub
 

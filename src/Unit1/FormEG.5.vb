@@ -42,15 +42,15 @@ Partial Public Class FormEG
 
                             Try
                                 If fi.Exists = blnIgnore Then
-                                    ' Every occurrence of the extension text is replaced with "0",
-                                    ' e.g. "setup.exe" becomes "setup0". Replace is case-sensitive
-                                    ' against the lowercased extension, so "SETUP.EXE" keeps its
-                                    ' name.
-                                    QuarantineFiles.MoveToQuarantine(e.FullPath, "C:\PABCWork.NET\Antivirus EG\Quarantine\" & fi.Name.Replace(sEXT, "0"), True, False)
+                                    ' Every occurrence of the extension text, as the name writes it,
+                                    ' is replaced with "0", e.g. "setup.exe" becomes "setup0" and
+                                    ' "SETUP.EXE" becomes "SETUP0".
+                                    QuarantineFiles.MoveToQuarantine(e.FullPath, "C:\PABCWork.NET\Antivirus EG\Quarantine\" & fi.Name.Replace(fi.Extension, "0"), True, False)
                                     ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Quarantine", DateTime.Now.ToString(), e.FullPath))
 
                                 End If
                             Catch
+                                ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Not Quarantined", DateTime.Now.ToString(), e.FullPath))
                             End Try
                         End If
                         If checkBox3.Checked = blnIgnore Then
@@ -59,7 +59,7 @@ Partial Public Class FormEG
                                     fi.Delete()
                                     ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Deleted ", DateTime.Now.ToString(), e.FullPath))
                                 Catch
-
+                                    ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Not Deleted", DateTime.Now.ToString(), e.FullPath))
                                 End Try
                             End If
                         End If
@@ -67,14 +67,16 @@ Partial Public Class FormEG
 
 
                             Try
-                                ' Both fields are set before the warning is queued below.
-                                Wilcard1.wthImpement = fi.FullName
-                                Wilcard1.wthImpementMD5 = MD5
-
                                 ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Warning ! ", DateTime.Now.ToString(), e.FullPath))
-                                ' BeginInvoke returns at once and runs ShowWarningMessage later on
-                                ' the thread that owns the form's handle.
-                                Me.BeginInvoke(New MethodInvoker(AddressOf ShowWarningMessage))
+                                ' BeginInvoke returns at once and runs the warning later on the
+                                ' thread that owns the form's handle; both fields are set there,
+                                ' just before ShowWarningMessage lists them, so a later change
+                                ' does not overwrite them first.
+                                Me.BeginInvoke(New MethodInvoker(Sub()
+                                                                     Wilcard1.wthImpement = fi.FullName
+                                                                     Wilcard1.wthImpementMD5 = MD5
+                                                                     ShowWarningMessage()
+                                                                 End Sub))
                             Catch
                             End Try
 
@@ -100,6 +102,7 @@ Partial Public Class FormEG
         Dim Point2 As New Point(0, label60.Height + 1)
         Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.LightSeaGreen, Color.Black)
         e.Graphics.FillRectangle(b, New Rectangle(0, 0, label60.Width + 20, label60.Height + 20))
+        b.Dispose()
     End Sub
 
     Public Sub linkLabel14_Click(sender As System.Object, e As System.EventArgs)
@@ -114,6 +117,7 @@ Partial Public Class FormEG
         Dim Point2 As New Point(0, panel3.Height + 1)
         Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Black, Color.Crimson)
         e.Graphics.FillRectangle(b, New Rectangle(0, 0, panel3.Width + 20, panel3.Height + 20))
+        b.Dispose()
     End Sub
 
     Public Sub linkLabel9_MouseEnter(sender As System.Object, e As System.EventArgs)
@@ -425,6 +429,7 @@ Partial Public Class FormEG
         Dim Point2 As New Point(0, panel29.Height + 1)
         Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Black, Color.Crimson)
         e.Graphics.FillRectangle(b, New Rectangle(0, 0, panel29.Width + 20, panel29.Height + 20))
+        b.Dispose()
     End Sub
     Public Sub linkLabel20_Click(sender As System.Object, e As System.EventArgs)
         IgnoredDriver.Clear()
@@ -442,6 +447,7 @@ Partial Public Class FormEG
         Dim Point2 As New Point(0, label61.Height + 1)
         Dim b As Brush = New Drawing2D.LinearGradientBrush(Point1, Point2, Color.Red, Color.Black)
         e.Graphics.FillRectangle(b, New Rectangle(0, 0, label61.Width + 20, label61.Height + 20))
+        b.Dispose()
     End Sub
 
 

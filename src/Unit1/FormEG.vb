@@ -238,6 +238,7 @@ Public Partial Class FormEG
         g.FillRectangle(gb, X, Y, width, height)
         g.DrawPath(p, gp)
         gp.Dispose()
+        gb.Dispose()
     End Sub
 
     Friend Sub FirstLoadingThreadStart()
@@ -287,6 +288,7 @@ Public Partial Class FormEG
         If Not File.Exists(AuthodDt) Then
             Dim Create As IO.FileStream
             Create = File.Create(AuthodDt)
+            Create.Close()
         Else
             Dim Listt() As String
             Dim BASEEEE64 As String = ""
@@ -326,6 +328,7 @@ Public Partial Class FormEG
         If Not File.Exists(AuthodBL) Then
             Dim Create As IO.FileStream
             Create = File.Create(AuthodBL)
+            Create.Close()
         Else
             Dim Listtt() As String
             Dim BASEEEE64 As String = ""
@@ -364,16 +367,16 @@ Public Partial Class FormEG
 
         RunSplachForm.UpdateContent("Loading Database Creator", "", 0)
         If File.Exists(AuthodTH) Then
-            Dim file__ As FileStream = File.OpenRead(AuthodTH)
-            Dim Reader As New BinaryFormatter
-            THRLIST = TryCast(Reader.Deserialize(file__), List(Of egThreatUP))
-            EndInvoke(BeginInvoke(New MethodInvoker(Sub()
-                                                        For Each Threat As egThreatUP In THRLIST
-                                                            comboBox1.Items.Add(Threat.THRObjectName)
-                                                        Next
-                                                        label45.Text = THRLIST.Count.ToString
-                                                    End Sub)))
-            file__.Close()
+            Using file__ As FileStream = File.OpenRead(AuthodTH)
+                Dim Reader As New BinaryFormatter
+                THRLIST = TryCast(Reader.Deserialize(file__), List(Of egThreatUP))
+                EndInvoke(BeginInvoke(New MethodInvoker(Sub()
+                                                            For Each Threat As egThreatUP In THRLIST
+                                                                comboBox1.Items.Add(Threat.THRObjectName)
+                                                            Next
+                                                            label45.Text = THRLIST.Count.ToString
+                                                        End Sub)))
+            End Using
         End If
         Application.DoEvents()
         Thread.Sleep(1000)
@@ -437,7 +440,9 @@ Public Partial Class FormEG
                                                     textBox7.Lines = IO.File.ReadAllLines(DirectoriApp + "\Data\" + "cinki.txt")
                                                     Dim stri As String = ""
                                                     For Each stri In textBox7.Lines
+                                                        ' A line with no "|", such as a blank last line, holds no signature.
                                                         Dim indexss As Integer = stri.IndexOf("|"c)
+                                                        If indexss < 0 Then Continue For
                                                         Dim objl As String = stri.Substring(0, indexss)
                                                         DatabaseArrayCRC.Add(objl)
                                                     Next
@@ -448,7 +453,7 @@ Public Partial Class FormEG
         RunSplachForm.UpdateContent("Runing Windows Antivirus Light 2015", "", 4)
         Application.DoEvents()
         Thread.Sleep(1000)
-        Hide()
+        EndInvoke(BeginInvoke(New MethodInvoker(AddressOf Hide)))
         RunSplachForm.UpdateContent("", "Started", 4)
         notifyIcon1.BalloonTipIcon = ToolTipIcon.Info
         notifyIcon1.BalloonTipTitle = "Windows Antivirus Light"
@@ -496,20 +501,20 @@ Public Partial Class FormEG
         ' closed: under Mono only the thread that shows them serves their clicks and closes them.
         notifyIcon1.Visible = True
         notifyIcon1.ShowBalloonTip(1000)
-        ' The loading thread hid the window while Load was still running, and a form is shown once
-        ' its Load returns, so the hide is made again after that.
+        ' The loading thread had the window hidden while Load was still running, and a form is shown
+        ' once its Load returns, so the hide is made again after that.
         BeginInvoke(New MethodInvoker(AddressOf Hide))
     End Sub
 
     Friend Function IsAttr(info As FileInfo) As Boolean
         Dim Attr__ As Boolean = False
-        If info.Attributes = FileAttributes.Archive Then
+        If info.Attributes.HasFlag(FileAttributes.Archive) Then
             Attr__ = True
-        ElseIf info.Attributes = FileAttributes.ReadOnly Then
+        ElseIf info.Attributes.HasFlag(FileAttributes.ReadOnly) Then
             Attr__ = True
-        ElseIf info.Attributes = FileAttributes.Hidden Then
+        ElseIf info.Attributes.HasFlag(FileAttributes.Hidden) Then
             Attr__ = True
-        ElseIf info.Attributes = FileAttributes.System Then
+        ElseIf info.Attributes.HasFlag(FileAttributes.System) Then
             Attr__ = True
         End If
         Return Attr__
@@ -534,6 +539,8 @@ Public Partial Class FormEG
         SmartEnum = DInfo.GetFiles.GetEnumerator
         Try
             While SmartEnum.MoveNext
+                ' A file that fails is skipped, and the scan goes on with the next one.
+                Try
                 Dim myFiles As IO.FileInfo = TryCast(SmartEnum.Current, IO.FileInfo)
                 Dim curPath As String = myFiles.FullName
                 Dim BHRSFB As Boolean = IsAttr(myFiles)
@@ -600,8 +607,9 @@ Public Partial Class FormEG
                         Invoke(New MethodInvoker(Sub() label23.Text = String.Concat(TemporaryFilesArray.Count.ToString + " - ", ArrayListFL.Count.ToString)))
                     End If
                 End If
+                Catch
+                End Try
             End While
-        Catch
         Finally
             SmartEnum = Nothing
         End Try
