@@ -22,6 +22,10 @@ Public Class ToolTests
         Dim logDir As String = Path.Combine(ProgramDir, "ETLS7 LOG")
         If Directory.Exists(logDir) Then Directory.Delete(logDir, True)
         Dim listed As Integer = -1
+        ' The list is changed, and so laid out, only on the window's thread.
+        Dim offThread As Boolean = False
+        Dim layout As LayoutEventHandler = Sub(s, e) offThread = offThread OrElse ETLServiceCNR.listView1.InvokeRequired
+        AddHandler ETLServiceCNR.listView1.Layout, layout
         Answer(Function(f) TypeOf f Is Form1ServiceMNG,
                Sub(f)
                    egServiceManager.egServiceManager.threadService.Join()
@@ -34,6 +38,8 @@ Public Class ToolTests
                              End Sub)
                End Sub)
         Raise(Window.button2RunService, "Click")
+        RemoveHandler ETLServiceCNR.listView1.Layout, layout
+        Assert.False(offThread)
         Assert.True(Directory.Exists(logDir))
         If listed > 0 Then Assert.Equal(listed, File.ReadAllLines(Path.Combine(logDir, "S7Service.log")).Length)
     End Sub

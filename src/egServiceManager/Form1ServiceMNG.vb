@@ -295,10 +295,15 @@ Partial Public Class Form1ServiceMNG
         RefrechService()
     End Sub
 
+    ''' <summary>A control made on the window's thread at its first open, for threadService's refresh.</summary>
+    Private ReadOnly WindowThread As New Control
+
     Friend Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' The list is filled on a background thread, which does not keep the process alive after
-        ' the form closes.
-        egServiceManager.threadService = New Threading.Thread(AddressOf RefrechService)
+        ' A background thread, which does not keep the process alive after the form closes, hands
+        ' the list's refresh to the window's thread, which runs it after this Load: the list and
+        ' the label are changed only there, as after Stop and Uninstall.
+        WindowThread.CreateControl()
+        egServiceManager.threadService = New Threading.Thread(Sub() WindowThread.Invoke(New MethodInvoker(AddressOf RefrechService)))
         egServiceManager.threadService.IsBackground = True
         egServiceManager.threadService.Priority = Threading.ThreadPriority.Normal
         egServiceManager.threadService.Start()
