@@ -107,11 +107,11 @@ Partial Public Class Form1ServiceMNG
             If Service = System.IntPtr.Zero Then
             End If
             'Uninstall The Service 
-            egServiceManager_implementation______.egServiceManager_implementation______.DeleteService(Service)
-            ' Success also throws, so the handles are closed in one place. The Deleted flag tells
-            ' success apart from a real failure, which is rethrown after cleanup and keeps the
-            ' caller from deleting the file.
-            Deleted = True
+            Deleted = egServiceManager_implementation______.egServiceManager_implementation______.DeleteService(Service)
+            ' Success also throws, so the handles are closed in one place. The Deleted flag, the
+            ' result of DeleteService, tells success apart from a failure (the service not opened,
+            ' or its deletion refused), which is rethrown after cleanup and keeps the caller from
+            ' deleting the file.
             Throw New Exception
         Catch
             If Service <> System.IntPtr.Zero Then
@@ -257,8 +257,8 @@ Partial Public Class Form1ServiceMNG
                         If myService.Status = ServiceProcess.ServiceControllerStatus.Running Then
                             myService.Stop()
                             ' The code polls up to 10 times at one-second intervals while the stop
-                            ' is pending, then WaitForStatus blocks without a timeout until the
-                            ' service is Stopped.
+                            ' is pending, then WaitForStatus waits up to 10 more seconds for Stopped,
+                            ' whose timeout counts as a failure on that service.
                             i = 10
                             myService.Refresh()
                             Do While myService.Status = ServiceProcess.ServiceControllerStatus.StopPending And _
@@ -267,7 +267,7 @@ Partial Public Class Form1ServiceMNG
                                 myService.Refresh()
                                 i -= 1
                             Loop
-                            myService.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
+                            myService.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(10))
                         End If
                         ' The window title ends up showing the service type of the last service
                         ' handled.
