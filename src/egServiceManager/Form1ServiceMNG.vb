@@ -18,6 +18,7 @@ Partial Public Class Form1ServiceMNG
         ' 20 pixels larger than the panel on each axis, so the whole panel is covered.
         Dim topBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(topPoint, bottomPoint, Color.Crimson, Color.Black)
         e.Graphics.FillRectangle(topBrush, New Rectangle(0, 0, panel1.Width + 20, panel1.Height + 20))
+        topBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -36,10 +37,9 @@ Partial Public Class Form1ServiceMNG
             Dim services() As ServiceProcess.ServiceController
             services = System.ServiceProcess.ServiceController.GetServices()
             Dim i As Integer = services.Length - 1
-            ' The key is opened writable. Without sufficient rights this throws, and the catch
-            ' below leaves the list empty.
-            Dim keyService As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services", True)
+            Dim keyService As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services")
             Dim keyServiceName As String() = keyService.GetSubKeyNames()
+            keyService.Close()
             Dim intkeys As Integer = keyServiceName.Length - 1
             Dim x As Integer
             For x = 0 To i
@@ -49,6 +49,7 @@ Partial Public Class Form1ServiceMNG
                     If s.ToLower = services(x).ServiceName.ToLower Then
                         Dim keyServiceName2 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\" & s)
                         Dim serType As Object = keyServiceName2.GetValue("ImagePath")
+                        keyServiceName2.Close()
                         If Not serType Is Nothing Then
                             listView1.Items.Add(s)
                             ' Subitems follow the column order: status, display name, image path.
