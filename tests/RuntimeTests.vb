@@ -34,6 +34,22 @@ Public Class RuntimeTests
     End Sub
 
     <Fact>
+    Public Sub ReadingALineStopsAtTheEndOfInput()
+        Dim io As PABCSystem.IOStandardSystem = Started("last line")
+        Dim line As String = "", after As String = "x"
+        ' Reading at the end of input once went on for good: the wait for it is bounded.
+        Dim reader As New Threading.Thread(Sub()
+                                               io.Read(line)
+                                               io.readln()
+                                               io.Read(after)
+                                           End Sub) With {.IsBackground = True}
+        reader.Start()
+        Assert.True(reader.Join(10000), "reading did not stop at the end of input")
+        Assert.Equal("last line", line)
+        Assert.Equal("", after)
+    End Sub
+
+    <Fact>
     Public Sub BooleanOtherThanTrueOrFalseIsAFormatError()
         Dim io As PABCSystem.IOStandardSystem = Started("maybe")
         Assert.Throws(Of FormatException)(Sub() io.Read(New Boolean))

@@ -76,9 +76,10 @@ Public Class IOStandardSystem
     Public Overridable Sub Read(ByRef x As String)
         Dim sb As StringBuilder = New StringBuilder()
         Dim ch As Char = ChrW(Me.Peek())
-        ' This reads up to, but not including, CR or LF. The line break stays in the lookahead, so
-        ' a following readln consumes it. An empty line gives "".
-        While ch <> Convert.ToChar(13) And ch <> Convert.ToChar(10)
+        ' This reads up to, but not including, CR, LF or the end of input (a Peek of -1, which
+        ' ChrW makes Char.MaxValue). The line break stays in the lookahead, so a following readln
+        ' consumes it. An empty line gives "".
+        While ch <> Convert.ToChar(13) And ch <> Convert.ToChar(10) And ch <> Char.MaxValue
             ch = Me.read_symbol()
             If ch <> Convert.ToChar(13) And ch <> Convert.ToChar(10) Then
                 sb.Append(ch)
@@ -156,8 +157,9 @@ Public Class IOStandardSystem
     ''' Проматывает до конца строки
     ''' </summary>
     Public Overridable Sub readln()
-        ' This discards everything through LF. On CRLF input the CR is consumed along the way.
-        While PABCSystem.CurrentIOSystem.read_symbol() <> ControlChars.Lf
+        ' This discards everything through LF, or to the end of input. On CRLF input the CR is
+        ' consumed along the way.
+        While PABCSystem.CurrentIOSystem.Peek() <> -1 AndAlso PABCSystem.CurrentIOSystem.read_symbol() <> ControlChars.Lf
         End While
     End Sub
     ''' <summary>

@@ -138,14 +138,14 @@ Namespace PABCSystem_implementation______
                     sb.Append(StructuredObjectToString(en.Current, n + 1))
                 End If
                 Dim ii As Integer = 1
-                ' At most 100 elements are printed; once 100 are shown ",..." follows, e.g. 150
-                ' items print 100 then ",...".
-                While en.MoveNext() And (ii < 100)
+                ' At most 100 elements are printed; ",..." follows when more are left, e.g. 150
+                ' items print 100 then ",...", and exactly 100 print no ",...".
+                While (ii < 100) AndAlso en.MoveNext()
                     sb.Append(","c)
                     sb.Append(StructuredObjectToString(en.Current, n + 1))
                     ii += 1
                 End While
-                If ii >= 100 Then
+                If ii >= 100 AndAlso en.MoveNext() Then
                     sb.Append(",...")
                 End If
                 sb.Append("]"c)
