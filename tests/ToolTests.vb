@@ -88,6 +88,7 @@ Public Class ToolTests
             IO.File.SetAttributes(temporary.Last(), FileAttributes.ReadOnly)
         Next
         Dim trashed As String = NewFile("xdg/Trash/files", "old.txt", "y")
+        Dim clean As Threading.Thread = Nothing
         Answer(Function(f) TypeOf f Is FormCleaner,
                Sub(f)
                    Dim cleaner As FormCleaner = CType(f, FormCleaner)
@@ -95,14 +96,21 @@ Public Class ToolTests
                                  cleaner.checkBoxTemporary.Checked = True
                                  cleaner.checkBox2Recycl.Checked = True
                                  cleaner.button1CL.PerformClick()
+                                 clean = RalviVan.RalviVan.thread1
+                                 ' A second click while the clean runs starts no second clean.
+                                 cleaner.button1CL.PerformClick()
                              End Sub)
                    RalviVan.RalviVan.thread1.Join()
                    OnForm(f, AddressOf f.Close)
                End Sub)
+        Dim queues As Integer = MessageQueues()
         ' A cleaner that hangs keeps its window open: the wait for it is bounded.
         Dim closed As IAsyncResult = Window.BeginInvoke(New Action(Sub() Raise(Window.button1Clieaner, "Click")))
         Assert.True(closed.AsyncWaitHandle.WaitOne(60000), "the cleaner did not finish")
         Window.EndInvoke(closed)
+        Assert.Same(clean, RalviVan.RalviVan.thread1)
+        ' The clean's thread read none of X's events.
+        Assert.Equal(queues, MessageQueues())
         Assert.False(temporary.Any(Function(t) File.Exists(t) OrElse Directory.Exists(Path.GetDirectoryName(t))))
         Assert.False(File.Exists(trashed))
         ' Opened from the tray and closed as it starts, the cleaner goes on cleaning.

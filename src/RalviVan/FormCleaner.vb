@@ -76,7 +76,11 @@ End Sub
         End Try
 
     End Sub
+    ''' <summary>Set by BeginClean when a listed file is still there after its delete failed.</summary>
+    Private NotDeleted As Boolean
+
     Sub BeginClean(ByVal RootFileList As System.Collections.ArrayList)
+        NotDeleted = False
         Invoke(New MethodInvoker(Sub() TotalCountLabel.Text = RootFileList.Count))
         Dim strFilename As String
         For Each strFilename In RootFileList
@@ -97,6 +101,7 @@ End Sub
                     Invoke(New MethodInvoker(Sub() progressBar1.Value = (ProcessedCountLabel.Text / TotalCountLabel.Text) * 100))
                 End If
             Catch
+                NotDeleted = NotDeleted OrElse File.Exists(strFilename)
             End Try
 
         Next strFilename
@@ -170,7 +175,8 @@ End Sub
                 CalculateFiless(rootinfo, True)
             End If
         End If
-        Application.DoEvents()
+        ' No DoEvents on this thread: under Mono it handles the window's X events on the calling
+        ' thread, which paints the window's controls off the window's thread.
         If RalviVan.ArrayListFiles.Count > 0 Then
             RalviVan.StartClean = True
             Invoke(New MethodInvoker(Sub()
@@ -178,7 +184,6 @@ End Sub
                                          label2.Text = "Deleting..."
                                      End Sub))
             BeginClean(RalviVan.ArrayListFiles)
-            Application.DoEvents()
             If checkBox2Recycl.Checked = withAl Then
                 Try
 
@@ -188,7 +193,6 @@ End Sub
                 Catch
                 End Try
             End If
-            Application.DoEvents()
             If checkBoxTemporary.Checked = withAl Then
                 Dim rootDI As System.IO.DirectoryInfo
                 Dim Mydir As New System.IO.DirectoryInfo(RalviVan.Temp3)
@@ -205,7 +209,6 @@ End Sub
                         End Try
                     Next
                 End If
-                Application.DoEvents()
                 Dim dir As New System.IO.DirectoryInfo(RalviVan.Temp2)
                 Dim sub1 As System.IO.DirectoryInfo
                 If dir.Exists Then
@@ -239,7 +242,7 @@ End Sub
                                          progressBar1.Value = 0
                                          TotalCountLabel.Text = "0"
                                          ProcessedCountLabel.Text = "0"
-                                         label2.Text = "All File(s) is deleted !"
+                                         label2.Text = If(NotDeleted, "Some File(s) could not be deleted !", "All File(s) is deleted !")
                                      End Sub))
             ' This runs on the worker thread, so the message stays visible for a second without
             ' blocking the form.
@@ -257,7 +260,9 @@ End Sub
    
     Sub button1CL_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' A background thread does not keep the process alive after the form is gone. StartClean
-        ' is reset here and set only once files are found.
+        ' is reset here and set only once files are found. A click while a clean runs starts no
+        ' second one, which would share its file list.
+        If RalviVan.thread1 IsNot Nothing AndAlso RalviVan.thread1.IsAlive Then Return
         WindowThread.CreateControl()
         RalviVan.thread1 = New Thread(AddressOf CalculateFiles)
         RalviVan.thread1.IsBackground = True
@@ -272,9 +277,9 @@ End Sub
         ' The end point sits just below the panel so the gradient covers its full height. The fill
         ' is oversized to reach the edges.
         Dim point As New Point(0, Panel1.Height + 1)
-        Dim gradient As Brush = New LinearGradientBrush(Startpoint, point, Color.Crimson, Color.Black)
-
-        e.Graphics.FillRectangle(gradient, New Rectangle(0, 0, Panel1.Width + 20, Panel1.Height + 20))
+        Using gradient As Brush = New LinearGradientBrush(Startpoint, point, Color.Crimson, Color.Black)
+            e.Graphics.FillRectangle(gradient, New Rectangle(0, 0, Panel1.Width + 20, Panel1.Height + 20))
+        End Using
 
     End Sub
 
@@ -302,7 +307,6 @@ End Sub
         RalviVan.Craches = loc + "\Microsoft\Windows\WER"
         RalviVan.Reckl = "C:\$RECYCLE.BIN"
         RalviVan.Reckl1 = "C:\RECYCLER"
-        Form.CheckForIllegalCrossThreadCalls = False
     End Sub
 
     Public Sub New()
