@@ -77,6 +77,9 @@ Public Class Program
         Else
             MessageBox.Show("SELRATOR S7 Antivirus running in tray !", "SELRATOR S7 Antivirus", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        ' Nothing else refers to the mutex: this keeps the collector from freeing it, and a later
+        ' launch from creating it anew, while the form runs.
+        GC.KeepAlive(m)
     End Sub
 
     Public Shared Sub InitializeRuntimeConfig()
