@@ -18,13 +18,20 @@ Public Class FormSplach
     End Sub
 
     ''' <summary>
+    ''' A control made on the window's thread at its first show, for the other threads' changes:
+    ''' the window's own handle is destroyed when a ShowDialog ends, and a change handed to it then
+    ''' made the window anew on the calling thread, which waited for good.
+    ''' </summary>
+    Private ReadOnly WindowThread As New Control
+
+    ''' <summary>
     ''' Shows the caption in the row of the step under way and, for steps 0 to 4, that step's
-    ''' state; an empty caption keeps the row's caption. Once the window exists, the change is
-    ''' made on its thread.
+    ''' state; an empty caption keeps the row's caption. Once the window has been shown, the change
+    ''' is made on its thread.
     ''' </summary>
     Public Sub UpdateContent(Caption As String, State As String, StepIndex As Integer)
-        If IsHandleCreated AndAlso InvokeRequired Then
-            Invoke(New Action(Of String, String, Integer)(AddressOf UpdateContent), Caption, State, StepIndex)
+        If WindowThread.IsHandleCreated AndAlso WindowThread.InvokeRequired Then
+            WindowThread.Invoke(New Action(Of String, String, Integer)(AddressOf UpdateContent), Caption, State, StepIndex)
         ElseIf StepIndex >= 0 AndAlso StepIndex <= 4 Then
             If Caption <> "" Then StepCaptions(StepIndex).Text = Caption
             StepStates(StepIndex).Text = State
@@ -44,14 +51,15 @@ Public Class FormSplach
     ''' shown again.
     ''' </summary>
     Public Shadows Sub Close()
-        If IsHandleCreated AndAlso InvokeRequired Then
-            Invoke(New MethodInvoker(AddressOf Close))
+        If WindowThread.IsHandleCreated AndAlso WindowThread.InvokeRequired Then
+            WindowThread.Invoke(New MethodInvoker(AddressOf Close))
         ElseIf Visible Then
             MyBase.Close()
         End If
     End Sub
 
     Friend Sub FormSplach_Load(sender As Object, e As EventArgs)
+        WindowThread.CreateControl()
         Dim r As Integer = egSPL_implementation______.egSPL_implementation______.CreateRoundRectRgn(0, 0, Width, Height, 10, 10)
         egSPL_implementation______.egSPL_implementation______.SetWindowRgn(Handle, r, False)
     End Sub
