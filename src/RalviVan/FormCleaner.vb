@@ -47,12 +47,10 @@ End Sub
     ''' and all its subfolders are skipped.
     ''' </summary>
     Sub CalculateFiless(ByVal rootinfo As System.IO.DirectoryInfo, ByVal IncludeSub As Boolean)
-        Dim withAl As Boolean = True
         Try
             For Each fi As FileInfo In rootinfo.GetFiles
                 Dim path As String = fi.FullName
-                Dim resAttr As Boolean = IsAttr(fi)
-                If resAttr = withAl Then
+                If IsAttr(fi) Then
                     If Not RalviVan.ArrayListFiles.Contains(path) Then
                         RalviVan.ArrayListFiles.Add(path)
                         Invoke(New MethodInvoker(Sub() textBox1.AppendText(path & Environment.NewLine)))
@@ -112,29 +110,28 @@ End Sub
     ''' then remove the leftover temp subfolders once their listed files are gone.
     ''' </summary>
     Sub CalculateFiles()
-        Dim withAl As Boolean = True
-        If checkBoxICache.Checked = withAl Then
+        If checkBoxICache.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxICache.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.InternetCachDir)
             CalculateFiless(rootinfo, True)
 
         End If
-        If checkBoxCookies.Checked = withAl Then
+        If checkBoxCookies.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxCookies.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.CookiesDir)
             CalculateFiless(rootinfo, True)
         End If
-        If checkBoxRecent.Checked = withAl Then
+        If checkBoxRecent.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxRecent.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.RecentDir)
             CalculateFiless(rootinfo, True)
         End If
-        If checkBoxHistory.Checked = withAl Then
+        If checkBoxHistory.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxHistory.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.HistoryDir)
             CalculateFiless(rootinfo, True)
         End If
-        If checkBoxTemporary.Checked = withAl Then
+        If checkBoxTemporary.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxTemporary.Text))
             Dim rootinfo3 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Temp3)
             If rootinfo3.Exists Then
@@ -149,7 +146,7 @@ End Sub
                 CalculateFiless(rootinfo2, True)
             End If
         End If
-        If checkBox2Recycl.Checked = withAl Then
+        If checkBox2Recycl.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBox2Recycl.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Reckl)
             If rootinfo.Exists Then
@@ -160,7 +157,7 @@ End Sub
                 CalculateFiless(rootinfo1, True)
             End If
         End If
-        If checkBoxError.Checked = withAl Then
+        If checkBoxError.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxError.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Craches)
             If rootinfo.Exists Then
@@ -168,7 +165,7 @@ End Sub
             End If
         End If
 
-        If checkBoxDump.Checked = withAl Then
+        If checkBoxDump.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxDump.Text))
             Dim rootinfo As New System.IO.DirectoryInfo(RalviVan.MiniDumpDir)
             If rootinfo.Exists Then
@@ -184,7 +181,7 @@ End Sub
                                          label2.Text = "Deleting..."
                                      End Sub))
             BeginClean(RalviVan.ArrayListFiles)
-            If checkBox2Recycl.Checked = withAl Then
+            If checkBox2Recycl.Checked Then
                 Try
 
                     ' Empty recyle bin
@@ -193,7 +190,7 @@ End Sub
                 Catch
                 End Try
             End If
-            If checkBoxTemporary.Checked = withAl Then
+            If checkBoxTemporary.Checked Then
                 Dim rootDI As System.IO.DirectoryInfo
                 Dim Mydir As New System.IO.DirectoryInfo(RalviVan.Temp3)
                 If Mydir.Exists Then
@@ -201,7 +198,7 @@ End Sub
                     ' listed earlier.
                     For Each rootDI In Mydir.EnumerateDirectories
                         Try
-                            If rootDI.Exists = withAl Then
+                            If rootDI.Exists Then
                                 Directory.Delete(rootDI.FullName, True)
                             End If
 
@@ -221,7 +218,7 @@ End Sub
                             For Each fil1 In sub1.GetFiles
                                 fil1.Delete()
                             Next
-                            If System.IO.Directory.Exists(sub1.FullName) = withAl Then
+                            If System.IO.Directory.Exists(sub1.FullName) Then
                                 System.IO.Directory.Delete(sub1.FullName, True)
                             End If
                         Catch

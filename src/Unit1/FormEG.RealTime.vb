@@ -18,8 +18,6 @@ Partial Public Class FormEG
     ''' </summary>
     Public Sub OnChanged(source As Object, e As FileSystemEventArgs) Implements egMonitoring.EventsList.OnChanged
 
-        ' blnIgnore is always True, so each "= blnIgnore" test here just means "is true".
-        Dim blnIgnore As Boolean = True
         Dim fi As New System.IO.FileInfo(e.FullPath)
 
         Dim sEXT As String = fi.Extension.ToLower()
@@ -35,13 +33,13 @@ Partial Public Class FormEG
                 Dim MD5 As String = FileHasher.GetMD5(e.FullPath)
                 ' A null or empty hash skips the file without any action.
                 If String.IsNullOrEmpty(MD5) = False Then
-                    If DatabaseArrayCRC.Contains(MD5) = blnIgnore Then
+                    If DatabaseArrayCRC.Contains(MD5) Then
                         ' The CheckedChanged handlers keep checkBox1, checkBox2 and checkBox3
                         ' exclusive, so normally only one of the three actions below runs.
-                        If checkBox1.Checked = blnIgnore Then
+                        If checkBox1.Checked Then
 
                             Try
-                                If fi.Exists = blnIgnore Then
+                                If fi.Exists Then
                                     ' Every occurrence of the extension text, as the name writes it,
                                     ' is replaced with "0", e.g. "setup.exe" becomes "setup0" and
                                     ' "SETUP.EXE" becomes "SETUP0".
@@ -53,8 +51,8 @@ Partial Public Class FormEG
                                 ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Not Quarantined", DateTime.Now.ToString(), e.FullPath))
                             End Try
                         End If
-                        If checkBox3.Checked = blnIgnore Then
-                            If fi.Exists = blnIgnore Then
+                        If checkBox3.Checked Then
+                            If fi.Exists Then
                                 Try
                                     fi.Delete()
                                     ListboxMonitor.Items.Add(String.Format("{0}         {1}      {2}", "Deleted ", DateTime.Now.ToString(), e.FullPath))
@@ -63,7 +61,7 @@ Partial Public Class FormEG
                                 End Try
                             End If
                         End If
-                        If checkBox2.Checked = blnIgnore Then
+                        If checkBox2.Checked Then
 
 
                             Try
@@ -121,8 +119,7 @@ Partial Public Class FormEG
     End Sub
 
     Public Sub linkLabel9_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             ' With auto-click on, hovering runs the click handler with Nothing for sender and e,
             ' so that handler must not use either argument.
             linkLabel9_Click(Nothing, Nothing)
@@ -132,8 +129,7 @@ Partial Public Class FormEG
 
     Public Sub linkLabel14_MouseEnter(sender As System.Object, e As System.EventArgs)
 
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel14_Click(Nothing, Nothing)
 
         End If
@@ -141,52 +137,45 @@ Partial Public Class FormEG
     End Sub
 
     Public Sub linkLabel17_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             ' Hovering over linkLabel17 runs linkLabel6_Click, not a handler of its own.
             linkLabel6_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub linkLabel16_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel7_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub linkLabel15_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel5_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub linkLabel8_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel8_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub linkLabel2Smart_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel2Smart_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub linkLabel4Home_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             linkLabel4Home_Click(Nothing, Nothing)
 
         End If
     End Sub
 
     Public Sub button1exit_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             ' With auto-click on, just hovering over the exit button runs its click handler.
             button1exit_Click(Nothing, Nothing)
 
@@ -382,8 +371,7 @@ Partial Public Class FormEG
     End Sub
 
     Public Sub FormEG_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
-        Dim blnIgnore As Boolean = True
-        If MoveMouseDown = blnIgnore Then
+        If MoveMouseDown Then
 
             ' Moving the form by the delta keeps the cursor at the same spot within the form.
             Me.Left += e.X - MoveX
@@ -391,15 +379,13 @@ Partial Public Class FormEG
         End If
     End Sub
     Public Sub panel25_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             panel25_Click(Nothing, Nothing)
 
         End If
     End Sub
     Public Sub panel24_MouseEnter(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1AutoClick.Checked = blnIgnore Then
+        If checkBox1AutoClick.Checked Then
             panel24_Click(Nothing, Nothing)
 
         End If
@@ -452,18 +438,16 @@ Partial Public Class FormEG
 
 
     Public Sub checkBox3_CheckedChanged(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
         ' Unchecking the other two boxes raises their CheckedChanged handlers, but those act only
         ' when checked, so the handlers do not recurse.
-        If checkBox3.Checked = blnIgnore Then
+        If checkBox3.Checked Then
 
             checkBox1.Checked = False
             checkBox2.Checked = False
         End If
     End Sub
     Public Sub checkBox1_CheckedChanged(sender As System.Object, e As System.EventArgs)
-        Dim blnIgnore As Boolean = True
-        If checkBox1.Checked = blnIgnore Then
+        If checkBox1.Checked Then
 
             checkBox2.Checked = False
             checkBox3.Checked = False
@@ -471,8 +455,7 @@ Partial Public Class FormEG
     End Sub
     Public Sub checkBox2_CheckedChanged(sender As System.Object, e As System.EventArgs)
 
-        Dim blnIgnore As Boolean = True
-        If checkBox2.Checked = blnIgnore Then
+        If checkBox2.Checked Then
             checkBox1.Checked = False
             checkBox3.Checked = False
 

@@ -118,10 +118,9 @@ Partial Public Class FormEG
 #End Region
 #Region "Begin analyzer"
     Friend Sub BeginAnalyzer()
-        Dim bv As Boolean = True
         listViewThrats.Items.Clear()
         ' Nothing starts unless the signature database loaded.
-        If LoadDbFile = bv Then
+        If LoadDbFile Then
             AnalyzeStarted = True
             linkLabel13.Visible = True
             linkLabel13CheckFiles.Visible = False
@@ -145,9 +144,8 @@ Partial Public Class FormEG
 
 
     Friend Sub linkLabel1SmarScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim bv As Boolean = True
         ' Only one scan can run at a time.
-        If AnalyzeStarted = bv Then
+        If AnalyzeStarted Then
             RunSplachForm.UpdateContentStp("Please Stop Analyzer !")
             RunSplachForm.ShowDialog()
         Else
@@ -286,8 +284,7 @@ Partial Public Class FormEG
 #End Region
 #Region "CheckBoxProtect"
     Friend Sub checkBoxRealTimeProtect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim bv As Boolean = True
-        If checkBoxRealTimeProtect.Checked = bv Then
+        If checkBoxRealTimeProtect.Checked Then
             labelRealTime.ForeColor = Color.DimGray
             labelRealTime.Text = "Protected"
             label17.ForeColor = Color.DimGray
@@ -314,12 +311,11 @@ Partial Public Class FormEG
 #Region "Register access"
     'Register access
     Friend Sub CheckRegystryAccess(ByVal TRKey As Microsoft.Win32.RegistryKey, ByVal openkey As String, ByVal authorizeAccess As Boolean)
-        Dim bv As Boolean = True
         Dim registryKey2 As Microsoft.Win32.RegistryKey
         ' The subkey must exist. Otherwise OpenSubKey returns Nothing and SetAccessControl below
         ' throws.
         registryKey2 = TRKey.OpenSubKey(openkey, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.ReadPermissions Or System.Security.AccessControl.RegistryRights.ChangePermissions)
-        If authorizeAccess = bv Then
+        If authorizeAccess Then
             Dim rule As New System.Security.AccessControl.RegistryAccessRule("System", System.Security.AccessControl.RegistryRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
             Dim sec As New System.Security.AccessControl.RegistrySecurity
             ' Removing the rule before adding it keeps only one copy of it in the security object.
@@ -415,9 +411,8 @@ Partial Public Class FormEG
 #Region "Enum detected directory"
     Friend Sub EnumDetectedDirectory(ByVal VRDirectory As String, ByVal itemDir As ListViewItem)
         'delete subfolder and sub-subfolder if exists
-        Dim bv As Boolean = True
         Dim drinfo As DirectoryInfo = New DirectoryInfo(VRDirectory)
-        If drinfo.Exists = bv Then
+        If drinfo.Exists Then
             Try
                 ' The delete is recursive, and the row is removed only if it succeeds.
                 Directory.Delete(VRDirectory, True)
@@ -430,7 +425,6 @@ Partial Public Class FormEG
 #Region "Enum detected Register"
     Friend Sub EnumDetectedRegistry(ByVal VRRegistry As String, ByVal itemReg As ListViewItem)
 
-        Dim bv As Boolean = True
         Dim registryKey, registryKey1, RegistryKey2 As RegistryKey
         Dim registryKeyString As String = ""
         ' the input string must be like these examples:
@@ -441,7 +435,7 @@ Partial Public Class FormEG
         ' Example: "HKEY_CURRENT_USER\Software\fotos\tinc.ini;fotos" gives header
         ' "HKEY_CURRENT_USER", key "Software\fotos\tinc.ini" and value "fotos". Any failure here
         ' is ignored and the row stays.
-        If path.Contains(";") = bv Then
+        If path.Contains(";") Then
             Try
                 Dim splitIndex As Integer = path.IndexOf(";"c)
                 Dim keyString As String = path.Substring(0, splitIndex)
@@ -465,7 +459,7 @@ Partial Public Class FormEG
         Dim regKey1 As String = path.Substring(w + 1)
         Dim rootKey1 As RegistryKey = GetHeader(header1)
         RegistryKey2 = rootKey1
-        If regKey1.Contains("\") = bv Then
+        If regKey1.Contains("\") Then
             ' Example: "Software\fotos" splits into parent "Software", opened writable, and child
             ' "fotos", whose whole tree is deleted.
             Dim x As Integer = regKey1.LastIndexOf("\"c)
@@ -505,7 +499,6 @@ Partial Public Class FormEG
     ''' "Registry" or "Directory"), and column 2 holds the path.
     ''' </summary>
     Friend Sub DeleteAllDetectedInList()
-        Dim bv As Boolean = True
         'Enumerate detected files in listview and delete if exists
         ' The window's thread reads the checked rows, which it removes as their threats go.
         SmartEnum = CType(Invoke(New Func(Of ListViewItem())(Function() listViewThrats.CheckedItems.Cast(Of ListViewItem)().ToArray())), ListViewItem()).GetEnumerator
@@ -556,7 +549,7 @@ Partial Public Class FormEG
                                  End Sub))
         ' The restart prompt is shown once per pass, and the flag is then cleared for the next
         ' one.
-        If RedemareWindows = bv Then
+        If RedemareWindows Then
             MessageBox.Show("Please restart windows to complete delete threats", "Redemarre to delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RedemareWindows = False
         End If
@@ -643,12 +636,11 @@ Partial Public Class FormEG
 #End Region
 #Region "Process Start and Process Guard"
     Friend Sub checkBox2GuardProcess_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim bv As Boolean = True
-        If checkBox2GuardProcess.Checked = bv Then
+        If checkBox2GuardProcess.Checked Then
             Application.DoEvents()
             ' On first load the user is asked whether to review running processes first. Every
             ' branch ends with the guard on and timer2 running.
-            If LoadFirst = bv Then
+            If LoadFirst Then
                 FormDRVMessage1.UpdateText("Verifier process before Blocker ?")
                 If FormDRVMessage1.ShowDialog() = DialogResult.OK Then
                     frmProcessAddAB.ShowDialog()

@@ -15,8 +15,6 @@ Partial Public Class FormEG
 
     'classic scan 
     Friend Sub FastScan()
-        ' load is always True, so each "= load" test is a plain truth test.
-        Dim load As Boolean = True
 
         Dim localAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         Dim localCommonPrograms As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonPrograms)
@@ -82,7 +80,7 @@ Partial Public Class FormEG
             For Each ThreadReferenceDirectory As String In ThreatDirectory
 
                 thrdir = ThreadReferenceDirectory
-                If System.IO.Directory.Exists(thrdir) = load Then
+                If System.IO.Directory.Exists(thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, thrdir, True)
                 End If
@@ -91,42 +89,42 @@ Partial Public Class FormEG
                 ' separator. A rooted entry produces an invalid path, for which Directory.Exists
                 ' returns False instead of throwing. A folder found under several roots is
                 ' reported once per root.
-                If System.IO.Directory.Exists(localAppData & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localAppData & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localAppData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localAppData & "\" & thrdir, True)
                 End If
 
-                If System.IO.Directory.Exists(localCommonPrograms & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localCommonPrograms & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localCommonPrograms & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localCommonPrograms & "\" & thrdir, True)
 
                 End If
 
-                If System.IO.Directory.Exists(localStartMenu & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localStartMenu & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localStartMenu & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localStartMenu & "\" & thrdir, True)
 
                 End If
 
-                If System.IO.Directory.Exists(localCommonAppesData & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localCommonAppesData & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localCommonAppesData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localCommonAppesData & "\" & thrdir, True)
 
                 End If
 
-                If System.IO.Directory.Exists(localAppesData & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localAppesData & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localAppesData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localAppesData & "\" & thrdir, True)
 
                 End If
 
-                If System.IO.Directory.Exists(localProgramFiles & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localProgramFiles & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localProgramFiles & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localProgramFiles & "\" & thrdir, True)
 
                 End If
 
-                If System.IO.Directory.Exists(localWindow & "\" & thrdir) = load Then
+                If System.IO.Directory.Exists(localWindow & "\" & thrdir) Then
                     DetectedThratAdd(ThreatObjectName, "Directory", localWindow & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localWindow & "\" & thrdir, True)
 
@@ -141,7 +139,7 @@ Partial Public Class FormEG
                 Dim strC As String = "C:\"
                 ' Rooted entries are tested as written. Relative ones resolve against the
                 ' process's current directory.
-                If System.IO.File.Exists(thr) = load Then
+                If System.IO.File.Exists(thr) Then
                     DetectedThratAdd(ThreatObjectName, "File", "", thr, "", "")
                     AddDetectedLog(thr)
                 End If
@@ -209,7 +207,7 @@ Partial Public Class FormEG
                     End If
 
                     'se o subkey contiver ";" entao a key possui value verificar
-                    If subKeys.Contains(";") = load Then ' se o subkey tem ";" entao verifica se tem o valor no reg
+                    If subKeys.Contains(";") Then ' se o subkey tem ";" entao verifica se tem o valor no reg
 
                         sp = subKeys.IndexOf(";"c)
                         Dim getsubKeyses As String = subKeys.Substring(0, sp)
@@ -358,12 +356,11 @@ Partial Public Class FormEG
     End Function
 
     Friend Sub linkLabel4FastScan_Click(sender As Object, e As EventArgs)
-        Dim load As Boolean = True
 
 
         ' AnalyzeStarted is set before the thread starts and cleared only at the end of FastScan,
         ' so a second click during a scan only shows the wait message.
-        If AnalyzeStarted = load Then
+        If AnalyzeStarted Then
             RunSplachForm.UpdateContentStp("Please wait to terminate !")
             RunSplachForm.ShowDialog()
 
@@ -402,14 +399,12 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Sub AutoAddDirFiles(ByVal DInfo As System.IO.DirectoryInfo, ByVal IncludeSub As Boolean)
 
-        Dim load As Boolean = True
 
         Try
             For Each File As System.IO.FileInfo In DInfo.GetFiles
                 ' Try the Code, if it Fail, just go ahead
                 Dim FullPath As String = File.FullName
-                Dim isAttrFile As Boolean = IsAttr(File)
-                If isAttrFile = load Then
+                If IsAttr(File) Then
 
                     textBox3.AppendText(FullPath & Environment.NewLine)
 
@@ -819,9 +814,8 @@ Partial Public Class FormEG
     ''' Expands panel1 from 25 to 70 and hides label53. This is refused while a scan is running.
     ''' </summary>
     Friend Sub AutoScrolPanelMain()
-        Dim load As Boolean = True
 
-        If AnalyzeStarted = load Then
+        If AnalyzeStarted Then
             RunSplachForm.UpdateContentStp("Please Stop Analyzer !")
             RunSplachForm.ShowDialog()
 
@@ -855,8 +849,7 @@ Partial Public Class FormEG
     End Sub
 
     Friend Sub panel1_MouseEnter(sender As Object, e As EventArgs)
-        Dim load As Boolean = True
-        If checkBox1AutoScrollMenu.Checked = load Then
+        If checkBox1AutoScrollMenu.Checked Then
             AutoScrolPanelMain()
         End If
     End Sub
@@ -955,7 +948,6 @@ Partial Public Class FormEG
     End Sub
 
     Friend Sub Button1WarningDel_Click(sender As Object, e As EventArgs)
-        Dim load As Boolean = True
         For Each warningRes As ListViewItem In ListviewGuWarning.Items
             Dim fi As New IO.FileInfo(warningRes.Text)
 
@@ -963,11 +955,11 @@ Partial Public Class FormEG
 
             ' fi.Exists is first read here, after DeleteThrFile, because FileInfo loads its state
             ' lazily. So DMRRemoveForce runs only when that first attempt left the file in place.
-            If fi.Exists = load Then
+            If fi.Exists Then
                 DMRRemoveForce(warningRes.Text)
             End If
 
-            If System.IO.Directory.Exists(warningRes.Text) = load Then
+            If System.IO.Directory.Exists(warningRes.Text) Then
                 Try
                     ' The True argument makes the delete recursive. Any failure is swallowed and
                     ' the row is still removed.
@@ -980,7 +972,7 @@ Partial Public Class FormEG
 
         ' The flag is cleared after the prompt, so a later deletion prompts only if the flag is
         ' set again.
-        If RedemareWindows = load Then
+        If RedemareWindows Then
             MessageBox.Show("Please restart windows to complete delete threats",
                             "Redemarre to delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RedemareWindows = False

@@ -242,7 +242,6 @@ Public Partial Class FormEG
     End Sub
 
     Friend Sub FirstLoadingThreadStart()
-        Dim Authorization As Boolean = True
         RunSplachForm.UpdateContent("Initialization...", "", 0)
         Application.DoEvents()
         Dim DirectoriApp As String = Path.GetDirectoryName(Application.ExecutablePath)
@@ -299,11 +298,11 @@ Public Partial Class FormEG
                                                             Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
                                                             Dim myst As String = System.Text.Encoding.Default.GetString(myss)
                                                             If Not String.IsNullOrEmpty(myst) Then
-                                                                If myst.Contains(";") = Authorization = True Then
+                                                                If myst.Contains(";") Then
                                                                     Dim index As Integer = myst.IndexOf(";"C)
                                                                     Dim BuildInPart As String = myst.Substring(0, index)
                                                                     Dim ContentPart As String = myst.Substring(index + 1)
-                                                                    If File.Exists(ContentPart) = Authorization = True Then
+                                                                    If File.Exists(ContentPart) Then
                                                                         If Not arrayautorizated.Contains(BuildInPart) Then
                                                                             arrayautorizated.Add(BuildInPart)
                                                                             Dim listviewITE As New ListViewItem(BuildInPart)
@@ -338,11 +337,11 @@ Public Partial Class FormEG
                                                             BASEEEE64 = contentt
                                                             Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
                                                             Dim myst As String = System.Text.Encoding.Default.GetString(myss)
-                                                            If myst.Contains(";") = Authorization = True Then
+                                                            If myst.Contains(";") Then
                                                                 Dim index As Integer = myst.IndexOf(";"C)
                                                                 Dim BuildInPart As String = myst.Substring(0, index)
                                                                 Dim ContentPart As String = myst.Substring(index + 1)
-                                                                If File.Exists(ContentPart) = Authorization = True Then
+                                                                If File.Exists(ContentPart) Then
                                                                     If CopareList1(BuildInPart) = False Then
                                                                         BlockedArray.Add(BuildInPart)
                                                                         Dim listviewITE As New ListViewItem(BuildInPart)
@@ -532,7 +531,6 @@ Public Partial Class FormEG
     End Sub
 
     Friend Sub EnumDirektories(DInfo As System.IO.DirectoryInfo, IncludeSub As Boolean)
-        Dim Stops As Boolean = True
         ' As in Searching, the window's thread sets the texts and the progress bar.
         Invoke(New MethodInvoker(Sub() TotalCount.Text = ArrayListFL.Count))
         cnt = 0
@@ -543,8 +541,7 @@ Public Partial Class FormEG
                 Try
                 Dim myFiles As IO.FileInfo = TryCast(SmartEnum.Current, IO.FileInfo)
                 Dim curPath As String = myFiles.FullName
-                Dim BHRSFB As Boolean = IsAttr(myFiles)
-                If BHRSFB = Stops Then
+                If IsAttr(myFiles) Then
                     Dim UpperSm As String = PABCSystem.PABCSystem.UpperCase(curPath)
                     Dim ExfileX As String = PABCSystem.PABCSystem.ExtractFileExt(UpperSm)
                     If PABCSystem.PABCSystem.Pos(ExfileX, ".EXE.DLL.OCX.SCR.COM.INF.PIF.CAB.MP3.SYS.ASF.BAS.JAR.CHM.CPL.HLP.CMD.ASP.BPL.DCP.DOS.DRV.AX.VXD.TSK.MOD.DAT.TSP.FMT.FLL.IME") > 0 Then
@@ -562,7 +559,7 @@ Public Partial Class FormEG
                             Dim If__Virus As Integer = DatabaseArrayCRC.IndexOf(VirusDataBase)
                             If If__Virus >= 0 Then
                                 AddDetectedLog(myFiles.FullName)
-                                If DetecedFilesArray.Contains(myFiles.FullName) = Stops = False Then
+                                If Not DetecedFilesArray.Contains(myFiles.FullName) Then
                                     DetecedFilesArray.Add(myFiles.FullName)
                                     DetectedThratAdd("(Signature)", "File", "", myFiles.FullName, "", "")
                                 End If

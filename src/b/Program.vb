@@ -58,13 +58,12 @@ Public Class Program
         STARTANTIVIRUS = RunAntivirus
     End Function
     Public Shared Sub RunSingleInstance()
-        Dim Uniquead As Boolean = True
         Dim args As String() = Environment.GetCommandLineArgs()
         createdNew = False
         ' The mutex is created as initially owned. A later launch gets createdNew False and only
         ' shows the tray message.
         Dim m As New Mutex(True, "Antivirus EG", createdNew)
-        If createdNew = Uniquead Then
+        If createdNew Then
             If Not IsUserAdmin() Then
                 ' A non-administrator run relaunches the entry assembly with the "runas" verb and
                 ' returns without showing any form.

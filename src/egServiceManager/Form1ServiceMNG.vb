@@ -28,10 +28,9 @@ Partial Public Class Form1ServiceMNG
     ''' previous total.
     ''' </summary>
     Friend Sub RefrechService()
-        Dim blesvicxxx As Boolean = True
         Dim s As String = ""
         ' Nothing is loaded while the form is hidden.
-        If Not Visible = blesvicxxx Then Exit Sub
+        If Not Visible Then Exit Sub
         listView1.Items.Clear()
         Try
             Dim services() As ServiceProcess.ServiceController
@@ -129,7 +128,6 @@ Partial Public Class Form1ServiceMNG
     End Sub
 
     Friend Sub button1Uninstall_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim BoleanTru As Boolean = True
         Dim g As System.Collections.IEnumerator = Me.listView1.CheckedItems.GetEnumerator()
         Dim Finished As Boolean
         Try
@@ -149,7 +147,7 @@ Partial Public Class Form1ServiceMNG
                     If IO.File.Exists(filename1) Then
                         UninstalChecked(SingleServiceName2)
                         ' The executable is deleted only after the service has been deleted.
-                        If Me.checkBox1.Checked = BoleanTru Then
+                        If Me.checkBox1.Checked Then
                             If IO.File.Exists(filename1) Then
                                 Try
                                     IO.File.Delete(filename1)
@@ -170,7 +168,7 @@ Partial Public Class Form1ServiceMNG
                 If IO.File.Exists(listViewItem.SubItems(3).Text) Then
                     UninstalChecked(SingleServiceName2)
                     Application.DoEvents()
-                    If Me.checkBox1.Checked = BoleanTru Then
+                    If Me.checkBox1.Checked Then
                         Try
                             IO.File.Delete(listViewItem.SubItems(3).Text)
                         Catch
