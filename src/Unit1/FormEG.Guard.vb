@@ -185,7 +185,6 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Function FindDriver() As String
 
-        Dim discminv As String = ""
         Dim discminl As String = ""
 
         For Each drive As DriveInfo In DriveInfo.GetDrives
@@ -197,8 +196,7 @@ Partial Public Class FormEG
             End If
         Next
 
-        discminv = discminl
-        Return discminv
+        Return discminl
     End Function
 
     ''' <summary>
@@ -745,13 +743,13 @@ Partial Public Class FormEG
              "{6}"
 
             Dim line As String = String.Format(templine,
-                 CType(Me.checkBoxRealTimeProtect.Checked, Object),
-                CType(Me.checkBox2GuardProcess.Checked, Object),
-                CType(Me.checkBox3.Checked, Object),
-                CType(Me.checkBox1Topmost.Checked, Object),
-                  CType(Me.checkBox1Startup.Checked, Object),
-                CType(Me.checkBox1Access.Checked, Object),
-                CType(Me.checkBox1AutoScrollMenu.Checked, Object))
+                 Me.checkBoxRealTimeProtect.Checked,
+                Me.checkBox2GuardProcess.Checked,
+                Me.checkBox3.Checked,
+                Me.checkBox1Topmost.Checked,
+                  Me.checkBox1Startup.Checked,
+                Me.checkBox1Access.Checked,
+                Me.checkBox1AutoScrollMenu.Checked)
             File.WriteAllText(SaveSetings, line)
         End If
 

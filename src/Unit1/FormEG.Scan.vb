@@ -29,9 +29,8 @@ Partial Public Class FormEG
         ' subfolder that cannot be read is skipped by the Try below.
         For Each file As FileInfo In directori.GetFiles()
             Try
-                Dim fInfo As FileInfo = TryCast(file, FileInfo)
-                If Not (ArrayListFL.Contains(fInfo.FullName)) Then
-                    ArrayListFL.Add(fInfo.FullName)
+                If Not (ArrayListFL.Contains(file.FullName)) Then
+                    ArrayListFL.Add(file.FullName)
                 End If
                 ' The text changes once a scan, and the window's thread changes it, as in Searching.
                 If label38.Text <> "Indexing... " Then Invoke(New MethodInvoker(Sub() label38.Text = "Indexing... "))
@@ -352,10 +351,10 @@ Partial Public Class FormEG
 #End Region
 #Region "MoveFileEx force delete"
     Friend Sub DMRRemoveForce(ByVal VRFile As String)
-        ' Flag 4 is MOVEFILE_DELAY_UNTIL_REBOOT. With no new name, Windows deletes the file at the
-        ' next restart instead of now. A nonzero return means the request was queued, so the flag
-        ' is set and the restart prompt appears after the delete pass.
-        Dim err As Integer = MoveFileEx(VRFile, Nothing, 4)
+        ' With no new name, Windows deletes the file at the next restart instead of now. A nonzero
+        ' return means the request was queued, so the flag is set and the restart prompt appears
+        ' after the delete pass.
+        Dim err As Integer = MoveFileEx(VRFile, Nothing, MOVEFILE_DELAY_UNTIL_REBOOT)
         If err > 0 Then
             RedemareWindows = True
         End If

@@ -290,12 +290,10 @@ Public Partial Class FormEG
             Create.Close()
         Else
             Dim Listt() As String
-            Dim BASEEEE64 As String = ""
             Listt = File.ReadAllLines(AuthodDt)
             EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                         For Each contentt As String In Listt
-                                                            BASEEEE64 = contentt
-                                                            Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
+                                                            Dim myss() As Byte = Convert.FromBase64String(contentt)
                                                             Dim myst As String = System.Text.Encoding.Default.GetString(myss)
                                                             If Not String.IsNullOrEmpty(myst) Then
                                                                 If myst.Contains(";") Then
@@ -330,12 +328,10 @@ Public Partial Class FormEG
             Create.Close()
         Else
             Dim Listtt() As String
-            Dim BASEEEE64 As String = ""
             Listtt = File.ReadAllLines(AuthodBL)
             EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                         For Each contentt As String In Listtt
-                                                            BASEEEE64 = contentt
-                                                            Dim myss() As Byte = Convert.FromBase64String(BASEEEE64)
+                                                            Dim myss() As Byte = Convert.FromBase64String(contentt)
                                                             Dim myst As String = System.Text.Encoding.Default.GetString(myss)
                                                             If myst.Contains(";") Then
                                                                 Dim index As Integer = myst.IndexOf(";"C)
@@ -384,14 +380,6 @@ Public Partial Class FormEG
         Dim LiInnn() As String
         EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                     If System.IO.File.Exists(SaveSetings) Then
-                                                        Dim k = 7
-                                                        Dim LInnA(k - 1) As String
-                                                        Dim ch As Integer = 0
-                                                        While ch < k
-                                                            LInnA(ch) = ""
-                                                            ch = ch + 1
-                                                        End While
-                                                        LiInnn = LInnA
                                                         LiInnn = File.ReadAllLines(SaveSetings)
                                                         If LiInnn.Length = 7 Then
                                                             checkBoxRealTimeProtect.Checked = CBool(LiInnn(0))
@@ -572,30 +560,30 @@ Public Partial Class FormEG
                             If panel11.Height < 38 Then
 
                                 Dim ii As Integer
-                                Const HEIGHT___ As Integer = 38
+                                Const FoundBarHeight As Integer = 38
                                 ii = panel11.Height
-                                If ii <= HEIGHT___ Then
+                                If ii <= FoundBarHeight Then
                                     Do While True
                                         Thread.Sleep(10)
                                         ' Each step is made on the window's thread: from this thread the
                                         ' layout of panel6 could set the strip back to a height not yet
                                         ' updated, and could measure its link labels as the window paints them.
-                                        If panel11.Height < 38 Then
+                                        If panel11.Height < FoundBarHeight Then
                                             Invoke(New MethodInvoker(Sub()
                                                                          panel11.Height = ii
                                                                          panel22.Top = panel11.Top + ii
                                                                      End Sub))
                                         End If
-                                        If panel11.Height = 38 Then
+                                        If panel11.Height = FoundBarHeight Then
                                             Invoke(New MethodInvoker(Sub()
-                                                                         panel11.Height = 38
+                                                                         panel11.Height = FoundBarHeight
                                                                          panel22.Top = 152
                                                                          AddHandler panel1.Paint, AddressOf panel1_Paint
                                                                          panel11.Refresh()
                                                                      End Sub))
                                             Exit Do
                                         End If
-                                        If Not ii < HEIGHT___ Then Exit Do
+                                        If Not ii < FoundBarHeight Then Exit Do
                                         ii = ii + 1
                                     Loop
                                 End If

@@ -155,7 +155,7 @@ Partial Public Class Form1ServiceMNG
                                     ' When the file is locked, this schedules its deletion for the
                                     ' next restart. A nonzero result means the request was
                                     ' accepted, and only then is the restart message shown.
-                                    Dim f As Integer = egServiceManager_implementation______.egServiceManager_implementation______.MoveFileEx(filename1, vbNullString, 4)
+                                    Dim f As Integer = egServiceManager_implementation______.egServiceManager_implementation______.MoveFileEx(filename1, vbNullString, MOVEFILE_DELAY_UNTIL_REBOOT)
                                     If f > 0 Then MessageBox.Show("Please restart windows to complete delete", "Force Delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End Try
                             End If
@@ -181,7 +181,7 @@ Partial Public Class Form1ServiceMNG
                                 IO.File.Delete(listViewItem.SubItems(3).Text)
 
                             Catch
-                                Dim k As Integer = egServiceManager_implementation______.egServiceManager_implementation______.MoveFileEx(listViewItem.SubItems(3).Text, vbNullString, 4)
+                                Dim k As Integer = egServiceManager_implementation______.egServiceManager_implementation______.MoveFileEx(listViewItem.SubItems(3).Text, vbNullString, MOVEFILE_DELAY_UNTIL_REBOOT)
                                 If k > 0 Then MessageBox.Show("Please restart windows to complete delete", "Force Delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End Try
                         End Try
@@ -221,7 +221,7 @@ Partial Public Class Form1ServiceMNG
         End If
         System.Threading.Thread.Sleep(50)
         Dim listViewItem2 As System.Windows.Forms.ListViewItem
-        Dim g As System.Collections.IEnumerator = CType(Me.listView1.Items, Collections.IEnumerable).GetEnumerator
+        Dim g As System.Collections.IEnumerator = Me.listView1.Items.GetEnumerator
         Do While g.MoveNext
             listViewItem2 = CType(g.Current, System.Windows.Forms.ListViewItem)
             ' The file is reopened in Append mode and closed for every row, so earlier lines are
