@@ -6,7 +6,7 @@ Imports egThreatResult
 Public Class DatabaseTests
 
     Private Shared Function SavedNames() As String()
-        Using db As FileStream = File.OpenRead(AuthodTH)
+        Using db As FileStream = File.OpenRead(ThreatDatabaseFile)
             Return CType(New BinaryFormatter().Deserialize(db), List(Of egThreatUP)).Select(Function(t) t.THRObjectName).ToArray()
         End Using
     End Function

@@ -10,7 +10,7 @@ Public Class GuardTests
 
     Private Shared Sub AuthorizeRunningProcesses()
         For Each p As Process In Process.GetProcesses()
-            If Not arrayautorizated.Contains(p.ProcessName) Then arrayautorizated.Add(p.ProcessName)
+            If Not AuthorizedArray.Contains(p.ProcessName) Then AuthorizedArray.Add(p.ProcessName)
         Next
     End Sub
 
@@ -50,11 +50,11 @@ Public Class GuardTests
         Assert.Equal("Verifier process before Blocker ?", FormDRVMessage1.label1.Text)
         Assert.Equal("OK", Window.label18.Text)
         ' A scan pauses the guard and switches it on again when it ends.
-        Dim drive As String = SmarScanDirectory
-        SmarScanDirectory = Path.GetDirectoryName(NewFile("guard", "clean.dll", "clean"))
+        Dim drive As String = SmartScanDirectory
+        SmartScanDirectory = Path.GetDirectoryName(NewFile("guard", "clean.dll", "clean"))
         Raise(Window.linkLabel1SmarScan, "Click")
         WaitUntil(Function() Not AnalyzeStarted AndAlso Not threadAnalyzer.IsAlive, 120)
-        SmarScanDirectory = drive
+        SmartScanDirectory = drive
         ' Authorizer: one click closes the prompt.
         Dim visitor As Process = StartProgram("visitor")
         WaitUntil(Function() frmGuard.Visible)
@@ -65,7 +65,7 @@ Public Class GuardTests
                              Button1Guard.PerformClick()
                          End Sub)
         WaitUntil(Function() Names(Window.listView1Authorizated).Contains("visitor"))
-        Assert.Contains("visitor", arrayautorizated.Cast(Of String)())
+        Assert.Contains("visitor", AuthorizedArray.Cast(Of String)())
         ' Block: while the prompt is open, every other unknown program is ended and blocked.
         Dim intruder As Process = StartProgram("intruder")
         WaitUntil(Function() frmGuard.Visible)
@@ -100,11 +100,11 @@ Public Class GuardTests
         Check(Window.listView1Blocked, "alpha")
         Raise(Window.button2Authorizer, "Click")
         Assert.DoesNotContain("alpha", Names(Window.listView1Blocked))
-        Assert.Contains("alpha", arrayautorizated.Cast(Of String)())
+        Assert.Contains("alpha", AuthorizedArray.Cast(Of String)())
         Check(Window.listView1Authorizated, "alpha", "beta")
         Raise(Window.linkLabel9Clear, "Click")
         Assert.Empty(Names(Window.listView1Authorizated).Intersect({"alpha", "beta"}))
-        Assert.Empty(arrayautorizated.Cast(Of String)().Intersect({"alpha", "beta"}))
+        Assert.Empty(AuthorizedArray.Cast(Of String)().Intersect({"alpha", "beta"}))
         Ui(Sub() Window.AddInList(False, True, "gamma", "/opt/gamma"))
         Check(Window.listView1Blocked, "gamma")
         Raise(Window.linkLabel9ClearBlocked, "Click")
@@ -118,7 +118,7 @@ Public Class GuardTests
                Window.SaveGuard()
                Window.listView1Authorizated.Items.AddRange(rows)
            End Sub)
-        Assert.False(File.Exists(AuthodDt))
+        Assert.False(File.Exists(AuthorizedListFile))
     End Sub
 
     <Fact>
@@ -182,9 +182,9 @@ Public Class GuardTests
         Assert.Equal("the window's", balloonThread)
         Assert.Equal({"", "Stoped", "Saved", "Saved", "Exit"}, RunSplachForm.StepStates.Select(Function(l) l.Text).ToArray())
         Dim decode As Func(Of String, String) = Function(line) Text.Encoding.Default.GetString(Convert.FromBase64String(line))
-        Assert.Contains("keeper;/opt/keeper", File.ReadAllLines(AuthodDt).Select(decode))
-        Assert.Contains("banned;/bin/false", File.ReadAllLines(AuthodBL).Select(decode))
-        Dim settings As String() = File.ReadAllLines(SaveSetings)
+        Assert.Contains("keeper;/opt/keeper", File.ReadAllLines(AuthorizedListFile).Select(decode))
+        Assert.Contains("banned;/bin/false", File.ReadAllLines(BlockedListFile).Select(decode))
+        Dim settings As String() = File.ReadAllLines(SettingsFile)
         Assert.Equal(7, settings.Length)
         Assert.Equal({"True", "True"}, {settings(3), settings(6)})
         Assert.False(Window.notifyIcon1.Visible)

@@ -73,7 +73,7 @@ Public Class ProtectionTests
         Dim dropped As String = DropIntoWatchedFolder(Window.checkBox2, "watch-warning")
         WaitUntil(Function() Ui(Function() frmProcessWARNING.Visible AndAlso ListviewGuWarning.Items.Count > 0))
         WatchScan.StopWatcher()
-        Assert.Equal(dropped, Wilcard1.wthImpement)
+        Assert.Equal(dropped, Wilcard1.WarningFile)
         Assert.Equal({dropped, "44d88612fea8a8f36de82e1278abb02f"}, Ui(Function() ListviewGuWarning.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(i) i.Text).ToArray()))
         Assert.Contains(dropped, str_Log_ListTMP.Cast(Of String)())
         Assert.True(File.Exists(dropped))

@@ -30,10 +30,10 @@ Public Class ScanTests
         WaitForScan()
         ' The scan's thread read none of X's events.
         Assert.Equal(queues, MessageQueues())
-        Assert.Equal(folder, CustomDirfaye)
+        Assert.Equal(folder, CustomDirectory)
         Assert.Equal("Found !", Window.label51.Text)
         Assert.Equal(38, Window.panel11.Height)
-        Assert.Equal({eicarFile}, DetecedFilesArray.Cast(Of String)().ToArray())
+        Assert.Equal({eicarFile}, DetectedFilesArray.Cast(Of String)().ToArray())
         Assert.Contains(eicarFile, File.ReadAllLines(LogFile))
         ' View Threat lists it, Check All Files ticks it and Delete removes it.
         Raise(Window.selraTorS7AntivirusToolStripMenuItem, "Click")
@@ -51,13 +51,13 @@ Public Class ScanTests
     <Fact>
     Public Sub SmartScanOfCleanFilesDetectsNothing()
         Dim root As String = Path.GetDirectoryName(ReadOnlyFile("smart", "clean.dll", "clean"))
-        Dim drive As String = SmarScanDirectory
-        SmarScanDirectory = root
+        Dim drive As String = SmartScanDirectory
+        SmartScanDirectory = root
         Raise(Window.linkLabel1SmarScan, "Click")
         WaitForScan()
-        SmarScanDirectory = drive
+        SmartScanDirectory = drive
         Assert.Equal("No Detected", Window.label51.Text)
-        Assert.Equal(0, DetecedFilesArray.Count)
+        Assert.Equal(0, DetectedFilesArray.Count)
         Assert.Equal("0", Window.label10Found.Text)
         ' Once the scan is done, Scan PC from Home opens the scan page again.
         Raise(Window.linkLabel4Home, "Click")

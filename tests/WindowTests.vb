@@ -22,8 +22,8 @@ Public Class WindowTests
         Assert.True(Window.checkBox3.Checked)
         Assert.True(Window.checkBox1AutoScrollMenu.Checked)
         ' The lists, and its own name authorized.
-        Assert.Contains("App", arrayautorizated.Cast(Of String)())
-        Assert.Contains("listed", arrayautorizated.Cast(Of String)())
+        Assert.Contains("App", AuthorizedArray.Cast(Of String)())
+        Assert.Contains("listed", AuthorizedArray.Cast(Of String)())
         Assert.Equal("/bin/true", Window.listView1Authorizated.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "listed").SubItems(1).Text)
         Assert.Equal("/bin/false", Window.listView1Blocked.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "banned").SubItems(1).Text)
         For Each list As ListView In {Window.listView1Authorizated, Window.listView1Blocked}

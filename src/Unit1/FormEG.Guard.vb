@@ -112,7 +112,7 @@ Partial Public Class FormEG
             Next
 
             If Not CopareList2(Name) = True Then
-                arrayautorizated.Add(Name)
+                AuthorizedArray.Add(Name)
                 Dim fInfo As FileInfo = New FileInfo(FL)
                 Try
                     ' Deleting the Debugger value of the subkey named after the bare file name lifts
@@ -137,8 +137,8 @@ Partial Public Class FormEG
             For Each l As ListViewItem In listView1Authorizated.Items
                 If l.Text = Name Then l.Remove()
             Next
-            If arrayautorizated.Contains(Name) Then
-                arrayautorizated.Remove(Name)
+            If AuthorizedArray.Contains(Name) Then
+                AuthorizedArray.Remove(Name)
             End If
 
             If Not CopareList1(Name) = True Then
@@ -278,7 +278,7 @@ Partial Public Class FormEG
                     Try
                         Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(p.MainModule.FileName)
                         If Not fv.CompanyName = "Microsoft Corporation" Then
-                            If Not arrayautorizated.Contains(p.ProcessName) Then
+                            If Not AuthorizedArray.Contains(p.ProcessName) Then
                                 Label2Guard.Text = fv.CompanyName
                                 Label2GuardA.Text = p.MainModule.ModuleName
                                 Label3Guard.Text = p.MainModule.FileName
@@ -405,7 +405,7 @@ Partial Public Class FormEG
                     lis.SubItems.Add(p.Id.ToString())
                     lis.SubItems.Add(p.MainModule.FileName)
                     lis.SubItems.Add(fv.CompanyName)
-                    If arrayautorizated.Contains(p.ProcessName) Then
+                    If AuthorizedArray.Contains(p.ProcessName) Then
                         lis.SubItems.Add(("Authorizated"))
                         lis.BackColor = Color.AliceBlue
                         Invoke(New MethodInvoker(Sub() ListviewGuardProcess.Items.Add(lis)))
@@ -419,7 +419,7 @@ Partial Public Class FormEG
                     End If
 
                     ' A name in neither list is shown as "Ignored".
-                    If (Not arrayautorizated.Contains(p.ProcessName)) And (Not BlockedArray.Contains(p.ProcessName)) Then
+                    If (Not AuthorizedArray.Contains(p.ProcessName)) And (Not BlockedArray.Contains(p.ProcessName)) Then
                         lis.SubItems.Add(("Ignored"))
                         lis.BackColor = Color.Yellow
                         Invoke(New MethodInvoker(Sub() ListviewGuardProcess.Items.Add(lis)))
@@ -499,7 +499,7 @@ Partial Public Class FormEG
         ' The row leaves the authorized view even when CopareList1 reports the name as already
         ' blocked. In that case no second blocked row or registry entry is made.
         For Each l As ListViewItem In listView1Authorizated.CheckedItems
-            arrayautorizated.Remove(l.Text)
+            AuthorizedArray.Remove(l.Text)
             If Not CopareList1(l.Text) = True Then
                 BlockedArray.Add(l.Text)
                 Dim li As ListViewItem = New ListViewItem(l.Text)
@@ -528,7 +528,7 @@ Partial Public Class FormEG
         For Each l As ListViewItem In listView1Blocked.CheckedItems
             BlockedArray.Remove(l.Text)
             If Not CopareList2(l.Text) = True Then
-                arrayautorizated.Add(l.Text)
+                AuthorizedArray.Add(l.Text)
 
                 Dim li As ListViewItem = New ListViewItem(l.Text)
                 li.SubItems.Add(l.SubItems(1).Text)
@@ -553,7 +553,7 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Sub linkLabel9Clear_Click(sender As Object, e As EventArgs)
         For Each l As ListViewItem In listView1Authorizated.CheckedItems
-            arrayautorizated.Remove(l.Text)
+            AuthorizedArray.Remove(l.Text)
             l.Remove()
         Next
     End Sub
@@ -578,7 +578,7 @@ Partial Public Class FormEG
                         Try
                             Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(p.MainModule.FileName)
                             If Not fv.CompanyName = "Microsoft Corporation" Then
-                                If Not arrayautorizated.Contains(p.ProcessName) Then
+                                If Not AuthorizedArray.Contains(p.ProcessName) Then
                                     AddInList(False, True, p.ProcessName, p.MainModule.FileName)
                                     p.Kill()
                                     If BlockedArray.IndexOf(p.ProcessName) > -1 Then p.Kill()
@@ -607,7 +607,7 @@ Partial Public Class FormEG
         ' rewritten when there is at least one.
         If listView1Authorizated.Items.Count = 0 Then
             Try
-                File.Delete(AuthodDt)
+                File.Delete(AuthorizedListFile)
             Catch
             End Try
         End If
@@ -615,11 +615,11 @@ Partial Public Class FormEG
             Try
                 ' Each save starts a new file. Lines are appended one stream at a time, so an
                 ' exception part way leaves only the lines written so far, and it is swallowed.
-                File.Delete(AuthodDt)
+                File.Delete(AuthorizedListFile)
                 For Each p As ListViewItem In listView1Authorizated.Items
                     Dim toEncodeAsBytes As Byte() = System.Text.Encoding.Default.GetBytes((p.Text + ";") + p.SubItems(1).Text)
                     Dim returnValue As String = System.Convert.ToBase64String(toEncodeAsBytes)
-                    Dim fs As New FileStream(AuthodDt, FileMode.Append)
+                    Dim fs As New FileStream(AuthorizedListFile, FileMode.Append)
                     Dim sw As New StreamWriter(fs)
                     sw.WriteLine(returnValue)
                     sw.Close()
@@ -632,7 +632,7 @@ Partial Public Class FormEG
         End If
         If listView1Blocked.Items.Count = 0 Then
             Try
-                File.Delete(AuthodBL)
+                File.Delete(BlockedListFile)
             Catch
             End Try
             
@@ -640,12 +640,12 @@ Partial Public Class FormEG
 
         If listView1Blocked.Items.Count > 0 Then
             Try
-                File.Delete(AuthodBL)
+                File.Delete(BlockedListFile)
                 For Each p As ListViewItem In listView1Blocked.Items
 
                     Dim toEncodeAsBytesbl As Byte() = System.Text.Encoding.Default.GetBytes((p.Text + ";") + p.SubItems(1).Text)
                     Dim returnValuebl As String = System.Convert.ToBase64String(toEncodeAsBytesbl)
-                    Dim fsbl As New FileStream(AuthodBL, FileMode.Append)
+                    Dim fsbl As New FileStream(BlockedListFile, FileMode.Append)
                     Dim swbl As New StreamWriter(fsbl)
                     swbl.WriteLine(returnValuebl)
                     swbl.Close()
@@ -678,8 +678,8 @@ Partial Public Class FormEG
             RunSplachForm.ShowDialog()
           
         Else
-            If Not ClieanerPC.Visible Then
-                ClieanerPC.ShowDialog()
+            If Not CleanerPC.Visible Then
+                CleanerPC.ShowDialog()
                 ' The cleaner hides itself in place of closing, and Mono then leaves this window
                 ' disabled after the dialog.
                 Me.Enabled = True
@@ -728,8 +728,8 @@ Partial Public Class FormEG
 
         RunSplachForm.UpdateContent("Saving Setings...", "", 3)
         Dim newline As String = Environment.NewLine
-        File.Delete(SaveSetings)
-        If Not File.Exists(SaveSetings) Then
+        File.Delete(SettingsFile)
+        If Not File.Exists(SettingsFile) Then
 
             ' The settings file is seven True/False lines in this fixed order, with no newline
             ' after the last: real-time, guard, checkBox3, topmost, startup, access, auto-scroll.
@@ -750,7 +750,7 @@ Partial Public Class FormEG
                   Me.checkBox1Startup.Checked,
                 Me.checkBox1Access.Checked,
                 Me.checkBox1AutoScrollMenu.Checked)
-            File.WriteAllText(SaveSetings, line)
+            File.WriteAllText(SettingsFile, line)
         End If
 
         Application.DoEvents()
@@ -791,7 +791,7 @@ Partial Public Class FormEG
                 Me.Hide()
                 RunSplachForm.ShowDialog()
                 GC.Collect()
-                GuardProcess.EndProcess(UndeletemeME)
+                GuardProcess.EndProcess(OwnProcessName)
             End If
         End If
     End Sub

@@ -71,8 +71,8 @@ Partial Public Class FormEG
                                 ' just before ShowWarningMessage lists them, so a later change
                                 ' does not overwrite them first.
                                 Me.BeginInvoke(New MethodInvoker(Sub()
-                                                                     Wilcard1.wthImpement = fi.FullName
-                                                                     Wilcard1.wthImpementMD5 = MD5
+                                                                     Wilcard1.WarningFile = fi.FullName
+                                                                     Wilcard1.WarningFileMD5 = MD5
                                                                      ShowWarningMessage()
                                                                  End Sub))
                             Catch

@@ -85,7 +85,7 @@ Partial Public Class FormEG
         ArrayListFL.Clear()
         TemporaryFilesArray.Clear()
 
-        If DetecedFilesArray.Count = 0 Then
+        If DetectedFilesArray.Count = 0 Then
             Invoke(New MethodInvoker(Sub()
                                          panel11.Visible = False
                                          label51.Text = "No Detected"
@@ -94,7 +94,7 @@ Partial Public Class FormEG
             ' 1.5 s.
             Thread.Sleep(1500)
             Invoke(New MethodInvoker(Sub() label42.Text = ""))
-        ElseIf DetecedFilesArray.Count > 0 Then
+        ElseIf DetectedFilesArray.Count > 0 Then
             Invoke(New MethodInvoker(Sub()
                                          panel11.Visible = True
                                          label51.Text = "Found !"
@@ -153,9 +153,9 @@ Partial Public Class FormEG
             panel22.Visible = True
             label42.Text = ""
             ' Results of the previous scan are discarded before the new one starts.
-            DetecedFilesArray.Clear()
+            DetectedFilesArray.Clear()
             TemporaryFilesArray.Clear()
-            SmartDirectory = New System.IO.DirectoryInfo(If(sender Is linkLabel1Custom, CustomDirfaye, SmarScanDirectory))
+            SmartDirectory = New System.IO.DirectoryInfo(If(sender Is linkLabel1Custom, CustomDirectory, SmartScanDirectory))
             Application.DoEvents()
             BeginAnalyzer()
         End If
@@ -165,7 +165,7 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Sub linkLabel1Custom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If folderBrowserDialog1.ShowDialog() = DialogResult.OK Then
-            CustomDirfaye = folderBrowserDialog1.SelectedPath
+            CustomDirectory = folderBrowserDialog1.SelectedPath
             linkLabel1SmarScan_Click(sender, e)
         End If
     End Sub
@@ -201,7 +201,7 @@ Partial Public Class FormEG
         progressBar1.Value = 0
         ArrayListFL.Clear()
         TemporaryFilesArray.Clear()
-        DetecedFilesArray.Clear()
+        DetectedFilesArray.Clear()
         label51.Text = ""
         listViewThrats.Items.Clear()
         ' The results panel is collapsed only when it is at its 38-pixel expanded height, and

@@ -597,7 +597,7 @@ Partial Public Class FormEG
     ''' Save Database: THRLIST written as the start reads it.
     ''' </summary>
     Friend Sub button1_Click(sender As Object, e As EventArgs)
-        Dim file__ As FileStream = File.Create(AuthodTH)
+        Dim file__ As FileStream = File.Create(ThreatDatabaseFile)
         Dim Writer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
         Writer.Serialize(file__, THRLIST)
         file__.Close()
@@ -916,8 +916,8 @@ Partial Public Class FormEG
     End Sub
 
     Friend Sub ShowWarningMessage()
-        Dim item As New ListViewItem(Wilcard1.wthImpement)
-        item.SubItems.Add(Wilcard1.wthImpementMD5)
+        Dim item As New ListViewItem(Wilcard1.WarningFile)
+        item.SubItems.Add(Wilcard1.WarningFileMD5)
         ListviewGuWarning.Items.Add(item)
 
 
@@ -926,7 +926,7 @@ Partial Public Class FormEG
         End If
         ' SyncLock serializes this Add with any other code that locks the same list object.
         SyncLock str_Log_ListTMP
-            str_Log_ListTMP.Add(Wilcard1.wthImpement)
+            str_Log_ListTMP.Add(Wilcard1.WarningFile)
         End SyncLock
     End Sub
 

@@ -245,12 +245,12 @@ Public Partial Class FormEG
         RunSplachForm.UpdateContent("Initialization...", "", 0)
         Application.DoEvents()
         Dim DirectoriApp As String = Path.GetDirectoryName(Application.ExecutablePath)
-        AuthodDt = DirectoriApp + "\Data\" + "AETLControllWin32.dll"
-        AuthodBL = DirectoriApp + "\Data\" + "BETLControllWin32.dll"
-        AuthodTH = DirectoriApp + "\Data\" + "ETLVTH.db"
+        AuthorizedListFile = DirectoriApp + "\Data\" + "AETLControllWin32.dll"
+        BlockedListFile = DirectoriApp + "\Data\" + "BETLControllWin32.dll"
+        ThreatDatabaseFile = DirectoriApp + "\Data\" + "ETLVTH.db"
         DbFile = DirectoriApp + "\Data\" + "viruslist.txt"
         LogFile = DirectoriApp + "\" + "LogDetected.txt"
-        SaveSetings = DirectoriApp + "\Data\" + "settings.dll"
+        SettingsFile = DirectoriApp + "\Data\" + "settings.dll"
         ' What this thread puts into the window, the window's thread does, in the splash's ShowDialog
         ' meanwhile: a list makes its scroll bar on the thread that adds its rows. BeginInvoke queues it
         ' there even while the window's first Load is still going on.
@@ -276,21 +276,21 @@ Public Partial Class FormEG
         AddHandler Microsoft.Win32.SystemEvents.TimerElapsed, AddressOf TimerElapsedd
         RunSplachForm.UpdateContent("Creating Self Protection...", "", 1)
         Application.DoEvents()
-        UndeletemeME = Path.GetFileNameWithoutExtension(Application.ExecutablePath)
-        arrayautorizated = GuardProcess.CriticalList
-        arrayautorizated.Add(UndeletemeME)
+        OwnProcessName = Path.GetFileNameWithoutExtension(Application.ExecutablePath)
+        AuthorizedArray = GuardProcess.CriticalList
+        AuthorizedArray.Add(OwnProcessName)
         RunSplachForm.UpdateContent("", "Protected", 1)
         Application.DoEvents()
         Thread.Sleep(1000)
 
         RunSplachForm.UpdateContent("Loading Authorization List", "", 2)
-        If Not File.Exists(AuthodDt) Then
+        If Not File.Exists(AuthorizedListFile) Then
             Dim Create As IO.FileStream
-            Create = File.Create(AuthodDt)
+            Create = File.Create(AuthorizedListFile)
             Create.Close()
         Else
             Dim Listt() As String
-            Listt = File.ReadAllLines(AuthodDt)
+            Listt = File.ReadAllLines(AuthorizedListFile)
             EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                         For Each contentt As String In Listt
                                                             Dim myss() As Byte = Convert.FromBase64String(contentt)
@@ -301,16 +301,16 @@ Public Partial Class FormEG
                                                                     Dim BuildInPart As String = myst.Substring(0, index)
                                                                     Dim ContentPart As String = myst.Substring(index + 1)
                                                                     If File.Exists(ContentPart) Then
-                                                                        If Not arrayautorizated.Contains(BuildInPart) Then
-                                                                            arrayautorizated.Add(BuildInPart)
+                                                                        If Not AuthorizedArray.Contains(BuildInPart) Then
+                                                                            AuthorizedArray.Add(BuildInPart)
                                                                             Dim listviewITE As New ListViewItem(BuildInPart)
                                                                             listviewITE.SubItems.Add(ContentPart)
                                                                             listView1Authorizated.Items.Add(listviewITE)
                                                                         End If
                                                                     End If
                                                                 Else
-                                                                    If Not arrayautorizated.Contains(myst) Then
-                                                                        arrayautorizated.Add(myst)
+                                                                    If Not AuthorizedArray.Contains(myst) Then
+                                                                        AuthorizedArray.Add(myst)
                                                                         Dim listItem As New ListViewItem(myst)
                                                                         listItem.SubItems.Add("")
                                                                         listView1Authorizated.Items.Add(listItem)
@@ -322,13 +322,13 @@ Public Partial Class FormEG
         End If
         Application.DoEvents()
         Thread.Sleep(1000)
-        If Not File.Exists(AuthodBL) Then
+        If Not File.Exists(BlockedListFile) Then
             Dim Create As IO.FileStream
-            Create = File.Create(AuthodBL)
+            Create = File.Create(BlockedListFile)
             Create.Close()
         Else
             Dim Listtt() As String
-            Listtt = File.ReadAllLines(AuthodBL)
+            Listtt = File.ReadAllLines(BlockedListFile)
             EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                         For Each contentt As String In Listtt
                                                             Dim myss() As Byte = Convert.FromBase64String(contentt)
@@ -361,8 +361,8 @@ Public Partial Class FormEG
         Thread.Sleep(1000)
 
         RunSplachForm.UpdateContent("Loading Database Creator", "", 0)
-        If File.Exists(AuthodTH) Then
-            Using file__ As FileStream = File.OpenRead(AuthodTH)
+        If File.Exists(ThreatDatabaseFile) Then
+            Using file__ As FileStream = File.OpenRead(ThreatDatabaseFile)
                 Dim Reader As New BinaryFormatter
                 THRLIST = TryCast(Reader.Deserialize(file__), List(Of egThreatUP))
                 EndInvoke(BeginInvoke(New MethodInvoker(Sub()
@@ -379,8 +379,8 @@ Public Partial Class FormEG
         RunSplachForm.UpdateContent("Loading Antivirus Setings", "", 3)
         Dim LiInnn() As String
         EndInvoke(BeginInvoke(New MethodInvoker(Sub()
-                                                    If System.IO.File.Exists(SaveSetings) Then
-                                                        LiInnn = File.ReadAllLines(SaveSetings)
+                                                    If System.IO.File.Exists(SettingsFile) Then
+                                                        LiInnn = File.ReadAllLines(SettingsFile)
                                                         If LiInnn.Length = 7 Then
                                                             checkBoxRealTimeProtect.Checked = CBool(LiInnn(0))
                                                             checkBox2GuardProcess.Checked = CBool(LiInnn(1))
@@ -547,16 +547,16 @@ Public Partial Class FormEG
                             Dim If__Virus As Integer = DatabaseArrayCRC.IndexOf(VirusDataBase)
                             If If__Virus >= 0 Then
                                 AddDetectedLog(myFiles.FullName)
-                                If Not DetecedFilesArray.Contains(myFiles.FullName) Then
-                                    DetecedFilesArray.Add(myFiles.FullName)
+                                If Not DetectedFilesArray.Contains(myFiles.FullName) Then
+                                    DetectedFilesArray.Add(myFiles.FullName)
                                     DetectedThratAdd("(Signature)", "File", "", myFiles.FullName, "", "")
                                 End If
                             End If
                         End If
                         ' panel11 lays out its link label when this text changes, so the window's thread sets it.
-                        Invoke(New MethodInvoker(Sub() label10Found.Text = DetecedFilesArray.Count.ToString))
+                        Invoke(New MethodInvoker(Sub() label10Found.Text = DetectedFilesArray.Count.ToString))
 
-                        If DetecedFilesArray.Count > 0 Then
+                        If DetectedFilesArray.Count > 0 Then
                             If panel11.Height < 38 Then
 
                                 Dim ii As Integer

@@ -65,7 +65,7 @@ Namespace Unit1
         Public Shared S7SC As New S7Scaning
         Public Shared Form1Proc As New Form1
         Public Shared ETLServiceCNR As New Form1ServiceMNG
-        Public Shared ClieanerPC As New FormCleaner
+        Public Shared CleanerPC As New FormCleaner
         Public Shared FileBlockForce As New FormBlockFile
         Public Shared NewTHR As New egThreatUP
         Public Shared PROCPrivileges As New DebugPrivileges
@@ -91,15 +91,15 @@ Namespace Unit1
         ''' <summary>
         ''' Default scan root is the root of drive C.
         ''' </summary>
-        Public Shared SmarScanDirectory As String = "C:\"
-        Public Shared CustomDirfaye As String = ""
-        Public Shared AuthodDt As String = ""
-        Public Shared AuthodBL As String = ""
-        Public Shared AuthodTH As String = ""
+        Public Shared SmartScanDirectory As String = "C:\"
+        Public Shared CustomDirectory As String = ""
+        Public Shared AuthorizedListFile As String = ""
+        Public Shared BlockedListFile As String = ""
+        Public Shared ThreatDatabaseFile As String = ""
         Public Shared DbFile As String = ""
-        Public Shared SaveSetings As String = ""
+        Public Shared SettingsFile As String = ""
         Public Shared LogFile As String = ""
-        Public Shared UndeletemeME As String = ""
+        Public Shared OwnProcessName As String = ""
         ''' <summary>
         ''' MoveFileEx flag 4 queues the move until the next restart; with a Nothing target name the
         ''' file is deleted at boot.
@@ -168,11 +168,11 @@ Namespace Unit1
 
 
         Public Shared GuardProcess As New GProc
-        Public Shared arrayautorizated As New ArrayList
+        Public Shared AuthorizedArray As New ArrayList
         Public Shared BlockedArray As New ArrayList
 
         Public Shared DatabaseArrayCRC As New ArrayList
-        Public Shared DetecedFilesArray As New ArrayList
+        Public Shared DetectedFilesArray As New ArrayList
         Public Shared TemporaryFilesArray As New ArrayList
 
 #Region "Add application to change protected process's by checksum"

@@ -4,7 +4,7 @@ Namespace Wilcard
     ''' ShowWarningMessage lists.
     ''' </summary>
     Public Class EGWilcard
-        Public wthImpement As String = ""
-        Public wthImpementMD5 As String = ""
+        Public WarningFile As String = ""
+        Public WarningFileMD5 As String = ""
     End Class
 End Namespace
