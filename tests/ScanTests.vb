@@ -71,7 +71,7 @@ Public Class ScanTests
         IgnoredDriver.Clear()
         AnswerWith(Of FormDRVMessage)(DialogResult.Cancel)
         DriverSert = True
-        threadDriver = New Thread(AddressOf Window.ColbackDriver)
+        threadDriver = New Thread(AddressOf Window.CallbackDriver)
         threadDriver.Start()
         ' The decline adds the drive, then sets DriverSert back to True to go on watching, so the
         ' watch is stopped only after that.
@@ -91,7 +91,7 @@ Public Class ScanTests
         IgnoredDriver.Clear()
         AnswerWith(Of FormDRVMessage)(DialogResult.OK)
         DriverSert = True
-        threadDriver = New Thread(AddressOf Window.ColbackDriver)
+        threadDriver = New Thread(AddressOf Window.CallbackDriver)
         threadDriver.Start()
         threadDriver.Join()
         Assert.Equal(drive, SmartDirectory.Name)

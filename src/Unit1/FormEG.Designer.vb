@@ -303,7 +303,7 @@ Namespace Unit1
             Me.label53.TabIndex = 7
             Me.label53.Text = "MENU"
             Me.label53.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-            AddHandler Me.label53.Click, AddressOf Me.Panel1ScrolDown
+            AddHandler Me.label53.Click, AddressOf Me.Panel1ScrollDown
             AddHandler Me.label53.MouseEnter, AddressOf Me.label53_MouseEnter
             '
             'linkLabel4Home
@@ -2473,7 +2473,7 @@ Namespace Unit1
             Me.selraTorS7AntivirusToolStripMenuItem.Name = "selraTorS7AntivirusToolStripMenuItem"
             Me.selraTorS7AntivirusToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.selraTorS7AntivirusToolStripMenuItem.Text = "Show Antivirus"
-            AddHandler Me.selraTorS7AntivirusToolStripMenuItem.Click, AddressOf Me.galvaLin7AntivirusToolStripMenuItem_Click
+            AddHandler Me.selraTorS7AntivirusToolStripMenuItem.Click, AddressOf Me.selraTorS7AntivirusToolStripMenuItem_Click
             '
             'ProtectProcessToolStripMenuItem
             '
@@ -2501,7 +2501,7 @@ Namespace Unit1
             Me.authorizatedProcessToolStripMenuItem.Name = "authorizatedProcessToolStripMenuItem"
             Me.authorizatedProcessToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
             Me.authorizatedProcessToolStripMenuItem.Text = "Authorizated Process"
-            AddHandler Me.authorizatedProcessToolStripMenuItem.Click, AddressOf Me.galvaLin7AntivirusToolStripMenuItem_Click
+            AddHandler Me.authorizatedProcessToolStripMenuItem.Click, AddressOf Me.selraTorS7AntivirusToolStripMenuItem_Click
             AddHandler Me.authorizatedProcessToolStripMenuItem.Click, AddressOf Me.linkLabel6_Click
             '
             'KillProcToolStripMenuItem

@@ -111,7 +111,7 @@ Partial Public Class FormEG
                 If l.Text = Name Then l.Remove()
             Next
 
-            If Not CopareList2(Name) = True Then
+            If Not IsAuthorized(Name) = True Then
                 AuthorizedArray.Add(Name)
                 Dim fInfo As FileInfo = New FileInfo(FL)
                 Try
@@ -141,7 +141,7 @@ Partial Public Class FormEG
                 AuthorizedArray.Remove(Name)
             End If
 
-            If Not CopareList1(Name) = True Then
+            If Not IsBlocked(Name) = True Then
                 ' A name joins BlockedArray with its blocked row, so the guard ends it silently.
                 BlockedArray.Add(Name)
                 Try
@@ -204,7 +204,7 @@ Partial Public Class FormEG
     ''' DriverSert is cleared while the dialog is open and set again only when the scan is declined,
     ''' so an accepted scan ends this loop.
     ''' </summary>
-    Friend Sub ColbackDriver()
+    Friend Sub CallbackDriver()
 
         While DriverSert = True
             Dim DriverDetect As String = FindDriver()
@@ -496,11 +496,11 @@ Partial Public Class FormEG
 #End Region
 
     Friend Sub button1Block_Click(sender As Object, e As EventArgs)
-        ' The row leaves the authorized view even when CopareList1 reports the name as already
+        ' The row leaves the authorized view even when IsBlocked reports the name as already
         ' blocked. In that case no second blocked row or registry entry is made.
         For Each l As ListViewItem In listView1Authorizated.CheckedItems
             AuthorizedArray.Remove(l.Text)
-            If Not CopareList1(l.Text) = True Then
+            If Not IsBlocked(l.Text) = True Then
                 BlockedArray.Add(l.Text)
                 Dim li As ListViewItem = New ListViewItem(l.Text)
                 li.SubItems.Add(l.SubItems(1).Text)
@@ -527,7 +527,7 @@ Partial Public Class FormEG
         ' missing subkey or value is ignored.
         For Each l As ListViewItem In listView1Blocked.CheckedItems
             BlockedArray.Remove(l.Text)
-            If Not CopareList2(l.Text) = True Then
+            If Not IsAuthorized(l.Text) = True Then
                 AuthorizedArray.Add(l.Text)
 
                 Dim li As ListViewItem = New ListViewItem(l.Text)
@@ -796,7 +796,7 @@ Partial Public Class FormEG
         End If
     End Sub
 
-    Friend Sub galvaLin7AntivirusToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Friend Sub selraTorS7AntivirusToolStripMenuItem_Click(sender As Object, e As EventArgs)
         Me.WindowState = FormWindowState.Normal
         Me.Show()
         Me.Focus()

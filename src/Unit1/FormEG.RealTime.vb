@@ -212,7 +212,7 @@ Partial Public Class FormEG
 
 
             Dim RegKEY As RegistryKey = GetHeader(HKEY)
-            Dim ALimport As ArrayList = GetPatchFromRegystry(RegKEY, Patch)
+            Dim ALimport As ArrayList = GetPathFromRegistry(RegKEY, Patch)
 
             Dim p2 As Integer = regKeyToMonitor2.IndexOf("\"c)
             'The registry key to monitor
@@ -253,9 +253,9 @@ Partial Public Class FormEG
 
                             ' Each match adds two entries, one for the file and one for its
                             ' registry value.
-                            DetectedThratAdd("(Today Created)", "File", "", x7.FullName, "", "")
+                            DetectedThreatAdd("(Today Created)", "File", "", x7.FullName, "", "")
                             Dim RegistryEvent As String = str7.Substring(valPos + 1)
-                            DetectedThratAdd("(Today Created)", "Registry", "", "", RegistryEvent, "")
+                            DetectedThreatAdd("(Today Created)", "Registry", "", "", RegistryEvent, "")
 
                         End If
 
@@ -288,7 +288,7 @@ Partial Public Class FormEG
     ''' One "programPath;registryKey" entry for each program that a subkey of SubPath names by its
     ''' AppPath and AppName values, as the elevation policies do; the registry part is that subkey.
     ''' </summary>
-    Public Function GetPatchFromRegystry(RootKey As RegistryKey, SubPath As String) As ArrayList
+    Public Function GetPathFromRegistry(RootKey As RegistryKey, SubPath As String) As ArrayList
         Dim programs As New ArrayList
         Dim parentKey As RegistryKey = RootKey.OpenSubKey(SubPath)
         If parentKey IsNot Nothing Then

@@ -22,7 +22,7 @@ Partial Public Class FormEG
     ''' ArrayList.Contains scans the whole list, so each add costs time linear in the files already
     ''' indexed.
     ''' </summary>
-    Friend Sub CalculateDirectorySize(ByVal directori As DirectoryInfo, _
+    Friend Sub IndexDirectoryFiles(ByVal directori As DirectoryInfo, _
               ByVal includeSubdirectories As Boolean)
 
         ' An error reading the top folder itself propagates to the caller. During recursion, a
@@ -43,7 +43,7 @@ Partial Public Class FormEG
             For Each subdirectory As DirectoryInfo In _
             directori.EnumerateDirectories()
                 Try
-                    CalculateDirectorySize(subdirectory, True)
+                    IndexDirectoryFiles(subdirectory, True)
                 Catch
                 End Try
             Next
@@ -52,12 +52,12 @@ Partial Public Class FormEG
 #End Region
 #Region "Search"
     ''' <summary>
-    ''' Runs on threadAnalyzer. Indexing must finish before EnumDirektories, which analyzes the
+    ''' Runs on threadAnalyzer. Indexing must finish before EnumDirectories, which analyzes the
     ''' indexed files.
     ''' </summary>
     Friend Sub Searching()
         'Fill the list with all files to test if the file is a threads
-        CalculateDirectorySize(SmartDirectory, True)
+        IndexDirectoryFiles(SmartDirectory, True)
         ' A label's new text makes it drop and remake the GDI+ region of its drawing buffer, which
         ' the window's thread uses as it paints the label, so that thread sets the texts and the
         ' progress bar of a scan.
@@ -65,7 +65,7 @@ Partial Public Class FormEG
         ' No DoEvents on the threads of the scans and of the delete: under Mono it handles the
         ' window's X events on the calling thread, and throws when the window's thread repaints.
         'Go to analyze files detected and fill into list the threats detected
-        EnumDirektories(SmartDirectory, True)
+        EnumDirectories(SmartDirectory, True)
         ' A timer belongs to the thread that switches it on, and a change of a panel's controls lays
         ' out and measures its link labels as the window paints them, so the window's thread makes
         ' these changes and the ones below.
@@ -135,7 +135,7 @@ Partial Public Class FormEG
             threadAnalyzer.IsBackground = True
             threadAnalyzer.Priority = ThreadPriority.Normal
             threadAnalyzer.Start()
-            RestaurePanelMain()
+            RestorePanelMain()
         End If
     End Sub
 #End Region
@@ -309,7 +309,7 @@ Partial Public Class FormEG
 #End Region
 #Region "Register access"
     'Register access
-    Friend Sub CheckRegystryAccess(ByVal TRKey As Microsoft.Win32.RegistryKey, ByVal openkey As String, ByVal authorizeAccess As Boolean)
+    Friend Sub CheckRegistryAccess(ByVal TRKey As Microsoft.Win32.RegistryKey, ByVal openkey As String, ByVal authorizeAccess As Boolean)
         Dim registryKey2 As Microsoft.Win32.RegistryKey
         ' The subkey must exist. Otherwise OpenSubKey returns Nothing and SetAccessControl below
         ' throws.
@@ -350,7 +350,7 @@ Partial Public Class FormEG
     End Sub
 #End Region
 #Region "MoveFileEx force delete"
-    Friend Sub DMRRemoveForce(ByVal VRFile As String)
+    Friend Sub DeleteAtRestart(ByVal VRFile As String)
         ' With no new name, Windows deletes the file at the next restart instead of now. A nonzero
         ' return means the request was queued, so the flag is set and the restart prompt appears
         ' after the delete pass.
@@ -399,7 +399,7 @@ Partial Public Class FormEG
         ' so the caller can then queue it for deletion at restart.
         If Not System.IO.File.Exists(VRFile) Then
             ' The delete thread leaves each row's removal to the window's thread, which paints the
-            ' list, and the count with it, as in DetectedThratAdd.
+            ' list, and the count with it, as in DetectedThreatAdd.
             Invoke(New MethodInvoker(Sub()
                                          itemFile.Remove()
                                          label25.Text = listViewThrats.Items.Count.ToString
@@ -510,7 +510,7 @@ Partial Public Class FormEG
                     ' The file is still there after the normal delete, probably because it is
                     ' locked, so it is queued for removal at restart.
                     If System.IO.File.Exists(itemThrat.SubItems(2).Text) Then
-                        DMRRemoveForce(itemThrat.SubItems(2).Text)
+                        DeleteAtRestart(itemThrat.SubItems(2).Text)
                     End If
                 End If
                 'Delete detected Registry
@@ -678,13 +678,13 @@ Partial Public Class FormEG
     Friend Sub button1exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Hide()
     End Sub
-#Region "Function CopareList2"
+#Region "IsAuthorized and IsBlocked"
     ''' <summary>
     ''' Returns True when the first column of any authorized row equals namel exactly,
     ''' case-sensitive. The loop does not stop early, and the result is also left in the shared
     ''' field found.
     ''' </summary>
-    Friend Function CopareList2(ByVal namel As String) As Boolean
+    Friend Function IsAuthorized(ByVal namel As String) As Boolean
         found = False
         For Each ItemL As ListViewItem In listView1Authorizated.Items
             If ItemL.Text = namel Then
@@ -695,9 +695,9 @@ Partial Public Class FormEG
     End Function
 
     ''' <summary>
-    ''' CopareList2 for the blocked rows: True when the first column of any blocked row equals namel.
+    ''' IsAuthorized for the blocked rows: True when the first column of any blocked row equals namel.
     ''' </summary>
-    Friend Function CopareList1(ByVal namel As String) As Boolean
+    Friend Function IsBlocked(ByVal namel As String) As Boolean
         found = listView1Blocked.Items.Cast(Of ListViewItem).Any(Function(ItemL) ItemL.Text = namel)
         Return found
     End Function

@@ -81,7 +81,7 @@ Partial Public Class FormEG
 
                 thrdir = ThreadReferenceDirectory
                 If System.IO.Directory.Exists(thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, thrdir, True)
                 End If
 
@@ -90,42 +90,42 @@ Partial Public Class FormEG
                 ' returns False instead of throwing. A folder found under several roots is
                 ' reported once per root.
                 If System.IO.Directory.Exists(localAppData & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localAppData & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localAppData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localAppData & "\" & thrdir, True)
                 End If
 
                 If System.IO.Directory.Exists(localCommonPrograms & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localCommonPrograms & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localCommonPrograms & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localCommonPrograms & "\" & thrdir, True)
 
                 End If
 
                 If System.IO.Directory.Exists(localStartMenu & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localStartMenu & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localStartMenu & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localStartMenu & "\" & thrdir, True)
 
                 End If
 
                 If System.IO.Directory.Exists(localCommonAppesData & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localCommonAppesData & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localCommonAppesData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localCommonAppesData & "\" & thrdir, True)
 
                 End If
 
                 If System.IO.Directory.Exists(localAppesData & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localAppesData & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localAppesData & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localAppesData & "\" & thrdir, True)
 
                 End If
 
                 If System.IO.Directory.Exists(localProgramFiles & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localProgramFiles & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localProgramFiles & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localProgramFiles & "\" & thrdir, True)
 
                 End If
 
                 If System.IO.Directory.Exists(localWindow & "\" & thrdir) Then
-                    DetectedThratAdd(ThreatObjectName, "Directory", localWindow & "\" & thrdir, "", "", "")
+                    DetectedThreatAdd(ThreatObjectName, "Directory", localWindow & "\" & thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, localWindow & "\" & thrdir, True)
 
                 End If
@@ -140,19 +140,19 @@ Partial Public Class FormEG
                 ' Rooted entries are tested as written. Relative ones resolve against the
                 ' process's current directory.
                 If System.IO.File.Exists(thr) Then
-                    DetectedThratAdd(ThreatObjectName, "File", "", thr, "", "")
+                    DetectedThreatAdd(ThreatObjectName, "File", "", thr, "", "")
                     AddDetectedLog(thr)
                 End If
 
                 ' File entries are appended straight to the folder path with no separator, so they
                 ' must start with "\", for example "\Foo\bar.exe" becomes "%APPDATA%\Foo\bar.exe".
                 If System.IO.File.Exists(localAppesData & thr) Then
-                    DetectedThratAdd(ThreatObjectName, "File", "", localAppesData & thr, "", "")
+                    DetectedThreatAdd(ThreatObjectName, "File", "", localAppesData & thr, "", "")
                     AddDetectedLog(localAppesData & thr)
                 End If
 
                 If System.IO.File.Exists(localAppData & thr) Then
-                    DetectedThratAdd(ThreatObjectName, "File", "", localAppData & thr, "", "")
+                    DetectedThreatAdd(ThreatObjectName, "File", "", localAppData & thr, "", "")
                     AddDetectedLog(localAppData & thr)
                 End If
 
@@ -173,7 +173,7 @@ Partial Public Class FormEG
                                     ' files cost about 6 seconds for each such entry.
                                     Threading.Thread.Sleep(30)
                                     If rFile.Name.ToLower() = thr.ToLower() Then
-                                        DetectedThratAdd(ThreatObjectName, "File", "", rFile.FullName, "", "")
+                                        DetectedThreatAdd(ThreatObjectName, "File", "", rFile.FullName, "", "")
                                         AddDetectedLog(rFile.FullName)
 
                                     End If
@@ -202,7 +202,7 @@ Partial Public Class FormEG
                     Dim foundKey As RegistryKey = hkroot.OpenSubKey(subKeys, RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.ReadPermissions)
 
                     If foundKey IsNot Nothing Then
-                        DetectedThratAdd(ThreatObjectName, "Registry", "", "", header & "\" & subKeys, "")
+                        DetectedThreatAdd(ThreatObjectName, "Registry", "", "", header & "\" & subKeys, "")
                         foundKey.Close()
                     End If
 
@@ -225,7 +225,7 @@ Partial Public Class FormEG
                                 ' A value matches when its name is remValue, ignoring case, as the
                                 ' delete removes the value named remValue.
                                 If String.Equals(remValue, rNames, StringComparison.OrdinalIgnoreCase) Then
-                                    DetectedThratAdd(ThreatObjectName, "Registry", "", "", header & "\" & getsubKeyses & ";" & remValue, "")
+                                    DetectedThreatAdd(ThreatObjectName, "Registry", "", "", header & "\" & getsubKeyses & ";" & remValue, "")
                                 End If
                             Next
                             subkeyRem.Close()
@@ -302,7 +302,7 @@ Partial Public Class FormEG
     ''' A threat's part as a row of the results, its kind first ("File", "Directory" or "Registry"),
     ''' then the threat's name and the path or key; each row is also a threat in THRLISTTMP.
     ''' </summary>
-    Friend Sub DetectedThratAdd(ThreatName As String, Kind As String, DirectoryPath As String, FilePath As String, RegistryPath As String, ProcessName As String)
+    Friend Sub DetectedThreatAdd(ThreatName As String, Kind As String, DirectoryPath As String, FilePath As String, RegistryPath As String, ProcessName As String)
         Dim row As New ListViewItem(Kind)
         row.SubItems.Add(ThreatName)
         row.SubItems.Add(DirectoryPath & FilePath & RegistryPath & ProcessName)
@@ -328,7 +328,7 @@ Partial Public Class FormEG
     Friend Sub EnumThreatFiles(ThreatName As String, Folder As String, IncludeSub As Boolean)
         Try
             For Each f As String In Directory.GetFiles(Folder, "*", If(IncludeSub, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly))
-                DetectedThratAdd(ThreatName, "File", "", f, "", "")
+                DetectedThreatAdd(ThreatName, "File", "", f, "", "")
                 AddDetectedLog(f)
             Next
         Catch
@@ -688,7 +688,7 @@ Partial Public Class FormEG
         If openFileDialog1.ShowDialog() = DialogResult.OK Then
             DeleteThrFile(openFileDialog1.FileName)
             If File.Exists(openFileDialog1.FileName) Then
-                DMRRemoveForce(openFileDialog1.FileName)
+                DeleteAtRestart(openFileDialog1.FileName)
             End If
             If RedemareWindows = True Then
                 MessageBox.Show("Please restart windows to complete delete threats", "Redemarre to delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -783,7 +783,7 @@ Partial Public Class FormEG
 
     End Sub
 
-    Friend Sub RestaurePanelMain()
+    Friend Sub RestorePanelMain()
 
         ' Runs only from the expanded height of 70. It steps down one pixel at a time to 25 and
         ' then shows label53.
@@ -813,7 +813,7 @@ Partial Public Class FormEG
     ''' <summary>
     ''' Expands panel1 from 25 to 70 and hides label53. This is refused while a scan is running.
     ''' </summary>
-    Friend Sub AutoScrolPanelMain()
+    Friend Sub AutoScrollPanelMain()
 
         If AnalyzeStarted Then
             RunSplachForm.UpdateContentStp("Please Stop Analyzer !")
@@ -850,21 +850,21 @@ Partial Public Class FormEG
 
     Friend Sub panel1_MouseEnter(sender As Object, e As EventArgs)
         If checkBox1AutoScrollMenu.Checked Then
-            AutoScrolPanelMain()
+            AutoScrollPanelMain()
         End If
     End Sub
 
     Friend Sub panel3_MouseEnter(sender As Object, e As EventArgs)
-        RestaurePanelMain()
+        RestorePanelMain()
     End Sub
 
     Friend Sub panel13_MouseEnter(sender As Object, e As EventArgs)
-        RestaurePanelMain()
+        RestorePanelMain()
 
     End Sub
 
     Friend Sub panel2_MouseEnter(sender As Object, e As EventArgs)
-        RestaurePanelMain()
+        RestorePanelMain()
 
     End Sub
 
@@ -872,11 +872,11 @@ Partial Public Class FormEG
     ''' Unlike panel1_MouseEnter, this handler ignores checkBox1AutoScrollMenu.
     ''' </summary>
     Friend Sub label53_MouseEnter(sender As Object, e As EventArgs)
-        AutoScrolPanelMain()
+        AutoScrollPanelMain()
     End Sub
 
     Friend Sub panel4_MouseEnter(sender As Object, e As EventArgs)
-        RestaurePanelMain()
+        RestorePanelMain()
     End Sub
 
     Friend Sub linkLabel13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -896,8 +896,8 @@ Partial Public Class FormEG
 
     End Sub
 
-    Friend Sub Panel1ScrolDown(sender As Object, e As EventArgs)
-        AutoScrolPanelMain()
+    Friend Sub Panel1ScrollDown(sender As Object, e As EventArgs)
+        AutoScrollPanelMain()
 
     End Sub
 
@@ -954,9 +954,9 @@ Partial Public Class FormEG
             DeleteThrFile(warningRes.Text)
 
             ' fi.Exists is first read here, after DeleteThrFile, because FileInfo loads its state
-            ' lazily. So DMRRemoveForce runs only when that first attempt left the file in place.
+            ' lazily. So DeleteAtRestart runs only when that first attempt left the file in place.
             If fi.Exists Then
-                DMRRemoveForce(warningRes.Text)
+                DeleteAtRestart(warningRes.Text)
             End If
 
             If System.IO.Directory.Exists(warningRes.Text) Then

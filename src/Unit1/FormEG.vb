@@ -270,10 +270,10 @@ Public Partial Class FormEG
         INITShowProcessGuard()
         INITShowMonitoring()
         INITShowMonitoringWarning()
-        AddHandler SystemEvents.EventsThreadShutdown, AddressOf EveThreadShutdown
-        AddHandler Microsoft.Win32.SystemEvents.SessionEnding, AddressOf SessionEndingg
-        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerModeChangedd
-        AddHandler Microsoft.Win32.SystemEvents.TimerElapsed, AddressOf TimerElapsedd
+        AddHandler SystemEvents.EventsThreadShutdown, AddressOf SystemEvents_EventsThreadShutdown
+        AddHandler Microsoft.Win32.SystemEvents.SessionEnding, AddressOf SystemEvents_SessionEnding
+        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf SystemEvents_PowerModeChanged
+        AddHandler Microsoft.Win32.SystemEvents.TimerElapsed, AddressOf SystemEvents_TimerElapsed
         RunSplachForm.UpdateContent("Creating Self Protection...", "", 1)
         Application.DoEvents()
         OwnProcessName = Path.GetFileNameWithoutExtension(Application.ExecutablePath)
@@ -338,7 +338,7 @@ Public Partial Class FormEG
                                                                 Dim BuildInPart As String = myst.Substring(0, index)
                                                                 Dim ContentPart As String = myst.Substring(index + 1)
                                                                 If File.Exists(ContentPart) Then
-                                                                    If CopareList1(BuildInPart) = False Then
+                                                                    If IsBlocked(BuildInPart) = False Then
                                                                         BlockedArray.Add(BuildInPart)
                                                                         Dim listviewITE As New ListViewItem(BuildInPart)
                                                                         listviewITE.SubItems.Add(ContentPart)
@@ -346,7 +346,7 @@ Public Partial Class FormEG
                                                                     End If
                                                                 End If
                                                             Else
-                                                                If CopareList1(myst) = False Then
+                                                                If IsBlocked(myst) = False Then
                                                                     BlockedArray.Add(myst)
                                                                     Dim listt As New ListViewItem(myst)
                                                                     listt.SubItems.Add("")
@@ -452,26 +452,26 @@ Public Partial Class FormEG
         RunSplachForm.UpdateContent("", "", 5)
 
         DriverSert = True
-        threadDriver = New Thread(AddressOf ColbackDriver)
+        threadDriver = New Thread(AddressOf CallbackDriver)
         threadDriver.Priority = ThreadPriority.Normal
         threadDriver.IsBackground = True
         threadDriver.Start()
     End Sub
 
-    Friend Sub EveThreadShutdown(sender As Object, e As EventArgs)
+    Friend Sub SystemEvents_EventsThreadShutdown(sender As Object, e As EventArgs)
     End Sub
 
     ''' <summary>
     ''' The session ends: the lists and settings are saved as Exit saves them.
     ''' </summary>
-    Friend Sub SessionEndingg(sender As Object, e As SessionEndingEventArgs)
+    Friend Sub SystemEvents_SessionEnding(sender As Object, e As SessionEndingEventArgs)
         ShutDownAntivirus()
     End Sub
 
-    Friend Sub PowerModeChangedd(sender As Object, e As PowerModeChangedEventArgs)
+    Friend Sub SystemEvents_PowerModeChanged(sender As Object, e As PowerModeChangedEventArgs)
     End Sub
 
-    Friend Sub TimerElapsedd(sender As Object, e As TimerElapsedEventArgs)
+    Friend Sub SystemEvents_TimerElapsed(sender As Object, e As TimerElapsedEventArgs)
     End Sub
 
     Friend Sub FormEG_Load(sender As Object, e As EventArgs)
@@ -518,7 +518,7 @@ Public Partial Class FormEG
         End Try
     End Sub
 
-    Friend Sub EnumDirektories(DInfo As System.IO.DirectoryInfo, IncludeSub As Boolean)
+    Friend Sub EnumDirectories(DInfo As System.IO.DirectoryInfo, IncludeSub As Boolean)
         ' As in Searching, the window's thread sets the texts and the progress bar.
         Invoke(New MethodInvoker(Sub() TotalCount.Text = ArrayListFL.Count))
         cnt = 0
@@ -549,7 +549,7 @@ Public Partial Class FormEG
                                 AddDetectedLog(myFiles.FullName)
                                 If Not DetectedFilesArray.Contains(myFiles.FullName) Then
                                     DetectedFilesArray.Add(myFiles.FullName)
-                                    DetectedThratAdd("(Signature)", "File", "", myFiles.FullName, "", "")
+                                    DetectedThreatAdd("(Signature)", "File", "", myFiles.FullName, "", "")
                                 End If
                             End If
                         End If
@@ -602,7 +602,7 @@ Public Partial Class FormEG
         If IncludeSub = True Then
             For Each DIT As System.IO.DirectoryInfo In DInfo.GetDirectories
                 Try
-                    EnumDirektories(DIT, True)
+                    EnumDirectories(DIT, True)
                 Catch
                 End Try
             Next
