@@ -76,7 +76,7 @@ Public Class ToolTests
         Raise(Window.KillProcToolStripMenuItem, "Click")
         Assert.True(shown())
         ' Rows that are ready only once the tool is closed end its thread quietly.
-        Form1Proc.RefrechProcess()
+        Form1Proc.RefreshProcess()
     End Sub
 
     <Fact>

@@ -46,7 +46,7 @@ End Sub
     ''' so overlapping roots never queue the same file twice. If listing the root fails, the root
     ''' and all its subfolders are skipped.
     ''' </summary>
-    Sub CalculateFiless(ByVal rootinfo As System.IO.DirectoryInfo, ByVal IncludeSub As Boolean)
+    Sub CollectFiles(ByVal rootinfo As System.IO.DirectoryInfo, ByVal IncludeSub As Boolean)
         Try
             For Each fi As FileInfo In rootinfo.GetFiles
                 Dim path As String = fi.FullName
@@ -65,7 +65,7 @@ End Sub
                     ' Each subfolder has its own Try, so one unreadable subfolder does not stop
                     ' its siblings from being scanned.
                     Try
-                        CalculateFiless(folders, True)
+                        CollectFiles(folders, True)
                     Catch
                     End Try
                 Next
@@ -112,56 +112,56 @@ End Sub
     Sub CalculateFiles()
         If checkBoxICache.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxICache.Text))
-            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.InternetCachDir)
-            CalculateFiless(rootinfo, True)
+            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.InternetCacheDir)
+            CollectFiles(rootinfo, True)
 
         End If
         If checkBoxCookies.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxCookies.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.CookiesDir)
-            CalculateFiless(rootinfo, True)
+            CollectFiles(rootinfo, True)
         End If
         If checkBoxRecent.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxRecent.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.RecentDir)
-            CalculateFiless(rootinfo, True)
+            CollectFiles(rootinfo, True)
         End If
         If checkBoxHistory.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxHistory.Text))
             Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.HistoryDir)
-            CalculateFiless(rootinfo, True)
+            CollectFiles(rootinfo, True)
         End If
         If checkBoxTemporary.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxTemporary.Text))
             Dim rootinfo3 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Temp3)
             If rootinfo3.Exists Then
-                CalculateFiless(rootinfo3, True)
+                CollectFiles(rootinfo3, True)
             End If
             Dim rootinfo1 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Temp1)
             If rootinfo1.Exists Then
-                CalculateFiless(rootinfo1, True)
+                CollectFiles(rootinfo1, True)
             End If
             Dim rootinfo2 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Temp2)
             If rootinfo2.Exists Then
-                CalculateFiless(rootinfo2, True)
+                CollectFiles(rootinfo2, True)
             End If
         End If
         If checkBox2Recycl.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBox2Recycl.Text))
-            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Reckl)
+            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.RecycleBinDir)
             If rootinfo.Exists Then
-                CalculateFiless(rootinfo, True)
+                CollectFiles(rootinfo, True)
             End If
-            Dim rootinfo1 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Reckl1)
+            Dim rootinfo1 As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.RecyclerDir)
             If rootinfo1.Exists Then
-                CalculateFiless(rootinfo1, True)
+                CollectFiles(rootinfo1, True)
             End If
         End If
         If checkBoxError.Checked Then
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxError.Text))
-            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.Craches)
+            Dim rootinfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(RalviVan.CrashesDir)
             If rootinfo.Exists Then
-                CalculateFiless(rootinfo, True)
+                CollectFiles(rootinfo, True)
             End If
         End If
 
@@ -169,7 +169,7 @@ End Sub
             Invoke(New MethodInvoker(Sub() label2.Text = checkBoxDump.Text))
             Dim rootinfo As New System.IO.DirectoryInfo(RalviVan.MiniDumpDir)
             If rootinfo.Exists Then
-                CalculateFiless(rootinfo, True)
+                CollectFiles(rootinfo, True)
             End If
         End If
         ' No DoEvents on this thread: under Mono it handles the window's X events on the calling
@@ -288,7 +288,7 @@ End Sub
     End Sub
 
     Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
-        RalviVan.InternetCachDir = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
+        RalviVan.InternetCacheDir = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
         RalviVan.CookiesDir = Environment.GetFolderPath(Environment.SpecialFolder.Cookies)
         RalviVan.RecentDir = Environment.GetFolderPath(Environment.SpecialFolder.Recent)
         RalviVan.HistoryDir = Environment.GetFolderPath(Environment.SpecialFolder.History)
@@ -301,9 +301,9 @@ End Sub
         Dim loc3 As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)
         RalviVan.Temp3 = loc3 + "\Local Settings\Temp"
 
-        RalviVan.Craches = loc + "\Microsoft\Windows\WER"
-        RalviVan.Reckl = "C:\$RECYCLE.BIN"
-        RalviVan.Reckl1 = "C:\RECYCLER"
+        RalviVan.CrashesDir = loc + "\Microsoft\Windows\WER"
+        RalviVan.RecycleBinDir = "C:\$RECYCLE.BIN"
+        RalviVan.RecyclerDir = "C:\RECYCLER"
     End Sub
 
     Public Sub New()

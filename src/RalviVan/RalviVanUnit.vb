@@ -6,7 +6,7 @@ Namespace RalviVan
     ''' well as the UI.
     ''' </summary>
     Public Class RalviVan
-        Public Shared InternetCachDir As String = ""
+        Public Shared InternetCacheDir As String = ""
         Public Shared CookiesDir As String = ""
         Public Shared RecentDir As String = ""
         Public Shared HistoryDir As String = ""
@@ -14,9 +14,9 @@ Namespace RalviVan
         Public Shared Temp1 As String = ""
         Public Shared Temp2 As String = ""
         Public Shared Temp3 As String = ""
-        Public Shared Craches As String = ""
-        Public Shared Reckl As String = ""
-        Public Shared Reckl1 As String = ""
+        Public Shared CrashesDir As String = ""
+        Public Shared RecycleBinDir As String = ""
+        Public Shared RecyclerDir As String = ""
         Public Shared StartClean As Boolean = False
         Public Shared thread1 As System.Threading.Thread
         Public Shared ArrayListFiles As New ArrayList

@@ -13,7 +13,7 @@ Public Class Form1
     ''' The rows are added on the window's thread, as in the log window: the list makes its scroll
     ''' bar on the thread that adds them.
     ''' </summary>
-    Friend Sub RefrechProcess()
+    Friend Sub RefreshProcess()
         Dim items As New List(Of ListViewItem)
         For Each p As Process In Process.GetProcesses()
             Dim item As New ListViewItem(p.ProcessName)
@@ -58,7 +58,7 @@ Public Class Form1
 
     Friend Sub Form1_Load(sender As Object, e As EventArgs)
         WindowThread.CreateControl()
-        egProcessContr.ThreadProcess = New Threading.Thread(AddressOf RefrechProcess)
+        egProcessContr.ThreadProcess = New Threading.Thread(AddressOf RefreshProcess)
         egProcessContr.ThreadProcess.IsBackground = True
         egProcessContr.ThreadProcess.Start()
     End Sub

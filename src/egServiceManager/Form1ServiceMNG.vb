@@ -27,7 +27,7 @@ Partial Public Class Form1ServiceMNG
     ''' ImagePath value. Any exception is swallowed, which leaves a partly filled list and the
     ''' previous total.
     ''' </summary>
-    Friend Sub RefrechService()
+    Friend Sub RefreshService()
         Dim s As String = ""
         ' Nothing is loaded while the form is hidden.
         If Not Visible Then Exit Sub
@@ -96,7 +96,7 @@ Partial Public Class Form1ServiceMNG
         End Try
     End Sub
 
-    Friend Sub UninstalChecked(ByVal ServiceName As String)
+    Friend Sub UninstallChecked(ByVal ServiceName As String)
         Dim ServiceControlManager As IntPtr
         Dim Service As IntPtr = System.IntPtr.Zero
         Dim SingleServiceName2 As String = ServiceName
@@ -124,7 +124,7 @@ Partial Public Class Form1ServiceMNG
         End Try
         ' The list is reloaded so that the removed service disappears.
         Application.DoEvents()
-        RefrechService()
+        RefreshService()
     End Sub
 
     Friend Sub button1Uninstall_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -145,7 +145,7 @@ Partial Public Class Form1ServiceMNG
                     index2 = listViewItem.SubItems(3).Text.LastIndexOf(""""c)
                     Dim filename1 As String = listViewItem.SubItems(3).Text.Substring(1, index2 - 1)
                     If IO.File.Exists(filename1) Then
-                        UninstalChecked(SingleServiceName2)
+                        UninstallChecked(SingleServiceName2)
                         ' The executable is deleted only after the service has been deleted.
                         If Me.checkBox1.Checked Then
                             If IO.File.Exists(filename1) Then
@@ -166,7 +166,7 @@ Partial Public Class Form1ServiceMNG
                 ' An unquoted path is used only when the whole text is an existing file, so paths
                 ' followed by arguments are skipped here.
                 If IO.File.Exists(listViewItem.SubItems(3).Text) Then
-                    UninstalChecked(SingleServiceName2)
+                    UninstallChecked(SingleServiceName2)
                     Application.DoEvents()
                     If Me.checkBox1.Checked Then
                         Try
@@ -191,7 +191,7 @@ Partial Public Class Form1ServiceMNG
                 End If
                 label2Total.Text = "Total Services:" + listView1.Items.Count.ToString
             End While
-            ' Same pattern as UninstalChecked: Finished distinguishes normal completion from a
+            ' Same pattern as UninstallChecked: Finished distinguishes normal completion from a
             ' real error, which is rethrown.
             Finished = True
             Throw New Exception
@@ -236,7 +236,7 @@ Partial Public Class Form1ServiceMNG
         MessageBox.Show("All Services and status saved !", "Services saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Friend Sub StopingService()
+    Friend Sub StopCheckedServices()
         Dim i As Integer
         Dim myService As ServiceProcess.ServiceController
         Dim bolcek As Boolean
@@ -289,9 +289,9 @@ Partial Public Class Form1ServiceMNG
     End Sub
 
     Friend Sub button1StopService_Click(ByVal sender As Object, ByVal e As EventArgs)
-        StopingService()
+        StopCheckedServices()
         ' The list is reloaded so the new statuses are shown.
-        RefrechService()
+        RefreshService()
     End Sub
 
     ''' <summary>A control made on the window's thread at its first open, for threadService's refresh.</summary>
@@ -302,7 +302,7 @@ Partial Public Class Form1ServiceMNG
         ' the list's refresh to the window's thread, which runs it after this Load: the list and
         ' the label are changed only there, as after Stop and Uninstall.
         WindowThread.CreateControl()
-        egServiceManager.threadService = New Threading.Thread(Sub() WindowThread.Invoke(New MethodInvoker(AddressOf RefrechService)))
+        egServiceManager.threadService = New Threading.Thread(Sub() WindowThread.Invoke(New MethodInvoker(AddressOf RefreshService)))
         egServiceManager.threadService.IsBackground = True
         egServiceManager.threadService.Priority = Threading.ThreadPriority.Normal
         egServiceManager.threadService.Start()
