@@ -83,15 +83,14 @@ End Sub
         Dim strFilename As String
         For Each strFilename In RootFileList
             Try
-                Dim strPath As String = strFilename
                 ' Clearing the attributes first lets read-only, hidden or system files be deleted.
                 ' FileInfo.Delete fails on read-only files.
-                File.SetAttributes(strPath, FileAttributes.Normal)
+                File.SetAttributes(strFilename, FileAttributes.Normal)
                 ' The counter counts every path reached, including files that no longer exist, and
                 ' the labels hold the counts as text.
                 Invoke(New MethodInvoker(Sub() ProcessedCountLabel.Text = ProcessedCountLabel.Text + 1))
                 Thread.Sleep(10)
-                Dim File1 As New FileInfo(strPath)
+                Dim File1 As New FileInfo(strFilename)
                 If File1.Exists Then
                     File1.Delete()
                     ' Example: 50 of 200 processed gives 25. The bar stays within 0 to 100 because

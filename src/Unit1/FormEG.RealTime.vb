@@ -224,37 +224,35 @@ Partial Public Class FormEG
 
             Dim RegKEY2 As RegistryKey = GetHeader(HKEY2)
 
-            Dim i_ As String = ""
 
-            For Each i_ In str_Log_ListTMP
+            For Each warnedPath As String In str_Log_ListTMP
 
-                Dim x7 As New FileInfo(i_)
-                Dim C As String = GetCreatedTime(x7.CreationTime.ToString())
-
+                Dim warnedFile As New FileInfo(warnedPath)
+                Dim warnedDay As String = GetCreatedTime(warnedFile.CreationTime.ToString())
 
 
 
-                Dim str7 As String = ""
-                For Each str7 In ALimport
+
+                For Each entry As String In ALimport
 
                     ' Every entry must contain ';', because IndexOf returns -1 otherwise and
                     ' Substring then throws. The text before it is the program path and the text
                     ' after it is the registry part.
-                    Dim valPos As Integer = str7.IndexOf(";"c)
-                    Dim legalProgram As String = str7.Substring(0, valPos)
+                    Dim valPos As Integer = entry.IndexOf(";"c)
+                    Dim legalProgram As String = entry.Substring(0, valPos)
 
-                    Dim x55 As New FileInfo(legalProgram)
+                    Dim programFile As New FileInfo(legalProgram)
 
-                    Dim D As String = GetCreatedTime(x55.CreationTime.ToString())
+                    Dim programDay As String = GetCreatedTime(programFile.CreationTime.ToString())
                     ' Paths are compared ignoring case, and a match also needs equal
                     ' GetCreatedTime results.
-                    If x7.FullName.ToLower = x55.FullName.ToLower Then
-                        If C = D Then
+                    If warnedFile.FullName.ToLower = programFile.FullName.ToLower Then
+                        If warnedDay = programDay Then
 
                             ' Each match adds two entries, one for the file and one for its
                             ' registry value.
-                            DetectedThreatAdd("(Today Created)", "File", "", x7.FullName, "", "")
-                            Dim RegistryEvent As String = str7.Substring(valPos + 1)
+                            DetectedThreatAdd("(Today Created)", "File", "", warnedFile.FullName, "", "")
+                            Dim RegistryEvent As String = entry.Substring(valPos + 1)
                             DetectedThreatAdd("(Today Created)", "Registry", "", "", RegistryEvent, "")
 
                         End If

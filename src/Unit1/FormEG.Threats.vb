@@ -41,10 +41,8 @@ Partial Public Class FormEG
                                          TotalCount.Text = THRLIST.Count
                                          ScannedCount.Text = ScannedCount.Text + 1
                                      End Sub))
-            Dim thrProcessName As String = ""
-            For Each ThreadProcessesDetected2 As String In ThreatProcess
+            For Each thrProcessName As String In ThreatProcess
 
-                thrProcessName = ThreadProcessesDetected2
                 Try
                     ' GetProcessesByName expects the name without the ".exe" extension. The
                     ' upper-case comparison below repeats the match case-insensitively.
@@ -76,10 +74,8 @@ Partial Public Class FormEG
                 End Try
             Next
 
-            Dim thrdir As String = ""
-            For Each ThreadReferenceDirectory As String In ThreatDirectory
+            For Each thrdir As String In ThreatDirectory
 
-                thrdir = ThreadReferenceDirectory
                 If System.IO.Directory.Exists(thrdir) Then
                     DetectedThreatAdd(ThreatObjectName, "Directory", thrdir, "", "", "")
                     EnumThreatFiles(ThreatObjectName, thrdir, True)
@@ -132,10 +128,8 @@ Partial Public Class FormEG
 
             Next
 
-            Dim thr As String = ""
-            For Each ThreadReferenceFiles As String In ThreatFiles
+            For Each thr As String In ThreatFiles
 
-                thr = ThreadReferenceFiles
                 Dim strC As String = "C:\"
                 ' Rooted entries are tested as written. Relative ones resolve against the
                 ' process's current directory.
@@ -185,10 +179,8 @@ Partial Public Class FormEG
                 End If
             Next
 
-            Dim thrReg As String = ""
-            For Each ThreadReferenceRegistry As String In ThreatRegistry
+            For Each thrReg As String In ThreatRegistry
 
-                thrReg = ThreadReferenceRegistry
 
                 Try
                     ' Registry entries take the form "ROOT\sub\path", optionally followed by
@@ -218,13 +210,11 @@ Partial Public Class FormEG
 
                         If subkeyRem IsNot Nothing Then
 
-                            Dim rNames As String = ""
                             For Each v As String In subkeyRem.GetValueNames
 
-                                rNames = v
                                 ' A value matches when its name is remValue, ignoring case, as the
                                 ' delete removes the value named remValue.
-                                If String.Equals(remValue, rNames, StringComparison.OrdinalIgnoreCase) Then
+                                If String.Equals(remValue, v, StringComparison.OrdinalIgnoreCase) Then
                                     DetectedThreatAdd(ThreatObjectName, "Registry", "", "", header & "\" & getsubKeyses & ";" & remValue, "")
                                 End If
                             Next
@@ -597,10 +587,10 @@ Partial Public Class FormEG
     ''' Save Database: THRLIST written as the start reads it.
     ''' </summary>
     Friend Sub button1_Click(sender As Object, e As EventArgs)
-        Dim file__ As FileStream = File.Create(ThreatDatabaseFile)
+        Dim DatabaseStream As FileStream = File.Create(ThreatDatabaseFile)
         Dim Writer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-        Writer.Serialize(file__, THRLIST)
-        file__.Close()
+        Writer.Serialize(DatabaseStream, THRLIST)
+        DatabaseStream.Close()
     End Sub
 
     Friend Sub panel6SmartScan_Paint(sender As Object, e As PaintEventArgs)

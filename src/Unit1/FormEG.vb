@@ -362,9 +362,9 @@ Public Partial Class FormEG
 
         RunSplachForm.UpdateContent("Loading Database Creator", "", 0)
         If File.Exists(ThreatDatabaseFile) Then
-            Using file__ As FileStream = File.OpenRead(ThreatDatabaseFile)
+            Using DatabaseStream As FileStream = File.OpenRead(ThreatDatabaseFile)
                 Dim Reader As New BinaryFormatter
-                THRLIST = TryCast(Reader.Deserialize(file__), List(Of egThreatUP))
+                THRLIST = TryCast(Reader.Deserialize(DatabaseStream), List(Of egThreatUP))
                 EndInvoke(BeginInvoke(New MethodInvoker(Sub()
                                                             For Each Threat As egThreatUP In THRLIST
                                                                 comboBox1.Items.Add(Threat.THRObjectName)
@@ -510,9 +510,9 @@ Public Partial Class FormEG
     Friend Sub AddDetectedLog(VRName As String)
         Dim fstream As New FileStream(LogFile, FileMode.Append, FileAccess.Write)
         Try
-            Dim Write_ As New StreamWriter(fstream)
-            Write_.Write(VRName + Environment.NewLine)
-            Write_.Close()
+            Dim Writer As New StreamWriter(fstream)
+            Writer.Write(VRName + Environment.NewLine)
+            Writer.Close()
         Finally
             fstream.Close()
         End Try
@@ -541,11 +541,10 @@ Public Partial Class FormEG
                                                      label11.Text = myFiles.Name
                                                  End Sub))
 
-                        Dim VirusDataBase As String
-                        VirusDataBase = FileHasher.GetMD5(myFiles.FullName)
-                        If Not String.IsNullOrEmpty(VirusDataBase) Then
-                            Dim If__Virus As Integer = DatabaseArrayCRC.IndexOf(VirusDataBase)
-                            If If__Virus >= 0 Then
+                        Dim FileMD5 As String = FileHasher.GetMD5(myFiles.FullName)
+                        If Not String.IsNullOrEmpty(FileMD5) Then
+                            Dim SignatureIndex As Integer = DatabaseArrayCRC.IndexOf(FileMD5)
+                            If SignatureIndex >= 0 Then
                                 AddDetectedLog(myFiles.FullName)
                                 If Not DetectedFilesArray.Contains(myFiles.FullName) Then
                                     DetectedFilesArray.Add(myFiles.FullName)

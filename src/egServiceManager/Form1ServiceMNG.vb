@@ -92,18 +92,16 @@ Partial Public Class Form1ServiceMNG
             Next
             label2Total.Text = "Total Services:  " + listView1.Items.Count.ToString
         Catch
-            Dim Exs As New Exception
         End Try
     End Sub
 
     Friend Sub UninstallChecked(ByVal ServiceName As String)
         Dim ServiceControlManager As IntPtr
         Dim Service As IntPtr = System.IntPtr.Zero
-        Dim SingleServiceName2 As String = ServiceName
         Dim Deleted As Boolean
         Try
             ServiceControlManager = egServiceManager_implementation______.egServiceManager_implementation______.OpenSCManager(Nothing, Nothing, 983103)
-            Service = egServiceManager_implementation______.egServiceManager_implementation______.OpenService(ServiceControlManager, SingleServiceName2, 65536)
+            Service = egServiceManager_implementation______.egServiceManager_implementation______.OpenService(ServiceControlManager, ServiceName, 65536)
             If Service = System.IntPtr.Zero Then
             End If
             'Uninstall The Service 
