@@ -1,7 +1,7 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports egThreatResult
 
-''' <summary>Jobs 11 to 13: the threat database and the file signatures.</summary>
+''' <summary>The threat database and the file signatures.</summary>
 <Collection("Program")>
 Public Class DatabaseTests
 

@@ -1,7 +1,7 @@
 Imports DriverMessage
 
 ''' <summary>
-''' Jobs 15 to 17: the process guard, the authorization lists and the tray menu. The guard ends
+''' The process guard, the authorization lists and the tray menu. The guard ends
 ''' every process that is not authorized, so these tests run only in a PID namespace of their own
 ''' (the README's test command), and they authorize what runs there before switching it on.
 ''' </summary>

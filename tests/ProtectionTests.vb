@@ -1,6 +1,6 @@
 Imports System.Threading
 
-''' <summary>Job 14: real-time protection, its engine and the actions on a detected file.</summary>
+''' <summary>Real-time protection, its engine and the actions on a detected file.</summary>
 <Collection("Program")>
 Public Class ProtectionTests
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 
-''' <summary>Job 24: the PABCSystem runtime that the program starts with.</summary>
+''' <summary>The PABCSystem runtime that the program starts with.</summary>
 Public Class RuntimeTests
 
     ''' <summary>The runtime started on this console input, as the program starts it.</summary>

@@ -4,7 +4,7 @@ Imports egThreatResult
 Imports LoadLog
 Imports Microsoft.Win32
 
-''' <summary>Jobs 3 to 10: the scans, their results, the delete and the detection log.</summary>
+''' <summary>The scans, their results, the delete and the detection log.</summary>
 <Collection("Program")>
 Public Class ScanTests
 

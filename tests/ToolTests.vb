@@ -3,7 +3,7 @@ Imports egServiceManager
 Imports Microsoft.Win32
 Imports RalviVan
 
-''' <summary>Jobs 18 to 23: the tools, from Tools and from the tray, and the options.</summary>
+''' <summary>The tools, from Tools and from the tray, and the options.</summary>
 <Collection("Program")>
 Public Class ToolTests
 

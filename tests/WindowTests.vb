@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports egSPL
 
-''' <summary>Jobs 1 and 2: the start, the tray, the window and its navigation.</summary>
+''' <summary>The start, the tray, the window and its navigation.</summary>
 <Collection("Program")>
 Public Class WindowTests
 

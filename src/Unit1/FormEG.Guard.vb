@@ -15,11 +15,7 @@ Partial Public Class FormEG
     Inherits System.Windows.Forms.Form
     Implements egMonitoring.EventsList
 
-#Region "Properti form"
-
-#End Region
-
-#Region "Fucntions"
+#Region "Functions"
     ''' <summary>
     ''' Call once: handlers and controls are added, not replaced, so a second call adds them twice.
     ''' The button sits 5 below the list (20 + 300 + 5 = 325), inside the 360-high borderless form.

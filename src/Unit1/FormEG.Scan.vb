@@ -10,7 +10,7 @@ Partial Public Class FormEG
     Inherits System.Windows.Forms.Form
     Implements egMonitoring.EventsList
 
-#Region "#### Vore Variables####"
+#Region "Variables"
     ''' <summary>
     ''' The hours, minutes and seconds of the scan time, as timer1_Tick formats them.
     ''' </summary>
@@ -139,7 +139,7 @@ Partial Public Class FormEG
         End If
     End Sub
 #End Region
-#Region "SartScan"
+#Region "StartScan"
 
 
     Friend Sub linkLabel1SmarScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -561,7 +561,7 @@ Partial Public Class FormEG
         threadDelete.Start()
     End Sub
 #End Region
-#Region "Go To panel16 Smartscan"
+#Region "Go To panel14 Smartscan"
     Friend Sub linkLabel2Smart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' threadAnalyzer must already exist. linkLabel3_Click is called only when no scan is
         ' running; during a scan only the panel is switched.

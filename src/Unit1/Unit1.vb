@@ -195,7 +195,7 @@ Namespace Unit1
         Public Shared Button1Guard As New Button
 #End Region
 
-#Region "contrl commands Ignored Processes"
+#Region "control commands Ignored Processes"
         Public Shared frmProcessAddAB As New Form
         Public Shared ListviewGuardProcess As New ListView
         Public Shared RadioButton1aGuard As New RadioButton
@@ -204,7 +204,7 @@ Namespace Unit1
         Public Shared Button1GuardABExit As New Button
 #End Region
 
-#Region "form all sistem process"
+#Region "form all system process"
         Public Shared frmProcessMonitoring As New Form
         Public Shared ListboxMonitor As New ListBox
         Public Shared Button1monitoringExit As New Button
