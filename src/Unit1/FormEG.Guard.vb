@@ -181,18 +181,18 @@ Partial Public Class FormEG
     ''' </summary>
     Friend Function FindDriver() As String
 
-        Dim discminl As String = ""
+        Dim lastDrive As String = ""
 
         For Each drive As DriveInfo In DriveInfo.GetDrives
             If drive.IsReady Then
                 If Not drive.Name = "C:\" Then
-                    discminl = drive.Name
+                    lastDrive = drive.Name
 
                 End If
             End If
         Next
 
-        Return discminl
+        Return lastDrive
     End Function
 
     ''' <summary>
@@ -568,9 +568,9 @@ Partial Public Class FormEG
         If GuardProtectProcessForce = True Then
             If frmGuard.Visible = True Then
                 Try
-                    Dim MysteryProcess As Process() = Process.GetProcesses()
+                    Dim AllProcesses As Process() = Process.GetProcesses()
                     Dim p As Process
-                    For Each p In MysteryProcess
+                    For Each p In AllProcesses
                         Try
                             Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(p.MainModule.FileName)
                             If Not fv.CompanyName = "Microsoft Corporation" Then

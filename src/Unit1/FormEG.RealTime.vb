@@ -195,11 +195,6 @@ Partial Public Class FormEG
         If str_Log_ListTMP.Count > 0 Then
 
             Dim regKeyToMonitor As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Internet Explorer\Low Rights\ElevationPolicy" ' Registry to Modify
-            Dim regKeyToMonitor2 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Internet Explorer\SearchScopes" ' Registry URL
-
-            Dim dtToday As DateTime = DateTime.Now
-            Dim ToDay As String = dtToday.ToString()
-            Dim currentCreated As String = GetCreatedTime(ToDay)
 
             ' Splits at the first backslash, e.g. "HKEY_LOCAL_MACHINE" for GetHeader and
             ' "SOFTWARE\Microsoft\..." as the subkey path.
@@ -208,21 +203,11 @@ Partial Public Class FormEG
             Dim HKEY As String = regKeyToMonitor.Substring(0, p)
 
 
-            Dim Patch As String = regKeyToMonitor.Substring(p + 1)
+            Dim SubPath As String = regKeyToMonitor.Substring(p + 1)
 
 
             Dim RegKEY As RegistryKey = GetHeader(HKEY)
-            Dim ALimport As ArrayList = GetPathFromRegistry(RegKEY, Patch)
-
-            Dim p2 As Integer = regKeyToMonitor2.IndexOf("\"c)
-            'The registry key to monitor
-            Dim HKEY2 As String = regKeyToMonitor2.Substring(0, p2)
-
-
-            Dim Patch2 As String = regKeyToMonitor2.Substring(p2 + 1)
-
-
-            Dim RegKEY2 As RegistryKey = GetHeader(HKEY2)
+            Dim ALimport As ArrayList = GetPathFromRegistry(RegKEY, SubPath)
 
 
             For Each warnedPath As String In str_Log_ListTMP

@@ -137,9 +137,7 @@ Partial Public Class Form1ServiceMNG
                 ' assumes the text starts with a quote. Example: for "C:\A\b.exe" -k, the last
                 ' quote is at index 11 and Substring(1, 10) gives C:\A\b.exe.
                 If listViewItem.SubItems(3).Text.Contains("""") Then
-                    Dim index As Integer
                     Dim index2 As Integer
-                    index = listViewItem.SubItems(3).Text.IndexOf(""""c)
                     index2 = listViewItem.SubItems(3).Text.LastIndexOf(""""c)
                     Dim filename1 As String = listViewItem.SubItems(3).Text.Substring(1, index2 - 1)
                     If IO.File.Exists(filename1) Then
